@@ -1,0 +1,4 @@
+Partial Public Class frmPDF
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,46 @@
+Option Explicit On
+Option Strict On
+
+Imports System.Threading
+Imports Infragistics.Win
+Imports Infragistics.Win.UltraWinGrid
+Module modShowSplashScreen
+    Dim myThread As Threading.Thread
+    Sub OpenSplashScreenBGW()
+
+        myThread = New Thread(AddressOf MakeSplashScreenThread)
+        myThread.Start()
+    End Sub
+
+    Private Sub MakeSplashScreenThread()
+        Dim fSplash As New frmSplashkl
+        fSplash.TopMost = True
+        fSplash.Show()
+        fSplash.lblNachrichten.Text = "Dokument wird geöffnet"
+        fSplash.lblNachrichten.Refresh()
+        ' With prerendering on, the longer warning is added; otherwise only the single line is
+        ' shown, in a larger bold font, vertically centred and left-aligned.
+        If strSYSPDFPrerenderDocumentPages = True Then
+            fSplash.lblNachrichten.Text &= vbNewLine & vbNewLine & "Alle Seiten des Dokuments werden vor dem Öffnen berechnet." & vbNewLine & "Dies kann, je nach Größe der enthaltenen Grafiken," & vbNewLine & "zu längeren Wartezeit führen!"
+            fSplash.lblNachrichten.Refresh()
+        Else
+            fSplash.lblNachrichten.TextAlign = ContentAlignment.MiddleLeft
+            Dim neueSchriftart As New Font("Arial", 14, FontStyle.Bold)
+            fSplash.lblNachrichten.Font = neueSchriftart
+        End If
+
+        Application.DoEvents()
+        fSplash.Refresh()
+        ' Same wait as for printing: the window closes only once bolAktPDFGetOpen is False, and
+        ' DoEvents keeps it painted meanwhile.
+        Do While bolAktPDFGetOpen
+            Application.DoEvents()
+        Loop
+
+        fSplash.Close()
+        myThread.Abort()
+        myThread = Nothing
+
+
+    End Sub
+End Module
