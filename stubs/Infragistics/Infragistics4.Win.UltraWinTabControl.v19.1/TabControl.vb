@@ -271,12 +271,22 @@ Namespace Infragistics.Win.UltraWinTabControl
         End Property
 
         Public Property ClientAreaAppearance As Appearance
+        Public Property DrawFilter As IUIElementDrawFilter
+
+        ' The focus rectangle is drawn unless the draw filter takes that phase over.
+        Protected Overrides ReadOnly Property ShowFocusCues As Boolean
+            Get
+                Dim p As New UIElementDrawParams
+                If DrawFilter IsNot Nothing AndAlso (DrawFilter.GetPhasesToFilter(p) And DrawPhase.BeforeDrawFocus) <> 0 AndAlso
+                   DrawFilter.DrawElement(DrawPhase.BeforeDrawFocus, p) Then Return False
+                Return MyBase.ShowFocusCues
+            End Get
+        End Property
 
         ' kept for the designer, not drawn
         Public Shadows Property Appearance As Appearance
         Public Property HotTrackAppearance As Appearance
         Public Property SelectedTabAppearance As Appearance
-        Public Property DrawFilter As IUIElementDrawFilter
         Public Property ImageSize As Size
         Public Property MinTabWidth As Integer
         Public Property ShowButtonSeparators As Boolean

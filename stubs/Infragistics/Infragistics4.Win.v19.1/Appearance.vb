@@ -70,8 +70,20 @@ Namespace Infragistics.Win
         End Sub
     End Structure
 
-    ' Marker for a draw filter handed to a control; the stand-in controls keep it.
+    <Flags>
+    Public Enum DrawPhase
+        None = 0
+        BeforeDrawFocus = 1
+    End Enum
+
+    Public Structure UIElementDrawParams
+        Public Graphics As Graphics
+    End Structure
+
+    ' A filter a control asks before it draws a phase: DrawElement True means the filter drew it.
     Public Interface IUIElementDrawFilter
+        Function GetPhasesToFilter(ByRef drawParams As UIElementDrawParams) As DrawPhase
+        Function DrawElement(drawPhase As DrawPhase, ByRef drawParams As UIElementDrawParams) As Boolean
     End Interface
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
