@@ -24,6 +24,14 @@ Public Class PDFSettingsManager
 #Region "Class Interface"
 
     ''' <summary>
+    ''' PDFParameter.DisplayMode codes (frmOPTPDFKonfiguration: 1 single page, 2 one column
+    ''' continuous, 3 two columns continuous); ContinuousView is the default.
+    ''' </summary>
+    Public Enum DisplayMode As Short
+        ContinuousView = 2
+    End Enum
+
+    ''' <summary>
     ''' Both branches write the settings as XML. An existing file is overwritten rather than
     ''' recreated.
     ''' </summary>

@@ -3,6 +3,7 @@ Module StringExtensions
     ''' <summary>
     ''' Fügt bei gefundenem oldValue ein Bold-Tag davor und dahinter ein.
     ''' </summary>
+    <System.Runtime.CompilerServices.Extension()>
     Public Function ReplaceZCHtmlBig(ByVal originalString As String, ByVal oldValue As String, ByVal comparisonType As StringComparison) As String
 
         Dim mesIndex As Integer = 0
