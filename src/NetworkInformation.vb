@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Whether this computer belongs to a domain or a workgroup, and that name. A computer whose
 ''' host has a DNS domain counts as in that domain; otherwise it is in the workgroup named by
-''' Environment.UserDomainName (the computer name where there is none).
+''' Environment.UserDomainName (the computer name where there is none). Mono on Linux gives the
+''' NIS domain as the DNS domain, "(none)" where it is unset.
 ''' </summary>
 Public Class NetworkInformation
 
@@ -18,7 +19,7 @@ Public Class NetworkInformation
         Get
             Dim objInfo As New NetworkInformation
             Dim strDomain As String = System.Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().DomainName
-            If strDomain <> "" Then
+            If strDomain <> "" And strDomain <> "(none)" Then
                 objInfo.c_Status = JoinStatus.Domain
                 objInfo.c_DomainName = strDomain
             Else
