@@ -88,6 +88,7 @@ Namespace Global.System.Data.OleDb
 
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing AndAlso cmdSqlite IsNot Nothing Then cmdSqlite.Dispose()
+            cmdSqlite = Nothing
             MyBase.Dispose(disposing)
         End Sub
 
