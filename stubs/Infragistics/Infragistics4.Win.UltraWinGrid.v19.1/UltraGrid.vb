@@ -3,8 +3,13 @@
 ' (one band with the columns of the data source, and the override settings) is put on the view's
 ' columns and styles after InitializeLayout and whenever a column setting changes.
 Imports System.ComponentModel
+Imports Infragistics.Shared
 
 Namespace Infragistics.Win.UltraWinGrid
+
+    Public Class Resources
+        Public Shared ReadOnly Property Customizer As New ResourceCustomizer
+    End Class
 
     Public Enum AllowAddNew
         [Default]
