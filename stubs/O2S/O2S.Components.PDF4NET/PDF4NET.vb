@@ -49,7 +49,8 @@ Namespace O2S.Components.PDF4NET
 
         Public ReadOnly Property CropBox As PDFRectangle
             Get
-                Dim r = seite.CropBox
+                ' a page without a crop box is cropped to its media box
+                Dim r = If(seite.HasCropBox, seite.CropBox, seite.MediaBox)
                 Return New PDFRectangle With {.Width = r.Width, .Height = r.Height}
             End Get
         End Property
