@@ -73,7 +73,7 @@ Namespace C1.C1Report
                             Dim row = zeilen(zeile)
                             Dim hoehe = 0F, x = r.Left
                             For Each f In detail
-                                hoehe = Math.Max(hoehe, f.Hoehe(g, row, f.Spaltenbreite(r.Width, detail.Count)))
+                                hoehe = Math.Max(hoehe, f.Hoehe(g, row, f.Spaltenbreite(r.Width, detail.Count) - 4))
                             Next
                             ' a line that does not fit goes to the next page, unless it stands alone
                             If oben + hoehe > unten - 6 AndAlso zeile > ersteZeile Then Exit While

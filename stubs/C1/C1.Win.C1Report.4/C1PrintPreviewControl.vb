@@ -1,9 +1,10 @@
 ' Stands in for the ComponentOne print preview (C1.Win.C1Report.4.dll, C1PrintPreviewControl):
-' a tool strip over a PrintPreviewControl that shows and prints the PrintDocument it is given.
-' The designer's tool bar and export settings are accepted; print, page setup, page moves, zoom
-' and page layout work.
+' a tool strip over a pane that shows the pages of the PrintDocument it is given, and prints it.
+' The designer's tool bar and export settings are accepted; print, page setup, page moves and
+' zoom work (Single: back to the page width).
 Imports System.ComponentModel
 Imports System.Drawing.Printing
+Imports System.Reflection
 
 Namespace C1.Win.C1Preview
 
@@ -113,13 +114,116 @@ Namespace C1.Win.C1Preview
         Public ReadOnly Property Search As New SearchToolBar
     End Class
 
+    ' Shows the pages of a PrintDocument, drawn into bitmaps by the document's own PrintPage
+    ' handler, so that no printer is needed for the preview.
     Public Class C1PreviewPane
-        Inherits PrintPreviewControl
+        Inherits ScrollableControl
         Implements ISupportInitialize
+
+        Private dok As PrintDocument
+        Private ReadOnly seiten As New List(Of Bitmap)
+        Private seiteNr As Integer
+        Private faktor As Double
 
         Public ReadOnly Property ExportOptions As New ExportOptions
         Public Property IntegrateExternalTools As Boolean
         Public Property ZoomMode As ZoomModeEnum
+
+        Public Sub New()
+            DoubleBuffered = True
+            ResizeRedraw = True
+            AutoScroll = True
+            BackColor = SystemColors.AppWorkspace
+        End Sub
+
+        Friend Property Document As PrintDocument
+            Get
+                Return dok
+            End Get
+            Set(ByVal value As PrintDocument)
+                dok = value
+                Erzeugen()
+            End Set
+        End Property
+
+        ' the page size of the printer, or A4 with 1 inch margins where there is no printer
+        Friend Sub Erzeugen()
+            For Each b In seiten
+                b.Dispose()
+            Next
+            seiten.Clear()
+            seiteNr = 0
+            If dok IsNot Nothing Then
+                Dim blatt = New Rectangle(0, 0, 827, 1169), rand = New Rectangle(100, 100, 627, 969)
+                If dok.PrinterSettings.IsValid Then
+                    blatt = dok.DefaultPageSettings.Bounds
+                    Dim m = dok.DefaultPageSettings.Margins
+                    rand = Rectangle.FromLTRB(m.Left, m.Top, blatt.Width - m.Right, blatt.Height - m.Bottom)
+                End If
+                Dim art = GetType(PrintDocument), nichtOeffentlich = BindingFlags.Instance Or BindingFlags.NonPublic
+                art.GetMethod("OnBeginPrint", nichtOeffentlich).Invoke(dok, {New PrintEventArgs()})
+                Dim e As PrintPageEventArgs
+                Do
+                    Dim bild As New Bitmap(blatt.Width, blatt.Height)
+                    bild.SetResolution(100, 100)
+                    Using g = Graphics.FromImage(bild)
+                        ' a pixel of the 100 dpi bitmap is the printer unit of 1/100 inch
+                        g.PageUnit = GraphicsUnit.Pixel
+                        g.Clear(Color.White)
+                        e = New PrintPageEventArgs(g, rand, blatt, Nothing)
+                        art.GetMethod("OnPrintPage", nichtOeffentlich).Invoke(dok, {e})
+                    End Using
+                    seiten.Add(bild)
+                Loop While e.HasMorePages AndAlso Not e.Cancel
+                art.GetMethod("OnEndPrint", nichtOeffentlich).Invoke(dok, {New PrintEventArgs()})
+            End If
+            Neuaufbau()
+        End Sub
+
+        Friend Property Seite As Integer
+            Get
+                Return seiteNr
+            End Get
+            Set(ByVal value As Integer)
+                seiteNr = Math.Max(0, Math.Min(value, seiten.Count - 1))
+                AutoScrollPosition = Point.Empty
+                Invalidate()
+            End Set
+        End Property
+
+        Friend ReadOnly Property Seitenzahl As Integer
+            Get
+                Return seiten.Count
+            End Get
+        End Property
+
+        ' zoom by a factor; Nothing fits the page width again
+        Friend Sub Zoomen(ByVal mal As Double?)
+            faktor = If(mal.HasValue, Massstab() * mal.Value, 0)
+            Neuaufbau()
+        End Sub
+
+        Private Function Massstab() As Double
+            If faktor > 0 OrElse seiten.Count = 0 Then Return faktor
+            Return Math.Max(0.05, (ClientSize.Width - 20 - SystemInformation.VerticalScrollBarWidth) / seiten(0).Width)
+        End Function
+
+        Private Sub Neuaufbau()
+            If seiten.Count > 0 Then AutoScrollMinSize = New Size(CInt(seiten(0).Width * Massstab()) + 20, CInt(seiten(0).Height * Massstab()) + 20)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            If faktor = 0 Then Neuaufbau()
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If seiten.Count = 0 Then Return
+            Dim b = seiten(seiteNr), f = Massstab()
+            e.Graphics.DrawImage(b, New Rectangle(AutoScrollPosition.X + 10, AutoScrollPosition.Y + 10, CInt(b.Width * f), CInt(b.Height * f)))
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -154,17 +258,14 @@ Namespace C1.Win.C1Preview
             With ToolBars
                 AddHandler .File.Print.Click, AddressOf Drucken
                 AddHandler .File.PageSetup.Click, AddressOf Seiteneinrichtung
-                AddHandler .Navigation.GoFirst.Click, Sub() PreviewPane.StartPage = 0
-                AddHandler .Navigation.GoPrev.Click, Sub() PreviewPane.StartPage = Math.Max(0, PreviewPane.StartPage - 1)
-                AddHandler .Navigation.GoNext.Click, Sub() PreviewPane.StartPage += 1
-                AddHandler .Navigation.GoLast.Click, Sub() PreviewPane.StartPage = Integer.MaxValue
-                AddHandler .Zoom.ZoomIn.Click, Sub() PreviewPane.Zoom *= 1.25
-                AddHandler .Zoom.ZoomOut.Click, Sub() PreviewPane.Zoom /= 1.25
-                AddHandler .Page.Single.Click, Sub() Anordnen(1, 1)
-                AddHandler .Page.Continuous.Click, Sub() Anordnen(1, 2)
-                AddHandler .Page.Facing.Click, Sub() Anordnen(2, 1)
-                AddHandler .Page.FacingContinuous.Click, Sub() Anordnen(2, 2)
-                For Each tot As ToolStripItem In New ToolStripItem() {.File.Save, .Navigation.HistoryPrev, .Navigation.HistoryNext, .Zoom.ZoomTool, .Text.Hand, .Text.SelectText, .Text.Find}
+                AddHandler .Navigation.GoFirst.Click, Sub() PreviewPane.Seite = 0
+                AddHandler .Navigation.GoPrev.Click, Sub() PreviewPane.Seite -= 1
+                AddHandler .Navigation.GoNext.Click, Sub() PreviewPane.Seite += 1
+                AddHandler .Navigation.GoLast.Click, Sub() PreviewPane.Seite = PreviewPane.Seitenzahl - 1
+                AddHandler .Zoom.ZoomIn.Click, Sub() PreviewPane.Zoomen(1.25)
+                AddHandler .Zoom.ZoomOut.Click, Sub() PreviewPane.Zoomen(0.8)
+                AddHandler .Page.Single.Click, Sub() PreviewPane.Zoomen(Nothing)
+                For Each tot As ToolStripItem In New ToolStripItem() {.File.Save, .Navigation.HistoryPrev, .Navigation.HistoryNext, .Page.Continuous, .Page.Facing, .Page.FacingContinuous, .Zoom.ZoomTool, .Text.Hand, .Text.SelectText, .Text.Find}
                     tot.Enabled = False
                 Next
             End With
@@ -180,11 +281,6 @@ Namespace C1.Win.C1Preview
             End Set
         End Property
 
-        Private Sub Anordnen(ByVal spalten As Integer, ByVal reihen As Integer)
-            PreviewPane.Columns = spalten
-            PreviewPane.Rows = reihen
-        End Sub
-
         Private Sub Drucken(ByVal sender As Object, ByVal e As EventArgs)
             If PreviewPane.Document Is Nothing Then Return
             Using dlg As New PrintDialog With {.Document = PreviewPane.Document, .UseEXDialog = True}
@@ -195,7 +291,7 @@ Namespace C1.Win.C1Preview
         Private Sub Seiteneinrichtung(ByVal sender As Object, ByVal e As EventArgs)
             If PreviewPane.Document Is Nothing Then Return
             Using dlg As New PageSetupDialog With {.Document = PreviewPane.Document}
-                If dlg.ShowDialog(Me) = DialogResult.OK Then PreviewPane.InvalidatePreview()
+                If dlg.ShowDialog(Me) = DialogResult.OK Then PreviewPane.Erzeugen()
             End Using
         End Sub
 
