@@ -37,9 +37,6 @@ Namespace O2S.Components.PDFView4NET
 
         Friend Event Geladen As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
@@ -215,7 +212,7 @@ Namespace O2S.Components.PDFView4NET
             Dim schriften As New Dictionary(Of Single, Font)
             For i = 0 To Woerter.Count - 1
                 Dim gr = Math.Max(1, CSng(Math.Round(Schriftgroessen(i))))
-                If Not schriften.ContainsKey(gr) Then schriften(gr) = New Font(FontFamily.GenericSansSerif, gr, GraphicsUnit.Pixel)
+                If Not schriften.ContainsKey(gr) Then schriften(gr) = New Font(FontFamily.GenericSansSerif, gr, GraphicsUnit.World)
                 Dim r = Woerter(i).Value
                 g.DrawString(Woerter(i).Key, schriften(gr), Brushes.Black, r.X, r.Bottom - gr)
             Next
