@@ -44,7 +44,7 @@ Module modMISALORService
     Private Sub Bearbeiten(state As Object)
         Dim ctx As HttpListenerContext = CType(state, HttpListenerContext)
         Dim strPfad As String = ctx.Request.Url.AbsolutePath
-        Dim strWas As String = strPfad
+        Dim strWas As String = ""
         Try
             If strPfad.EndsWith(".asmx", StringComparison.OrdinalIgnoreCase) Then
                 strWas = SoapBearbeiten(ctx)
@@ -64,7 +64,7 @@ Module modMISALORService
             Catch
             End Try
         End Try
-        Console.WriteLine(Now.ToString("s") & " " & ctx.Request.HttpMethod & " " & ctx.Request.Url.ToString() & " " & strWas & " -> " & ctx.Response.StatusCode)
+        Console.WriteLine(Now.ToString("s") & " " & ctx.Request.HttpMethod & " " & ctx.Request.RawUrl & " " & strWas & " -> " & ctx.Response.StatusCode)
         ctx.Response.Close()
     End Sub
 
@@ -88,7 +88,8 @@ Module modMISALORService
             Case "CheckSoftware"
                 ergebnis = CheckSoftware(CShort(p("intProgrammart")))
             Case "CheckReaderVersion"
-                ergebnis = CheckReaderVersion(ctx.Request.Url)
+                ' the host the program asked for (the proxy form of the request names it)
+                ergebnis = CheckReaderVersion(If(ctx.Request.RawUrl.StartsWith("http"), New Uri(ctx.Request.RawUrl), ctx.Request.Url).Authority)
             Case "UpdateStart"
                 ergebnis = UpdateStart(p("strMachineID"), DataSetParameter(req, "dsClientDaten"))
             Case "UpdateProduktgruppenDaten"
@@ -272,7 +273,7 @@ Module modMISALORService
 
 #Region "Reader"
     ' The highest version folder under Reader\ that holds a file; its first file is the download.
-    Private Function CheckReaderVersion(urlAnfrage As Uri) As ReaderVersion
+    Private Function CheckReaderVersion(strHost As String) As ReaderVersion
         Dim strOrdner As String = Path.Combine(strDatenPfad, "Reader")
         Dim verNeu As Version = Nothing
         Dim strNeu As String = Nothing
@@ -288,7 +289,7 @@ Module modMISALORService
         If strNeu Is Nothing Then Return New ReaderVersion With {.strMeldung = "Es ist keine Reader-Version vorhanden.", .strVersion = strClientInfoEncrypt(""), .strPfad = strClientInfoEncrypt("")}
         Dim strVer As String = Path.GetFileName(Path.GetDirectoryName(strNeu))
         Return New ReaderVersion With {.strMeldung = "", .strVersion = strClientInfoEncrypt(strVer), .dblFileSize = New FileInfo(strNeu).Length,
-            .strPfad = strClientInfoEncrypt("http://" & urlAnfrage.Authority & "/Reader/" & Uri.EscapeDataString(strVer) & "/" & Uri.EscapeDataString(Path.GetFileName(strNeu)))}
+            .strPfad = strClientInfoEncrypt("http://" & strHost & "/Reader/" & Uri.EscapeDataString(strVer) & "/" & Uri.EscapeDataString(Path.GetFileName(strNeu)))}
     End Function
 
     Private Sub ReaderDownload(ctx As HttpListenerContext)
