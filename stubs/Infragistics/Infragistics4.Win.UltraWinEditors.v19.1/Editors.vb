@@ -163,7 +163,8 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.Items.AddRange(_items.ToArray())
         End Sub
 
-        ' The value of the chosen entry; DBNull when none is chosen.
+        ' The value of the chosen entry; DBNull when none is chosen. A value set before the list is
+        ' bound is chosen once it is; binding alone chooses nothing.
         Public Property Value As Object
             Get
                 If SelectedIndex < 0 Then Return DBNull.Value
@@ -171,19 +172,50 @@ Namespace Infragistics.Win.UltraWinEditors
                 Return DirectCast(SelectedItem, ValueListItem).DataValue
             End Get
             Set(value As Object)
-                If value Is Nothing OrElse IsDBNull(value) Then
-                    SelectedIndex = -1
-                ElseIf DataSource IsNot Nothing Then
-                    SelectedValue = value
-                Else
-                    SelectedItem = _items.FirstOrDefault(Function(i) Object.Equals(i.DataValue, value) OrElse CStr(i.DataValue) = CStr(value))
-                End If
+                _wert = value
+                Anwenden()
             End Set
         End Property
+        Private _wert As Object
+
+        Private Sub Anwenden()
+            If _wert Is Nothing OrElse IsDBNull(_wert) Then
+                SelectedIndex = -1
+            ElseIf DataSource IsNot Nothing Then
+                SelectedValue = _wert
+            Else
+                SelectedItem = _items.FirstOrDefault(Function(i) Object.Equals(i.DataValue, _wert) OrElse CStr(i.DataValue) = CStr(_wert))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            Anwenden()
+        End Sub
+
+        Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
+            MyBase.OnBindingContextChanged(e)
+            Anwenden()
+        End Sub
+
+        Protected Overrides Sub OnDisplayMemberChanged(e As EventArgs)
+            MyBase.OnDisplayMemberChanged(e)
+            Anwenden()
+        End Sub
+
+        Protected Overrides Sub OnValueMemberChanged(e As EventArgs)
+            MyBase.OnValueMemberChanged(e)
+            Anwenden()
+        End Sub
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnSelectionChangeCommitted(e As EventArgs)
+            MyBase.OnSelectionChangeCommitted(e)
+            _wert = Value
         End Sub
 
         ' Text that names no entry: the form decides by RetainFocus whether the focus stays.
@@ -193,10 +225,11 @@ Namespace Infragistics.Win.UltraWinEditors
             Dim index = FindStringExact(Text)
             If index >= 0 Then
                 SelectedIndex = index
+                _wert = Value
             Else
                 Dim args As New ValidationErrorEventArgs(Text) With {.RetainFocus = True}
                 RaiseEvent ItemNotInList(Me, args)
-                If Not args.RetainFocus Then SelectedIndex = -1
+                If Not args.RetainFocus Then Value = DBNull.Value
                 e.Cancel = args.RetainFocus
             End If
         End Sub

@@ -83,7 +83,8 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
                 If mdi Is Nothing Then Return
                 _leiste = New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
                 _parent.Controls.Add(_leiste)
-                _parent.Controls.SetChildIndex(_leiste, _parent.Controls.GetChildIndex(mdi) + 1)
+                _leiste.BringToFront()
+                mdi.BringToFront()
             End If
             Dim kinder = _parent.MdiChildren
             For Each knopf In _leiste.Items.OfType(Of ToolStripButton).Where(Function(k) Not kinder.Contains(DirectCast(k.Tag, Form))).ToList()

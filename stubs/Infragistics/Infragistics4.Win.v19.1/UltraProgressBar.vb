@@ -70,7 +70,7 @@ Namespace Infragistics.Win.UltraWinProgressBar
             End Using
             ControlPaint.DrawBorder(e.Graphics, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
             Dim anzeige = Text.Replace("[Completed]", CStr(MyBase.Value - Minimum)).Replace("[Range]", CStr(bereich)).Replace("[Percent]", CStr(CInt(anteil * 100)))
-            TextRenderer.DrawText(e.Graphics, anzeige, Font, ClientRectangle, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            TextRenderer.DrawText(e.Graphics, anzeige, Font, ClientRectangle, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
         End Sub
     End Class
 
