@@ -728,4 +728,70 @@ Partial Public Class frmHaupt
 
     End Sub
 
+    ''' <summary>
+    ''' Start of the data (timStart): the global tables, the reference dates, the proxy and PDF
+    ''' settings and the data path; on a first start without a data path the user enters one.
+    ''' Then the data is loaded, again while HauptDatenladen asks for it with a new path.
+    ''' </summary>
+    Private Sub InitializeData()
+        dtLizenzen = New DataTable
+        dtAppLizenzen = New DataTable
+        dtProduktgruppen = New DataTable
+        dtProduktionen = New DataTable
+        dtNews = New DataTable
+        dtAppLizenzenArtikel = New DataTable
+        dtAppArtikel = New DataTable
+        dtAppArtikelLink = New DataTable
+        dtArtikelGruppe = New DataTable
+        dtArtikelArtikelgruppen = New DataTable
+        dtArtikelSuchbegriff = New DataTable
+        dtArtikelArtikelSuchbegriff = New DataTable
+        dtArtikelLink = New DataTable
+        dtArtikel = New DataTable
+        dsArtikelListe = New DataSet
+        dsFavoriten = New DataSet
+        dsVerlauf = New DataSet
+
+        datPUBStichtag = Date.Today
+        datPUBLetzterStichtag = GetLetzterStichtag(datPUBStichtag)
+        dtpStichtag.Value = datPUBStichtag
+        optArchiv.Value = "gueltig"
+
+        GetProxydaten()
+        GetPDFEinstellungen()
+
+        strSYSDBPfad = RegDatenlesenLetzte()
+        If strSYSDBPfad = "" Then
+            'Erster Start: Datenpfad eingeben
+            Dim frmDBEingabeNeu As New frmDBEingabe
+            Dim aktGeaendert As New clsGeaendert("", "", "", "")
+            frmDBEingabeNeu.bolStart = True
+            frmDBEingabeNeu.aktGeaendert = aktGeaendert
+            frmDBEingabeNeu.FormBorderStyle = FormBorderStyle.FixedDialog
+            frmDBEingabeNeu.MaximizeBox = False
+            frmDBEingabeNeu.MinimizeBox = False
+            frmDBEingabeNeu.ControlBox = False
+            frmDBEingabeNeu.StartPosition = FormStartPosition.CenterParent
+            frmDBEingabeNeu.ShowDialog(Me)
+            If aktGeaendert.IDHaupt = "" Or aktGeaendert.IDHaupt = "Close" Then
+                bolStartCloseMe = True
+                Exit Sub
+            End If
+            strSYSDBPfad = RegDatenlesenLetzte()
+        End If
+        aktSYSDatenpfad = CheckDatenpfad()
+
+        bolDatenlesenNochmals = True
+        While bolDatenlesenNochmals
+            bolDatenlesenNochmals = False
+            aktFRMSplash = New frmSplash
+            aktFRMSplash.Show()
+            aktFRMSplash.lblNachrichten.Text = "Daten werden geladen"
+            aktFRMSplash.lblNachrichten.Refresh()
+            Application.DoEvents()
+            HauptDatenladen(True, "")
+            If bolDatenlesenNochmals Then aktSYSDatenpfad = CheckDatenpfad()
+        End While
+    End Sub
+
 End Class
