@@ -534,6 +534,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             If Ribbon.Visible Then
                 For Each reiter In Ribbon.Tabs
                     Dim menue As New ToolStripMenuItem(reiter.Caption)
+                    menue.DropDown.Font = _normal
                     Dim r = reiter
                     AddHandler menue.DropDownOpening, Sub() Ribbon.SelectedTab = r
                     _reiter.Items.Add(menue)
@@ -567,21 +568,16 @@ Namespace Infragistics.Win.UltraWinToolbars
             tool.Manager = Me
             If TypeOf tool Is ListTool OrElse TypeOf tool Is MdiWindowListTool Then Return
             If tool.InstanceProps.IsFirstInGroup AndAlso liste.Count > 0 Then Trenner(liste, reiter, gruppe, tool, imBand)
-            Dim gross = tool.InstanceProps.MinimumSizeOnRibbon = RibbonToolSize.Large OrElse tool.InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.Large
             Dim item As ToolStripItem
             If Not imBand Then
-                item = New ToolStripMenuItem With {.Image = tool.SharedProps.Bild(False)}
+                item = New ToolStripMenuItem
             ElseIf TypeOf tool Is PopupMenuTool Then
-                item = New ToolStripDropDownButton With {.Image = tool.SharedProps.Bild(gross)}
+                item = New ToolStripDropDownButton
             Else
-                item = New ToolStripButton With {.Image = tool.SharedProps.Bild(gross)}
+                item = New ToolStripButton
             End If
-            If imBand AndAlso gross Then
-                item.TextImageRelation = TextImageRelation.ImageAboveText
-                item.ImageScaling = ToolStripItemImageScaling.None
-            ElseIf imBand AndAlso tool.InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.ImageOnly AndAlso item.Image IsNot Nothing Then
-                item.DisplayStyle = ToolStripItemDisplayStyle.Image
-            End If
+            item.Image = tool.SharedProps.Bild(imBand AndAlso (tool.InstanceProps.MinimumSizeOnRibbon = RibbonToolSize.Large OrElse tool.InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.Large))
+            If imBand AndAlso tool.InstanceProps.PreferredSizeOnRibbon = RibbonToolSize.ImageOnly AndAlso item.Image IsNot Nothing Then item.DisplayStyle = ToolStripItemDisplayStyle.Image
             liste.Add(item)
             _eintraege.Add(New Eintrag With {.Item = item, .Tool = tool, .Tab = reiter, .Gruppe = gruppe, .ImBand = imBand})
             If TypeOf tool Is PopupMenuTool Then
