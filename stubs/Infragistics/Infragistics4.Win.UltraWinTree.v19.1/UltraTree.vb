@@ -236,6 +236,7 @@ Namespace Infragistics.Win.UltraWinTree
         Private _rahmen As UIElementBorderStyle
         Private _verbinder As NodeConnectorStyle
         Private _doppelklick As Boolean
+        Private Shared ReadOnly Bildliste As New Runtime.CompilerServices.ConditionalWeakTable(Of Image, String)
 
         Public ReadOnly Property Override As New Override
         Public ReadOnly Property SelectedNodes As SelectedNodesCollection
@@ -316,7 +317,7 @@ Namespace Infragistics.Win.UltraWinTree
             If TypeOf bild Is Image Then
                 Dim b = DirectCast(bild, Image)
                 If ImageList Is Nothing Then ImageList = New ImageList With {.ColorDepth = ColorDepth.Depth32Bit}
-                schluessel = BildSchluessel(b)
+                schluessel = Bildliste.GetValue(b, AddressOf BildSchluessel)
                 If Not ImageList.Images.ContainsKey(schluessel) Then ImageList.Images.Add(schluessel, b)
             ElseIf bild IsNot Nothing AndAlso IsNumeric(bild) Then
                 index = CInt(bild)
