@@ -32,6 +32,25 @@ Public Class frmFileCopy
         bolAufbau = False
     End Sub
 
+    ''' <summary>
+    ''' The import runs once, when the window is first shown: MakeDatenImportCD copies the data that
+    ''' waits in strPfad, then the window closes by itself through TimerEnde. A failed import leaves
+    ''' its message in strMeldung and the window open for butBeenden.
+    ''' </summary>
+    Private Sub frmFileCopy_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+        If bolFirsttime = False Then Exit Sub
+        bolFirsttime = False
+        Me.Refresh()
+        If MakeDatenImportCD(strPfad, Me) Then
+            strMeldung = ""
+            bolSchliessen = True
+            TimerEnde.Start()
+        Else
+            strMeldung = "Die Daten konnten nicht importiert werden!"
+            txtLog.Text = strMeldung
+        End If
+    End Sub
+
     Private Sub butBeenden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butBeenden.Click
         Me.Close()
 

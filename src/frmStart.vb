@@ -523,11 +523,11 @@ Public Class frmStart
 
             strTitel = Trim(strTitel)
 
-            ' With a search text the PDF opens with this form as owner and the text to search for.
-            ' Otherwise it opens under the main window.
+            ' With a search text the PDF opens with the text to search for. It always opens under
+            ' the main window.
             If Not IsDBNull(dr("Suchtext")) Then
                 If dr("Suchtext") <> "" Then
-                    Call modPDFForm.OpenPDFSuchen(Datei, strTitel, Me, dr("Suchtext"))
+                    Call modPDFForm.OpenPDFSuchen(Datei, strTitel, aktfrmHaupt, dr("Suchtext"))
                 Else
                     Call modPDFForm.OpenPDF(Datei, strTitel, aktfrmHaupt, False)
                 End If

@@ -6,6 +6,27 @@ Module modDatenImportCD
     Private myConnMISALOR02 As System.Data.OleDb.OleDbConnection
 
     ''' <summary>
+    ''' Start check: data that an update left in the data folder (TEMPFGSV2/TEMPFGSVIG/TEMPFGSVIS.fgd)
+    ''' is imported through frmFileCopy. The temporary files are then removed and
+    ''' bolSYSStartDatenNochalsLaden asks the caller to load the data again.
+    ''' </summary>
+    Public Sub CheckDatenClientImport(ByVal strPfad As String, ByVal intIDINTProduktgruppe As Long, ByVal dtLizenzenAkt As DataTable, ByVal dtAppLizenzenAkt As DataTable, ByVal aktForm As Form)
+        If Not System.IO.File.Exists(System.IO.Path.Combine(strPfad, "TEMPFGSV2.fgd")) Then Exit Sub
+
+        Dim frmImport As New frmFileCopy
+        frmImport.strPfad = strPfad
+        frmImport.intIDINTProduktgruppe = intIDINTProduktgruppe
+        frmImport.ShowDialog(aktForm)
+        If frmImport.strMeldung = "" Then
+            For Each strDatei As String In {"TEMPFGSV2.fgd", "TEMPFGSVIG.fgd", "TEMPFGSVIS.fgd"}
+                System.IO.File.Delete(System.IO.Path.Combine(strPfad, strDatei))
+            Next
+            bolSYSStartDatenNochalsLaden = True
+        End If
+        frmImport.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Copies new rows from three temporary databases in strPfad into their local counterparts, in
     ''' three phases. Returns False if any connection pair cannot be opened. Nothing is deleted or
     ''' wrapped in a transaction, so rows written in an earlier phase stay when a later phase fails.
