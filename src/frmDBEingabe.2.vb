@@ -218,7 +218,7 @@ Partial Public Class frmDBEingabe
         End If
 
     End Sub
-    Private Sub butAboLizenzdatenAbfragen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butAboLizenzdatenAbfragen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAboLizenzdatenAbfragen.Click
 
         If txtLizenzkey.Text = "" Then Exit Sub
 
@@ -437,7 +437,7 @@ Partial Public Class frmDBEingabe
             .ShowDialog(Me)
         End With
     End Sub
-    Private Sub butLizenzLeeren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butLizenzLeeren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butLizenzLeeren.Click
 
 
         ' Switches butAutomatischeAktivierung to new-activation mode and clears all key data. The

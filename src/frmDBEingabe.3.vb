@@ -392,7 +392,7 @@ Partial Public Class frmDBEingabe
 
     End Sub
 
-    Private Sub butAppProxy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butAppProxy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAppProxy.Click
         openProxy()
     End Sub
 
@@ -400,7 +400,7 @@ Partial Public Class frmDBEingabe
     ''' Resets the licence entry so that only automatic activation is offered again, with name,
     ''' place, key and registration editable.
     ''' </summary>
-    Private Sub butAppLizenzLeeren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butAppLizenzLeeren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAppLizenzLeeren.Click
 		intArt = 1
 		txtAppName.Text = ""
 		txtAppOrt.Text = ""

@@ -99,9 +99,11 @@ Partial Public Class frmHaupt
                 openLokalCDUpdate()
             Case "mnuDatenupdateServer"
                 openLokalServerUpdate()
-            Case "mnuDatenLizenzhinzu"
+            Case "mnuDatenLizenzhinzu", "mnuDatenLizenzenHinzu"
                 openLizenzHinzu()
-            Case "mnuDatenDatenpfade"
+            Case "mnuDatenLizenzenLoeschen"
+                openLizenzLoeschen()
+            Case "mnuDatenDatenpfade", "mnuDatenLizenzenReaktivieren"
                 openDBPfade()
             Case "mnuDatenProxy"
                 openProxy()

@@ -72,7 +72,75 @@ Partial Public Class frmHaupt
         End If
     End Sub
 
+    ''' <summary>
+    ''' The licence wizard. "Erfolg" has saved the new path as the last one; "DBEingabe" and
+    ''' "Serverkey" go on to the detailed entry (frmDBEingabe) with the wizard's data. A new path is
+    ''' then loaded as in openDBPfade.
+    ''' </summary>
     Private Sub openLizenzHinzu()
+        Dim frmNeu As New frmLizenzAssistent
+        Dim aktLizenzPur As New clsLizenzPur("", "", "", "", "", "")
+        Dim strPfad As String = ""
+
+        frmNeu.aktLizenzPur = aktLizenzPur
+        frmNeu.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
+        frmNeu.MaximizeBox = False
+        frmNeu.MinimizeBox = False
+        frmNeu.ShowInTaskbar = False
+        frmNeu.ControlBox = False
+        frmNeu.StartPosition = FormStartPosition.CenterParent
+        frmNeu.ShowDialog(Me)
+
+        Select Case aktLizenzPur.Status
+            Case "Erfolg"
+                strPfad = RegDatenlesenLetzte()
+            Case "DBEingabe", "Serverkey"
+                Dim frmDBEingabeNeu As New frmDBEingabe
+                Dim aktGeaendert As New clsGeaendert("", "", "", "")
+                frmDBEingabeNeu.aktGeaendert = aktGeaendert
+                frmDBEingabeNeu.aktLizenzPur = aktLizenzPur
+                frmDBEingabeNeu.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
+                frmDBEingabeNeu.MaximizeBox = False
+                frmDBEingabeNeu.MinimizeBox = False
+                frmDBEingabeNeu.ShowInTaskbar = False
+                frmDBEingabeNeu.ControlBox = False
+                frmDBEingabeNeu.StartPosition = FormStartPosition.CenterParent
+                frmDBEingabeNeu.ShowDialog(Me)
+                strPfad = aktGeaendert.IDHaupt
+        End Select
+        If strPfad = "" Then Exit Sub
+
+        strSYSDBPfad = strPfad
+        aktSYSDatenpfad = CheckDatenpfad()
+        bolDatenlesenNochmals = False
+        HauptDatenladen(False, "")
+        If bolDatenlesenNochmals = True Then
+            HauptDatenladen(False, "")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Removing a licence. After a deactivation the data are read again; with no licence left the
+    ''' program ends (MakeExitAfterLizenzDelete).
+    ''' </summary>
+    Private Sub openLizenzLoeschen()
+        Dim frmNeu As New frmLizenzAssistentLoeschen
+        Dim aktLizenzPur As New clsLizenzPur("", "", "", "", "", "")
+
+        frmNeu.aktLizenzPur = aktLizenzPur
+        frmNeu.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
+        frmNeu.MaximizeBox = False
+        frmNeu.MinimizeBox = False
+        frmNeu.ShowInTaskbar = False
+        frmNeu.ControlBox = False
+        frmNeu.StartPosition = FormStartPosition.CenterParent
+        frmNeu.ShowDialog(Me)
+
+        If aktLizenzPur.Status = "Deaktiviert" Then
+            If MakeExitAfterLizenzDelete() = True Then
+                HauptDatenladen(False, "")
+            End If
+        End If
     End Sub
 
     Private Sub openProxy()

@@ -409,7 +409,7 @@ Public Class frmLizenzAssistent
                                 "Für diesen Fall wählen Sie bitte die [Detaillierte Installation] aus.", "MISALOR Reader Datenpfad", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            If CheckWriteAble(strSYSDBPfad, "") = False Then
+            If CheckWriteAble(strPFad, "") = False Then
                 MessageBox.Show("Der eingetragenen Pfad " & vbCrLf & vbCrLf & _
                                 strPFad & vbCrLf & vbCrLf & " ist schreibgeschützt!" & vbCrLf & vbCrLf & _
                                 "Daher kann dieser Pfad für die Installation nicht verwendet werden.", "MISALOR Reader Datenpfad", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -444,7 +444,7 @@ Public Class frmLizenzAssistent
                             "Für diesen Fall wählen Sie bitte die [Detaillierte Installation] aus.", "MISALOR Reader Datenpfad", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If CheckWriteAble(strSYSDBPfad, "") = False Then
+        If CheckWriteAble(strPFad, "") = False Then
             MessageBox.Show("Der eingetragenen Pfad " & vbCrLf & vbCrLf & _
                             strPFad & vbCrLf & vbCrLf & " ist schreibgeschützt!" & vbCrLf & vbCrLf & _
                             "Daher kann dieser Pfad für die Installation nicht verwendet werden.", "MISALOR Reader Datenpfad", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -481,6 +481,25 @@ Public Class frmLizenzAssistent
     Private Sub butTab1bDBEingabe2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTab1bDBEingabe2.Click
         aktLizenzPur.Status = "Serverkey"
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The server folder must already hold the data (MISALOR2.fgd); the read-only text box is
+    ''' filled only here.
+    ''' </summary>
+    Private Sub butTab1bSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim aktFolderbb As New FolderBrowserDialog
+        aktFolderbb.ShowNewFolderButton = False
+        aktFolderbb.Description = lblTab1bText1.Text
+
+        If aktFolderbb.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If File.Exists(aktFolderbb.SelectedPath & "\MISALOR2.fgd") = False Then
+                MessageBox.Show("In dem eingetragenen Pfad " & vbCrLf & vbCrLf & _
+                                aktFolderbb.SelectedPath & vbCrLf & vbCrLf & " sind keine Daten vorhanden!", "MISALOR Reader Datenpfad", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            txtTab1bServerpfad.Text = aktFolderbb.SelectedPath
+        End If
     End Sub
 
 

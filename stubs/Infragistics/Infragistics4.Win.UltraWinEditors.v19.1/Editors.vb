@@ -272,10 +272,15 @@ Namespace Infragistics.Win.UltraWinEditors
         Private Sub _items_Changed(sender As Object, e As EventArgs) Handles _items.Changed
             Controls.Clear()
             For Each eintrag In _items
-                Controls.Add(New RadioButton With {.Text = eintrag.DisplayText, .Tag = eintrag, .AutoSize = True, .Margin = New Padding(0, 0, 12, _abstand)})
+                Dim knopf As New RadioButton With {.Text = eintrag.DisplayText, .Tag = eintrag, .AutoSize = True, .Margin = New Padding(0, 0, 12, _abstand)}
+                AddHandler knopf.CheckedChanged, Sub(s, a) If knopf.Checked Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
+                Controls.Add(knopf)
             Next
             _appearance?.ApplyTo(Me)
         End Sub
+
+        ''' <summary>Raised when another item becomes the chosen one, by a click or by setting Value.</summary>
+        Public Event ValueChanged As EventHandler
 
         Public Property Value As Object
             Get
