@@ -209,6 +209,8 @@ Namespace Infragistics.Win.UltraWinTabControl
             If Not TabPages.Cast(Of TabPage).SequenceEqual(soll.Select(Function(t) DirectCast(t.TabPage, TabPage))) Then
                 _intern = True
                 SuspendLayout()
+                ' Focus in a page that goes would move to this control while it holds no page.
+                If ContainsFocus Then Focus()
                 TabPages.Clear()
                 For Each t In soll
                     Dim aussehen = If(t.ClientAreaAppearance, ClientAreaAppearance)
