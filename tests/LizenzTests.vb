@@ -1,0 +1,116 @@
+Imports System.Windows.Forms
+Imports SeltaTia
+
+''' <summary>
+''' Licences and data paths (jobs 25-27): frmDBEingabe, the licence wizard and the licence removal,
+''' each through the form's own handlers on a data folder made from the template databases. The
+''' settings file of the program (CommonApplicationData\SeltaTia\Settings.xml) is put back after
+''' each test. Paths that end in a modal message box (key checks, the service's refusals) are not
+''' taken here.
+''' </summary>
+Public Class LizenzTests
+
+    Private Shared Sub MitEigenenSettings(aktion As Action)
+        Dim strDatei As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
+        Dim alt As Byte() = If(File.Exists(strDatei), File.ReadAllBytes(strDatei), Nothing)
+        Try
+            aktion()
+        Finally
+            If alt Is Nothing Then File.Delete(strDatei) Else File.WriteAllBytes(strDatei, alt)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Job 25: the form shows the stored local path with its licence row, switches to a server
+    ''' path and saves it; the next start reads the server path.
+    ''' </summary>
+    <Fact>
+    Public Sub DBEingabe_ZeigtLokalenPfadUndSpeichertServerpfad()
+        Dim strLokal As String = TestData.MakeDataFolder()
+        Dim strServer As String = TestData.MakeEmptyDataFolder()
+        MitEigenenSettings(
+            Sub()
+                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
+                Dim frm As New frmDBEingabe
+                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+                frm.Show()
+                Assert.Equal(strLokal, frm.txtPfad.Text)
+                Assert.Equal("lokal", frm.optDatenort.Value)
+                Assert.Equal("Muster GmbH", frm.txtName.Text)
+                Assert.True(frm.txtLizenzkey.ReadOnly)
+                Assert.False(frm.butSchreiben.Enabled)
+
+                frm.optDatenort.Value = "server"
+                Assert.True(frm.panServer.Visible)
+                Assert.False(frm.panEinzelplatz.Visible)
+                frm.txtPfadServer.Text = strServer
+                frm.butSchreiben.PerformClick()
+
+                Assert.Equal(strServer, frm.aktGeaendert.IDHaupt)
+                Assert.Equal(strServer, modGetSetRegistry.RegDatenlesenLetzte())
+                Dim aktPfad As modGetCheckDatenpfad.DatenpfadAktiv = modGetCheckDatenpfad.CheckDatenpfad()
+                Assert.True(aktPfad.bolServerPfad)
+                Assert.Equal(Date.Today, aktPfad.datServerDatum)
+                frm.Dispose()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job 26: the wizard's server choice, from a page whose button has the focus, stores the
+    ''' chosen server folder as the last path and ends with "Erfolg".
+    ''' </summary>
+    <Fact>
+    Public Sub LizenzAssistent_ServerpfadWirdGespeichert()
+        Dim strServer As String = TestData.MakeEmptyDataFolder()
+        MitEigenenSettings(
+            Sub()
+                Dim frm As New frmLizenzAssistent
+                frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
+                frm.Show()
+                frm.butTab1DBEingabe1.Focus()
+                frm.butTab1DBEingabe1.PerformClick()
+                Assert.True(frm.tabGesamt.Tabs("Serverpfad").Selected)
+
+                frm.txtTab1bServerpfad.Text = strServer
+                frm.butTab1bWeiter.PerformClick()
+
+                Assert.Equal("Erfolg", frm.aktLizenzPur.Status)
+                Assert.Equal("Server", frm.aktLizenzPur.Lizenzart)
+                Dim aktPfade As modGetSetRegistry.DBPfadeDetail = modGetSetRegistry.RegDatenlesen()
+                Assert.Equal(strServer, aktPfade.strLastDB)
+                Assert.Equal(strServer, aktPfade.strServerDB)
+                Assert.True(modGetCheckDatenpfad.CheckDatenpfad().bolServerPfad)
+                frm.Dispose()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job 27: the removal form lists the subscription licences of the data folder and the first
+    ''' single licence, added as "Einzelbezug".
+    ''' </summary>
+    <Fact>
+    Public Sub LizenzLoeschen_ListetDieLizenzen()
+        Dim strPfad As String = TestData.MakeDataFolder()
+        TestData.Exec(strPfad, "MISALOR2",
+            "INSERT INTO staAppLizenzen (IDAppLizenzen, AppLizenznummer, Name, Ort, Lizenzkey, Registrierung, Freischaltung) VALUES ('AL-1', 5, 'Einzel GmbH', 'Bonn', 'EINZE-LLIZE-NZKEY-12345-67890', NULL, NULL)")
+        modGlobals.strConnectionRead = "Provider='Microsoft.Jet.OLEDB.4.0';Mode=Read|Share Exclusive;Data Source='" & strPfad & "\MISALOR2.fgd';"
+
+        Dim frm As New frmLizenzAssistentLoeschen
+        frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
+        frm.Show()
+        Dim datEnde As Date = Now.AddSeconds(10)
+        While frm.dgLizenzen.Rows.Count = 0 And Now < datEnde
+            Application.DoEvents()
+        End While
+
+        Dim aktZeilen = frm.dgLizenzen.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().ToList()
+        Assert.Equal(2, aktZeilen.Count)
+        Assert.Equal("ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-12345", aktZeilen(1).Cells("Lizenzkey").Text)
+        Assert.Equal("MISALOR Test", aktZeilen(1).Cells("Bezeichnung").Text)
+        Assert.Equal("EINZE-LLIZE-NZKEY-12345-67890", aktZeilen(0).Cells("Lizenzkey").Text)
+        Assert.Equal("Einzelbezug", aktZeilen(0).Cells("Bezeichnung").Text)
+        frm.Close()
+        frm.Dispose()
+    End Sub
+
+End Class
