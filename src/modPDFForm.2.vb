@@ -55,7 +55,7 @@ Partial Module modPDFForm
     ''' Hands the document to a new frmPDF through the strAktPDF… values; the main window stays
     ''' disabled under the splash until the window's start timer has loaded the document.
     ''' </summary>
-    Private Sub ShowPDF(ByVal strPfad As String, ByVal strDatei As String, ByVal strIDArtikel As String, ByVal strSuchen As String, ByVal strTitel As String, ByVal parentForm As Form, ByVal bolOhnePasswort As Boolean)
+    Friend Sub ShowPDF(ByVal strPfad As String, ByVal strDatei As String, ByVal strIDArtikel As String, ByVal strSuchen As String, ByVal strTitel As String, ByVal parentForm As Form, ByVal bolOhnePasswort As Boolean)
         If modGlobals.bolAktDruck = True Then
             MsgBox("Es wird ein Dokument gedruckt!" & vbNewLine & vbNewLine & "Bitte warten Sie den vorhergehenden Druckauftrag ab.", MsgBoxStyle.Information, "MISALOR Reader")
             Exit Sub
