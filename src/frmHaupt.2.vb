@@ -62,6 +62,9 @@ Partial Public Class frmHaupt
                 ' Selecting this item has no effect.
                 Exit Sub
 
+            Case "mnuInhaltsverzeichnisDrucken"
+                GetDruckInhaltsverzeichnisAlt()
+
             Case "mnuFensterueberlappend"
                 LayoutMdi(MdiLayout.Cascade)
             Case "mnuFensteruntereinander"
