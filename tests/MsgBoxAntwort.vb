@@ -1,0 +1,32 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Answers the program's message boxes during a test the way a user would click them: while it
+''' lives, a timer on the test thread closes every open message box with the given answer and
+''' keeps its text in Meldungen.
+''' </summary>
+Public Class MsgBoxAntwort
+    Implements IDisposable
+
+    Public ReadOnly Meldungen As New List(Of String)
+    Private ReadOnly timAntwort As New Timer With {.Interval = 100}
+
+    Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK)
+        AddHandler timAntwort.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If frm.GetType().Name = "MessageBoxForm" Then
+                        Meldungen.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
+                        frm.DialogResult = antwort
+                        frm.Close()
+                    End If
+                Next
+            End Sub
+        timAntwort.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timAntwort.Dispose()
+    End Sub
+End Class
