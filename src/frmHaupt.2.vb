@@ -623,6 +623,10 @@ Partial Public Class frmHaupt
     ''' </summary>
     Private Sub frmHaupt_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
+        ' Application.Exit below raises FormClosing once more; that second call has nothing to do.
+        If bolSYSClosing = True Then Exit Sub
+        bolSYSClosing = True
+
         Try
             SetFormStart()
 

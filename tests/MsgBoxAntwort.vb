@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers the program's message boxes during a test the way a user would click them: while it
 ''' lives, a timer on the test thread closes every open message box with the given answer and
-''' keeps its text in Meldungen.
+''' keeps its text in Meldungen. The program's own notice frmMSGBoxNoLizenz is closed the same way
+''' and noted by its name.
 ''' </summary>
 Public Class MsgBoxAntwort
     Implements IDisposable
@@ -19,6 +20,9 @@ Public Class MsgBoxAntwort
                     If frm.GetType().Name = "MessageBoxForm" Then
                         Meldungen.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
                         frm.DialogResult = antwort
+                        frm.Close()
+                    ElseIf TypeOf frm Is SeltaTia.frmMSGBoxNoLizenz AndAlso frm.Visible Then
+                        Meldungen.Add(frm.Name)
                         frm.Close()
                     End If
                 Next
