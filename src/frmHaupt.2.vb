@@ -62,6 +62,9 @@ Partial Public Class frmHaupt
                 ' Selecting this item has no effect.
                 Exit Sub
 
+            Case "mnuInhaltsverzeichnisDrucken"
+                GetDruckInhaltsverzeichnisAlt()
+
             Case "mnuFensterueberlappend"
                 LayoutMdi(MdiLayout.Cascade)
             Case "mnuFensteruntereinander"
@@ -621,6 +624,10 @@ Partial Public Class frmHaupt
     ''' swallowed so a failed save never blocks closing.
     ''' </summary>
     Private Sub frmHaupt_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        ' Application.Exit below raises FormClosing once more; that second call has nothing to do.
+        If bolSYSClosing = True Then Exit Sub
+        bolSYSClosing = True
 
         Try
             SetFormStart()
