@@ -5,20 +5,26 @@ Imports SeltaTia
 ''' Licences and data paths (jobs 25-27): frmDBEingabe, the licence wizard and the licence removal,
 ''' each through the form's own handlers on a data folder made from the template databases. The
 ''' settings file of the program (CommonApplicationData\SeltaTia\Settings.xml) is put back after
-''' each test. Paths that end in a modal message box (key checks, the service's refusals) are not
-''' taken here.
+''' each test. The web service is reached through a proxy setting on this machine where nothing
+''' answers, so the calls end in the forms' connection messages; MsgBoxAntwort answers the
+''' message boxes.
 ''' </summary>
 Public Class LizenzTests
 
     Private Shared Sub MitEigenenSettings(aktion As Action)
         Dim strDatei As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
         Dim alt As Byte() = If(File.Exists(strDatei), File.ReadAllBytes(strDatei), Nothing)
+        Dim strProxy As String = modGlobals.strSYSProxyServer
+        modGlobals.strSYSProxyServer = "127.0.0.1:1"
         Try
             aktion()
         Finally
+            modGlobals.strSYSProxyServer = strProxy
             If alt Is Nothing Then File.Delete(strDatei) Else File.WriteAllBytes(strDatei, alt)
         End Try
     End Sub
+
+    Private Const KEINE_VERBINDUNG As String = "Die Verbindung mit dem MISALOR-Service konnte nicht hergestellt werden."
 
     ''' <summary>
     ''' Job 25: the form shows the stored local path with its licence row, switches to a server
@@ -56,6 +62,72 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
+    ''' Job 25: a stored licence is renewed online (the service is not reached: its message, and
+    ''' the manual activation is offered); after clearing, the empty fields get the form's message.
+    ''' </summary>
+    <Fact>
+    Public Sub DBEingabe_VerlaengertGespeicherteLizenz()
+        Dim strLokal As String = TestData.MakeDataFolder()
+        MitEigenenSettings(
+            Sub()
+                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
+                Dim frm As New frmDBEingabe
+                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+                Using antwort As New MsgBoxAntwort
+                    frm.Show()
+                    Assert.False(frm.butManuelleAktivierung.Visible)
+                    frm.butAutomatischeAktivierung.PerformClick()
+                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen.Single())
+                    Assert.True(frm.butManuelleAktivierung.Visible)
+
+                    frm.butLizenzLeeren.PerformClick()
+                    frm.butAutomatischeAktivierung.PerformClick()
+                    Assert.Equal("Folgende Felder müssen ausgefüllt werden:" & vbNewLine & vbNewLine & "Kundenname" & vbNewLine & "Ort" & vbNewLine & "Lizenzkey" & vbNewLine, antwort.Meldungen(1))
+                End Using
+                Assert.Equal("", frm.aktGeaendert.IDHaupt)
+                frm.Dispose()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job 26: a made-up key is refused; behind the key check the wizard sets up the data folder
+    ''' with the three empty databases and asks the service, which is not reached.
+    ''' </summary>
+    <Fact>
+    Public Sub LizenzAssistent_LegtDatenordnerAnUndFragtDenService()
+        Dim strPfad As String = Path.Combine(Path.GetTempPath(), "seltatia-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strPfad)
+        MitEigenenSettings(
+            Sub()
+                Dim frm As New frmLizenzAssistent
+                frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
+                Using antwort As New MsgBoxAntwort
+                    frm.Show()
+                    frm.txtTab1Lizenzkey.Text = "ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-12345"
+                    frm.butTab1Weiter.PerformClick()
+                    Assert.Equal("Der eingetragene Lizenzkey ist ungültig!", antwort.Meldungen.Single())
+                    Assert.True(frm.tabGesamt.Tabs("Lizenzkey").Selected)
+
+                    frm.tabGesamt.Tabs("Aktivierung").Visible = True
+                    frm.tabGesamt.Tabs("Aktivierung").Enabled = True
+                    frm.tabGesamt.Tabs("Aktivierung").Selected = True
+                    frm.txtTab1aDatenpfad.Text = strPfad
+                    frm.txtTab2Name.Text = "Muster GmbH"
+                    frm.txtTab2Ort.Text = "Köln"
+                    frm.txtTab2Lizenzkey.Text = frm.txtTab1Lizenzkey.Text
+                    frm.butTab2Aktivieren.PerformClick()
+                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen(1))
+                End Using
+                For Each strDB As String In {"MISALOR2", "FGSVIG", "FGSVIS"}
+                    Assert.True(File.Exists(Path.Combine(strPfad, strDB & ".fgd")))
+                Next
+                Assert.Equal(0L, TestData.Scalar(strPfad, "MISALOR2", "SELECT COUNT(*) FROM staLizenzen"))
+                Assert.Equal("", frm.aktLizenzPur.Status)
+                frm.Dispose()
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Job 26: the wizard's server choice, from a page whose button has the focus, stores the
     ''' chosen server folder as the last path and ends with "Erfolg".
     ''' </summary>
@@ -86,31 +158,44 @@ Public Class LizenzTests
 
     ''' <summary>
     ''' Job 27: the removal form lists the subscription licences of the data folder and the first
-    ''' single licence, added as "Einzelbezug".
+    ''' single licence, added as "Einzelbezug"; deactivating the chosen one asks the service, which
+    ''' is not reached, and the rows stay.
     ''' </summary>
     <Fact>
-    Public Sub LizenzLoeschen_ListetDieLizenzen()
+    Public Sub LizenzLoeschen_ListetUndDeaktiviertNichtOhneService()
         Dim strPfad As String = TestData.MakeDataFolder()
         TestData.Exec(strPfad, "MISALOR2",
             "INSERT INTO staAppLizenzen (IDAppLizenzen, AppLizenznummer, Name, Ort, Lizenzkey, Registrierung, Freischaltung) VALUES ('AL-1', 5, 'Einzel GmbH', 'Bonn', 'EINZE-LLIZE-NZKEY-12345-67890', NULL, NULL)")
-        modGlobals.strConnectionRead = "Provider='Microsoft.Jet.OLEDB.4.0';Mode=Read|Share Exclusive;Data Source='" & strPfad & "\MISALOR2.fgd';"
+        MitEigenenSettings(
+            Sub()
+                modGlobals.strConnectionRead = "Provider='Microsoft.Jet.OLEDB.4.0';Mode=Read|Share Exclusive;Data Source='" & strPfad & "\MISALOR2.fgd';"
+                Dim frm As New frmLizenzAssistentLoeschen
+                frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
+                frm.Show()
+                Dim datEnde As Date = Now.AddSeconds(10)
+                While frm.dgLizenzen.Rows.Count = 0 And Now < datEnde
+                    Application.DoEvents()
+                End While
 
-        Dim frm As New frmLizenzAssistentLoeschen
-        frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
-        frm.Show()
-        Dim datEnde As Date = Now.AddSeconds(10)
-        While frm.dgLizenzen.Rows.Count = 0 And Now < datEnde
-            Application.DoEvents()
-        End While
+                Dim aktZeilen = frm.dgLizenzen.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().ToList()
+                Assert.Equal(2, aktZeilen.Count)
+                Assert.Equal("EINZE-LLIZE-NZKEY-12345-67890", aktZeilen(0).Cells("Lizenzkey").Text)
+                Assert.Equal("Einzelbezug", aktZeilen(0).Cells("Bezeichnung").Text)
+                Assert.Equal("ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-12345", aktZeilen(1).Cells("Lizenzkey").Text)
+                Assert.Equal("MISALOR Test", aktZeilen(1).Cells("Bezeichnung").Text)
 
-        Dim aktZeilen = frm.dgLizenzen.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().ToList()
-        Assert.Equal(2, aktZeilen.Count)
-        Assert.Equal("ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-12345", aktZeilen(1).Cells("Lizenzkey").Text)
-        Assert.Equal("MISALOR Test", aktZeilen(1).Cells("Bezeichnung").Text)
-        Assert.Equal("EINZE-LLIZE-NZKEY-12345-67890", aktZeilen(0).Cells("Lizenzkey").Text)
-        Assert.Equal("Einzelbezug", aktZeilen(0).Cells("Bezeichnung").Text)
-        frm.Close()
-        frm.Dispose()
+                Using antwort As New MsgBoxAntwort
+                    DirectCast(frm.dgLizenzen, DataGridView).Rows(1).Selected = True
+                    frm.butTab1Weiter.PerformClick()
+                    Assert.Equal("Muster GmbH", frm.txtTab2Name.Text)
+                    frm.butTab2Aktivieren.PerformClick()
+                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen.Single())
+                End Using
+                Assert.Equal(1L, TestData.Scalar(strPfad, "MISALOR2", "SELECT COUNT(*) FROM staLizenzen"))
+                Assert.Equal(1L, TestData.Scalar(strPfad, "MISALOR2", "SELECT COUNT(*) FROM staAppLizenzen"))
+                frm.Close()
+                frm.Dispose()
+            End Sub)
     End Sub
 
 End Class
