@@ -78,6 +78,40 @@ Public Class frmLokalCDUpdate
         UpdateDurchfuehren()
     End Sub
     ''' <summary>
+    ''' Finds the medium: the first drive from GetCDROMS that holds MISALOR2.fgd, else a folder the
+    ''' user picks. Takes the product group of the licence the form was given and runs the import.
+    ''' </summary>
+    Private Sub UpdateDurchfuehren()
+        Dim dtCDROMS As New DataTable
+        Dim dlgOrdner As FolderBrowserDialog
+
+        strCDROMPfad = ""
+        GetCDROMS(dtCDROMS)
+        For Each drCDROM As DataRow In dtCDROMS.Rows
+            If File.Exists(Path.Combine(drCDROM("Drive"), "MISALOR2.fgd")) Then
+                strCDROMPfad = Path.GetFullPath(drCDROM("Drive")).TrimEnd(Path.DirectorySeparatorChar)
+                Exit For
+            End If
+        Next
+        If strCDROMPfad = "" Then
+            dlgOrdner = New FolderBrowserDialog
+            dlgOrdner.Description = "Bitte wählen Sie das Verzeichnis mit den MISALOR-Daten aus"
+            If dlgOrdner.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If File.Exists(Path.Combine(dlgOrdner.SelectedPath, "MISALOR2.fgd")) = False Then
+                MsgBox("Im gewählten Verzeichnis wurden keine MISALOR-Daten gefunden!", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
+            strCDROMPfad = dlgOrdner.SelectedPath
+        End If
+
+        'Produktgruppe der übergebenen Lizenz
+        For Each drLizenz As DataRow In dtProduktgruppen.Rows
+            If CStr(drLizenz("IDLizenzen")) = strIDLizenzen Then intIDINTProduktgruppe = drLizenz("IDINTProduktgruppe")
+        Next
+
+        ImportDurchfuehren()
+    End Sub
+    ''' <summary>
     ''' Checks write access and the licence match, switches the connection strings, checks the
     ''' required software version, compares the medium with the client data and writes the changes.
     ''' Every path after the switch ends by restoring the connection strings.

@@ -83,7 +83,7 @@ Public Class frmLokalServerUpdate
 
     End Sub
 
-    Private Sub TXT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TXT_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLog.TextChanged
 
         If bolAufbau = False Then
             sender.ForeColor = Drawing.Color.Red

@@ -21,9 +21,9 @@ Module modGetDriveInformation
     End Enum
 
     Public Function GetDriveType(ByVal strDrive As String) As DriveType
-        ' The first two characters give the WMI key, for example "C:" from "C:\". A shorter string
-        ' throws.
-        strDrive = "Win32_LogicalDisk='" + strDrive.Substring(0, 2) + "'"
+        ' The first two characters give the WMI key, for example "C:" from "C:\"; a shorter name
+        ' (a mount point such as "/") is taken whole.
+        strDrive = "Win32_LogicalDisk='" + Left(strDrive, 2) + "'"
         Dim driveTyp As New ManagementObject(strDrive)
         GetDriveType = [Enum].Parse(GetType(DriveType), driveTyp("DriveType").ToString())
     End Function

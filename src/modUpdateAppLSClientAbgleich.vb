@@ -64,7 +64,7 @@ Module modUpdateAppLSClientAbgleich
         myConnData.Dispose()
 
         If modGlobals.bolMakeMD5Lokal Then
-            MakeLocalMD5()
+            MakeLocalMD5(strOfflinePfad)
         End If
 
         Return True
@@ -205,7 +205,7 @@ Module modUpdateAppLSClientAbgleich
     ''' Overwrites md5FGD in every staArtikel row with the hash of the local file. The value is left
     ''' blank when there is no file name or the file is missing.
     ''' </summary>
-    Private Sub MakeLocalMD5()
+    Private Sub MakeLocalMD5(strOfflinePfad As String)
         Dim SDr As DataRow
         Dim frmFortschritt As frmMD5Fortschritt
 
@@ -249,11 +249,10 @@ Module modUpdateAppLSClientAbgleich
                     SDr.BeginEdit()
 
                     If Not strArtikelDatei = "" Then
-                        ' Files are looked up under modGlobals.strSYSDBPfad, not under the offline
-                        ' path used for the database.
-                        bolExists = System.IO.File.Exists(modGlobals.strSYSDBPfad & "\" & strArtikelDatei)
+                        ' Files are looked up under the offline path, where the update writes them.
+                        bolExists = System.IO.File.Exists(strOfflinePfad & "\" & strArtikelDatei)
                         If bolExists = True Then
-                            strMD5 = MD5FileHash(modGlobals.strSYSDBPfad & "\" & strArtikelDatei)
+                            strMD5 = MD5FileHash(strOfflinePfad & "\" & strArtikelDatei)
                             SDr("md5FGD") = strMD5
                         Else
                             ' A blank hash marks a document that is not present locally.
