@@ -1,0 +1,230 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports SeltaTia
+
+''' <summary>
+''' The main window (JOBS 1-12), started as the program starts it: Settings.xml names a data folder
+''' made by the test, frmHaupt is shown and its start timer loads the data.
+''' </summary>
+Public Class HauptTests
+    Implements IDisposable
+
+    Private ReadOnly strSettings As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
+    Private ReadOnly strSettingsAlt As String = strSettings & ".test"
+    Private ReadOnly strPfad As String
+    Private ReadOnly antwort As New MsgBoxAntwort()
+    Private frm As frmHaupt
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.GetDirectoryName(strSettings))
+        If File.Exists(strSettings) Then File.Copy(strSettings, strSettingsAlt, True)
+        strPfad = TestData.MakeDataFolder()
+        Dim aktSettings As New Settings
+        aktSettings.DBParameter.LastDB = strPfad
+        aktSettings.DBParameter.LocalDB = strPfad
+        aktSettings.ALLGEMEIN.Start = "0|0|10|20|900|700"
+        Dim settingsManager As New SettingsManager
+        settingsManager.Save(aktSettings, strSettings)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If frm IsNot Nothing AndAlso Not frm.IsDisposed Then frm.Dispose()
+        antwort.Dispose()
+        If File.Exists(strSettingsAlt) Then File.Copy(strSettingsAlt, strSettings, True) : File.Delete(strSettingsAlt) Else File.Delete(strSettings)
+    End Sub
+
+    ''' <summary>Shows frmHaupt and lets its start timer run until the start is done.</summary>
+    Private Sub Starten()
+        modGlobals.bolSYSStartReady = False
+        modGlobals.bolSYSClosing = False
+        frm = New frmHaupt
+        frm.Show()
+        Warten(Function() modGlobals.bolSYSStartReady)
+    End Sub
+
+    Private Shared Sub Warten(bedingung As Func(Of Boolean))
+        Dim ende As Date = Now.AddSeconds(30)
+        While Not bedingung() AndAlso Now < ende
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(bedingung())
+    End Sub
+
+    ''' <summary>What the licence check would have set for a valid licence of the test data.</summary>
+    Private Sub HinterDerLizenzpruefung()
+        modGlobals.strSYSIDProduktgruppe = TestData.IDProduktgruppe
+        modGlobals.intSYSIDINTProduktgruppe = TestData.IDINTProduktgruppe
+        modGlobals.strSYSIDLizenzen = "L-1"
+        modGlobals.datPUBLizenzStichtag = Date.Today.AddYears(1)
+    End Sub
+
+    ''' <summary>Clicks a ribbon tool the way the toolbar does: ToolClick with the tool.</summary>
+    Private Sub Werkzeug(strKey As String)
+        Dim manager = frm.MainUltraToolbarsManager
+        Dim args = Activator.CreateInstance(GetType(Infragistics.Win.UltraWinToolbars.ToolClickEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {manager.Tools(strKey)}, Nothing)
+        frm.GetType().GetMethod("MainUltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {manager, args})
+    End Sub
+
+    Private Function Baum(strName As String) As TreeView
+        Return CType(frm.GetType().GetProperty(strName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm), TreeView)
+    End Function
+
+    Private Function Knotentexte(strName As String) As String
+        Dim texte As New List(Of String)
+        Dim sammeln As Action(Of TreeNodeCollection) = Sub(knoten)
+                                                           For Each k As TreeNode In knoten
+                                                               texte.Add(k.Text)
+                                                               sammeln(k.Nodes)
+                                                           Next
+                                                       End Sub
+        sammeln(Baum(strName).Nodes)
+        Return String.Join("|", texte)
+    End Function
+
+    Private Function Treffer() As Integer
+        Return dsArtikelListe.Tables("dtArtikelListe").Rows.Count
+    End Function
+
+    <Fact>
+    Public Sub StartLaedtDieDatenUndDieLizenzpruefungLehntAb()
+        Starten()
+        Assert.Equal(strPfad, modGlobals.strSYSDBPfad)
+        Assert.True(modGlobals.aktSYSDatenpfad.bolClientPfad)
+        Assert.Equal(1, modGlobals.dtLizenzen.Rows.Count)
+        Assert.Equal(3, modGlobals.dtArtikel.Rows.Count)
+        Assert.Contains("Die aktuelle Abo-Lizenz ist ungültig!", antwort.Meldungen)
+        Assert.Equal("", modGlobals.strSYSKunde)
+        Assert.Equal(0, Baum("tvInhalt").Nodes.Count)
+        Assert.Equal(New Drawing.Point(20, 10), frm.Location)
+    End Sub
+
+    <Fact>
+    Public Sub FensterpositionWirdBeimSchliessenGespeichert()
+        Starten()
+        frm.Location = New Drawing.Point(33, 44)
+        frm.Close()
+        Assert.StartsWith("0|0|44|33|", New SettingsManager().Load(strSettings).ALLGEMEIN.Start)
+    End Sub
+
+    <Fact>
+    Public Sub SucheNachTitelZeigtDieListeUndLeerenLeertSie()
+        Starten()
+        frm.txtBezeichnung.Text = "Asphalt"
+        frm.butSuchen.PerformClick()
+        Assert.Equal(1, Treffer())
+        Assert.Equal("A-1", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+        frm.butLeeren.PerformClick()
+        Assert.Equal("", frm.txtBezeichnung.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SucheNachNummerAbkuerzungUndSchlagwort()
+        Starten()
+        frm.txtMISALORNummer.Text = "200"
+        frm.butSuchen.PerformClick()
+        Assert.Equal("A-2", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+        frm.txtMISALORNummer.Text = ""
+        frm.txtAbkuerzung.Text = "TL"
+        frm.butSuchen.PerformClick()
+        Assert.Equal("A-2", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+        frm.txtAbkuerzung.Text = ""
+        frm.txtSuchbegriffe.Text = "Walzasphalt"
+        frm.butSuchen.PerformClick()
+        Assert.Equal("A-1", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+    End Sub
+
+    <Fact>
+    Public Sub ZurueckgezogeneNurMitUngueltigOderAlle()
+        Starten()
+        frm.txtBezeichnung.Text = "Vertragsbedingungen"
+        frm.butSuchen.PerformClick()
+        Assert.Equal(1, Treffer())
+        frm.optArchiv.Value = "ungueltig"
+        frm.butSuchen.PerformClick()
+        Assert.Equal("A-3", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+        frm.optArchiv.Value = "alle"
+        frm.butSuchen.PerformClick()
+        Assert.Equal(2, Treffer())
+    End Sub
+
+    <Fact>
+    Public Sub VolltextsucheFindetDenInhalt()
+        Starten()
+        frm.txtVolltextSuchen.Text = "verdichtet"
+        frm.butSuchen.PerformClick()
+        Assert.Equal(1, Treffer())
+        Assert.Equal("A-1", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+    End Sub
+
+    <Fact>
+    Public Sub VolltextErgebnisseiteMitSnippets()
+        Starten()
+        frm.chkSearchSnippet.Checked = True
+        frm.txtVolltextSuchen.Text = "verdichtet"
+        frm.butSuchen.PerformClick()
+        Dim frmSuche = frm.MdiChildren.OfType(Of frmInhalt)().FirstOrDefault()
+        Assert.NotNull(frmSuche)
+    End Sub
+
+    <Fact>
+    Public Sub InhaltsverzeichnisZeigtGruppenUndArtikel()
+        Starten()
+        HinterDerLizenzpruefung()
+        frm.TreeFill()
+        Assert.Contains("Straßenbau|Asphalt", Knotentexte("tvInhalt"))
+        frm.ListFillArtikel("Artikelgruppe", "G-2")
+        Assert.Equal(2, Treffer())
+    End Sub
+
+    <Fact>
+    Public Sub DoppelklickAufArtikelPrueftDieArtikellizenz()
+        Starten()
+        HinterDerLizenzpruefung()
+        modPDFForm.OpenPDF("A-1|A1.pdf", "ZTV Asphalt", frm, False)
+        Assert.Contains("frmMSGBoxNoLizenz", antwort.Meldungen)
+        Assert.Empty(frm.MdiChildren.OfType(Of frmPDF)())
+    End Sub
+
+    <Fact>
+    Public Sub SchlagwortbaumUndSuche()
+        Starten()
+        HinterDerLizenzpruefung()
+        frm.TreeFillSuchbegriffe()
+        Assert.Contains("Walzasphalt", Knotentexte("tvSuchbegriffe"))
+        frm.ListFillArtikel("Suchbegriff", "S-1")
+        Assert.Equal("A-1", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+    End Sub
+
+    <Fact>
+    Public Sub ArchivZeigtZurueckgezogene()
+        Starten()
+        HinterDerLizenzpruefung()
+        frm.TreeFillArchiv()
+        frm.ListFillArtikel("ArtikelgruppeArchiv", "G-2")
+        Assert.Equal("A-3", dsArtikelListe.Tables("dtArtikelListe").Rows(0)("IDArtikel"))
+    End Sub
+
+    <Fact>
+    Public Sub FavoritenUndChronik()
+        Starten()
+        HinterDerLizenzpruefung()
+        modDataBinary.FavoritenDokumentSchreiben("A-2")
+        frm.TreeFillFavoriten()
+        Assert.Contains("TL Gestein", Knotentexte("tvFavoriten"))
+        modDataBinary.FavoritenDokumentDelete("A-2")
+        modVerlauf.VerlaufDokumentSchreiben("A-1", "A1.pdf")
+        frm.TreeFillVerlauf()
+        Assert.Contains("ZTV Asphalt", Knotentexte("tvVerlauf"))
+    End Sub
+
+    <Fact>
+    Public Sub StartseiteUndFensterbefehle()
+        Starten()
+        Werkzeug("mnuMISALORNews")
+        Assert.NotEmpty(frm.MdiChildren.OfType(Of frmStart)())
+        Werkzeug("mnuFensterAlle")
+        Application.DoEvents()
+        Assert.Empty(frm.MdiChildren)
+    End Sub
+End Class
