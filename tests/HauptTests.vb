@@ -12,7 +12,7 @@ Public Class HauptTests
     Private ReadOnly strSettings As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
     Private ReadOnly strSettingsAlt As String = strSettings & ".test"
     Private ReadOnly strPfad As String
-    Private ReadOnly antwort As New MsgBoxAntwort()
+    Private antwort As New MsgBoxAntwort(DialogResult.OK, {GetType(frmInfo)})
     Private frm As frmHaupt
 
     Public Sub New()
@@ -71,6 +71,10 @@ Public Class HauptTests
     End Function
 
     Private Function Knotentexte(strName As String) As String
+        Return Knotentexte(Baum(strName))
+    End Function
+
+    Private Shared Function Knotentexte(baum As TreeView) As String
         Dim texte As New List(Of String)
         Dim sammeln As Action(Of TreeNodeCollection) = Sub(knoten)
                                                            For Each k As TreeNode In knoten
@@ -78,7 +82,7 @@ Public Class HauptTests
                                                                sammeln(k.Nodes)
                                                            Next
                                                        End Sub
-        sammeln(Baum(strName).Nodes)
+        sammeln(baum.Nodes)
         Return String.Join("|", texte)
     End Function
 
@@ -97,6 +101,48 @@ Public Class HauptTests
         Assert.Equal("", modGlobals.strSYSKunde)
         Assert.Equal(0, Baum("tvInhalt").Nodes.Count)
         Assert.Equal(New Drawing.Point(20, 10), frm.Location)
+    End Sub
+
+    <Fact>
+    Public Sub OhneLizenzzeileFragtDerStartNachEinerLizenz()
+        TestData.Exec(strPfad, "MISALOR2", "DELETE FROM staLizenzen")
+        antwort.Dispose()
+        antwort = New MsgBoxAntwort(DialogResult.No)
+        Starten()
+        Assert.Contains("Es sind noch keine Lizenzen eingetragen, wollen Sie dies tun?", antwort.Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub DatenImBereitstellungsordnerWerdenBeimStartEingelesen()
+        For Each strName As String In {"MISALOR2", "FGSVIG", "FGSVIS"}
+            Assert.True(modExtractDBFile.MakeExtractDB(strName, strPfad, "TEMP" & If(strName = "MISALOR2", "FGSV2", strName) & ".fgd"))
+        Next
+        TestData.Exec(strPfad, "TEMPFGSV2", "INSERT INTO staArtikel (IDArtikel, Artikelnr, Abkuerzung, Bezeichnung, ArtikelDatei, Ausgabedatum) VALUES ('A-9', '900', 'NEU', 'Neue Richtlinie', 'A9.pdf', '2024-01-01 00:00:00')")
+        Starten()
+        Assert.Equal("Neue Richtlinie", TestData.Scalar(strPfad, "MISALOR2", "SELECT Bezeichnung FROM staArtikel WHERE IDArtikel = 'A-9'"))
+        Assert.False(File.Exists(Path.Combine(strPfad, "TEMPFGSV2.fgd")))
+        Assert.Equal(1, modGlobals.dtArtikel.Select("IDArtikel = 'A-9'").Length)
+    End Sub
+
+    <Fact>
+    Public Sub OeffnenDialogZeigtDieGruppen()
+        Starten()
+        HinterDerLizenzpruefung()
+        Dim frmNeu As New frmOeffnen With {.aktfrmHaupt = frm}
+        frmNeu.Show()
+        Application.DoEvents()
+        Assert.Equal("Inhaltsverzeichnis|Straßenbau|Asphalt", Knotentexte(frmNeu.tvInhalt))
+        frmNeu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InfoUndHilfe()
+        Starten()
+        Werkzeug("mnuHelpInfo")
+        Assert.Contains("frmInfo", antwort.Meldungen)
+        Werkzeug("mnuHilfeHilfe")
+        Warten(Function() Not modGlobals.bolAktPDFGetOpen)
+        Assert.Equal("Hilfe", frm.MdiChildren.OfType(Of frmPDF)().Single().Text)
     End Sub
 
     <Fact>

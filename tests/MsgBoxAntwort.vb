@@ -4,8 +4,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers the program's message boxes during a test the way a user would click them: while it
 ''' lives, a timer on the test thread closes every open message box with the given answer and
-''' keeps its text in Meldungen. The program's own notice frmMSGBoxNoLizenz is closed the same way
-''' and noted by its name.
+''' keeps its text in Meldungen. The program's own notice frmMSGBoxNoLizenz, and the dialogs of the
+''' types given, are closed the same way and noted by their names.
 ''' </summary>
 Public Class MsgBoxAntwort
     Implements IDisposable
@@ -13,7 +13,9 @@ Public Class MsgBoxAntwort
     Public ReadOnly Meldungen As New List(Of String)
     Private ReadOnly timAntwort As New Timer With {.Interval = 100}
 
-    Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK)
+    Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK, Optional ByVal dialoge As Type() = Nothing)
+        Dim typen As New List(Of Type) From {GetType(SeltaTia.frmMSGBoxNoLizenz)}
+        If dialoge IsNot Nothing Then typen.AddRange(dialoge)
         AddHandler timAntwort.Tick,
             Sub()
                 For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -21,7 +23,7 @@ Public Class MsgBoxAntwort
                         Meldungen.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
                         frm.DialogResult = antwort
                         frm.Close()
-                    ElseIf TypeOf frm Is SeltaTia.frmMSGBoxNoLizenz AndAlso frm.Visible Then
+                    ElseIf typen.Contains(frm.GetType()) AndAlso frm.Visible Then
                         Meldungen.Add(frm.Name)
                         frm.Close()
                     End If
