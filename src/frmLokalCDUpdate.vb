@@ -79,7 +79,7 @@ Public Class frmLokalCDUpdate
     End Sub
     ''' <summary>
     ''' Finds the medium: the first drive from GetCDROMS that holds MISALOR2.fgd, else a folder the
-    ''' user picks. Takes the product group of the licence the form was given and runs the import.
+    ''' user picks. Takes the product group of the activated licence and runs the import.
     ''' </summary>
     Private Sub UpdateDurchfuehren()
         Dim dtCDROMS As New DataTable
@@ -89,7 +89,7 @@ Public Class frmLokalCDUpdate
         GetCDROMS(dtCDROMS)
         For Each drCDROM As DataRow In dtCDROMS.Rows
             If File.Exists(Path.Combine(drCDROM("Drive"), "MISALOR2.fgd")) Then
-                strCDROMPfad = Path.GetFullPath(drCDROM("Drive")).TrimEnd(Path.DirectorySeparatorChar)
+                strCDROMPfad = CStr(drCDROM("Drive")).TrimEnd("\"c, "/"c)
                 Exit For
             End If
         Next
@@ -104,10 +104,8 @@ Public Class frmLokalCDUpdate
             strCDROMPfad = dlgOrdner.SelectedPath
         End If
 
-        'Produktgruppe der übergebenen Lizenz
-        For Each drLizenz As DataRow In dtProduktgruppen.Rows
-            If CStr(drLizenz("IDLizenzen")) = strIDLizenzen Then intIDINTProduktgruppe = drLizenz("IDINTProduktgruppe")
-        Next
+        'Produktgruppe der aktivierten Lizenz
+        intIDINTProduktgruppe = intSYSIDINTProduktgruppe
 
         ImportDurchfuehren()
     End Sub

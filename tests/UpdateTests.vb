@@ -60,12 +60,13 @@ Public Class UpdateTests
         Dim strMedium As String = MakeNeuereDaten()
         Dim aktGeaendert As New SeltaTia.clsGeaendert("", "", "", "")
         SeltaTia.modGlobals.strSYSDBPfad = strDaten
-        Using frm As New SeltaTia.frmLokalCDUpdate
+        Using frm As New SeltaTia.frmLokalCDUpdate, antwort As New MsgBoxAntwort
             frm.aktGeaendert = aktGeaendert
             frm.strCDROMPfad = strMedium
             frm.intIDINTProduktgruppe = TestData.IDINTProduktgruppe
             Aufruf(frm, "ImportDurchfuehren")
             Aufruf(frm, "butBeenden_Click", frm, EventArgs.Empty)
+            Assert.Empty(antwort.Meldungen)
         End Using
         AssertNeuereDaten(strMedium, strDaten)
         Assert.Equal("Neue Bauweise", TestData.Scalar(strDaten, "FGSVIG", "SELECT Inhalt FROM staArtikelInhalt WHERE IDArtikel = 'A-4'"))
@@ -95,9 +96,10 @@ Public Class UpdateTests
         Dim strOffline As String = TestData.MakeDataFolder()
         MitServerEinstellung(strServer, strOffline, strOffline,
             Sub()
-                Using frm As New SeltaTia.frmLokalServerUpdate
+                Using frm As New SeltaTia.frmLokalServerUpdate, antwort As New MsgBoxAntwort
                     frm.chkMD5Inkl.Checked = False
                     Aufruf(frm, "butAutomatischeAktivierung_Click", frm, EventArgs.Empty)
+                    Assert.Empty(antwort.Meldungen)
                 End Using
             End Sub)
         AssertNeuereDaten(strServer, strOffline)
@@ -119,9 +121,10 @@ Public Class UpdateTests
         File.WriteAllText(Path.Combine(strOffline, "E1.pdf"), "beschaedigt")
         MitServerEinstellung(strServer, strOffline, strServer,
             Sub()
-                Using frm As New SeltaTia.frmLokalServerUpdate
+                Using frm As New SeltaTia.frmLokalServerUpdate, antwort As New MsgBoxAntwort
                     frm.chkMD5Inkl.Checked = True
                     Aufruf(frm, "butAutomatischeAktivierung_Click", frm, EventArgs.Empty)
+                    Assert.Empty(antwort.Meldungen)
                 End Using
             End Sub)
         Assert.Equal(File.ReadAllBytes(Path.Combine(strServer, "E1.pdf")), File.ReadAllBytes(Path.Combine(strOffline, "E1.pdf")))
