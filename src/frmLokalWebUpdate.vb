@@ -391,7 +391,9 @@ Public Class frmLokalWebUpdate
         picAnimation.Visible = False
         chkMD5Inkl.Enabled = True
         butAbbrechen.Visible = False
-        ' pgbGesamt is left as it is, so the last overall status stays visible after the run.
+        ' pgbGesamt is left as it is, so the last overall status stays visible after the run. The
+        ' log gets the lines written after the last progress report (e.g. a refused licence).
+        txtLog.Text = strCopyTxtLogText
         pgbDetail.Text = ""
         pgbDetail.Value = 0
         pgbDetail.Maximum = 0
