@@ -102,9 +102,11 @@ Partial Public Class frmHaupt
                 openLokalCDUpdate()
             Case "mnuDatenupdateServer"
                 openLokalServerUpdate()
-            Case "mnuDatenLizenzhinzu"
+            Case "mnuDatenLizenzhinzu", "mnuDatenLizenzenHinzu"
                 openLizenzHinzu()
-            Case "mnuDatenDatenpfade"
+            Case "mnuDatenLizenzenLoeschen"
+                openLizenzLoeschen()
+            Case "mnuDatenDatenpfade", "mnuDatenLizenzenReaktivieren"
                 openDBPfade()
             Case "mnuDatenProxy"
                 openProxy()
@@ -622,6 +624,10 @@ Partial Public Class frmHaupt
     ''' swallowed so a failed save never blocks closing.
     ''' </summary>
     Private Sub frmHaupt_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        ' Application.Exit below raises FormClosing once more; that second call has nothing to do.
+        If bolSYSClosing = True Then Exit Sub
+        bolSYSClosing = True
 
         Try
             SetFormStart()
