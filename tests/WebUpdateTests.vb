@@ -112,7 +112,7 @@ Public Class WebUpdateTests
         Assert.Contains("Auf Seite 2 fehlt die Tabelle.", strGespeichert)
     End Sub
 
-    ''' <summary>Job 9: the start page's worker fetches the web start page and decodes it.</summary>
+    ''' <summary>Job 9: the start page's worker fetches the web start page, decodes and shows it.</summary>
     <Fact>
     Public Sub StartseiteKommtVomServer()
         Using frm As New SeltaTia.frmStart
@@ -120,6 +120,7 @@ Public Class WebUpdateTests
             bgw.WorkerReportsProgress = True
             Aufruf(frm, "bgwCopyThread_DoWork", bgw, New DoWorkEventArgs(Nothing))
             Assert.Equal(STARTSEITE, frm.strCopyHTMLText)
+            Assert.Equal("MISALOR Startseite" & vbLf & "Neue Ausgabe 2024" & vbLf, frm.webStartWerbung.Text)
         End Using
     End Sub
 
