@@ -5,8 +5,8 @@ Imports SeltaTia
 ''' Licences and data paths (jobs 25-27): frmDBEingabe, the licence wizard and the licence removal,
 ''' each through the form's own handlers on a data folder made from the template databases. The
 ''' settings file of the program (CommonApplicationData\SeltaTia\Settings.xml) is put back after
-''' each test. The web service is reached through a proxy setting on this machine where nothing
-''' answers, so the calls end in the forms' connection messages; MsgBoxAntwort answers the
+''' each test. The web service is the stand-in that .ci/run starts on this machine, reached through
+''' the proxy setting; it refuses every licence, and the forms show its answer; MsgBoxAntwort answers the
 ''' message boxes.
 ''' </summary>
 Public Class LizenzTests
@@ -15,7 +15,7 @@ Public Class LizenzTests
         Dim strDatei As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
         Dim alt As Byte() = If(File.Exists(strDatei), File.ReadAllBytes(strDatei), Nothing)
         Dim strProxy As String = modGlobals.strSYSProxyServer
-        modGlobals.strSYSProxyServer = "127.0.0.1:1"
+        modGlobals.strSYSProxyServer = "127.0.0.1:8097"
         Try
             aktion()
         Finally
@@ -24,7 +24,8 @@ Public Class LizenzTests
         End Try
     End Sub
 
-    Private Const KEINE_VERBINDUNG As String = "Die Verbindung mit dem MISALOR-Service konnte nicht hergestellt werden."
+    Private Const ABGELEHNT As String = "Die Lizenz wurde vom MISALOR-Service nicht bestätigt."
+    Private Const NICHT_DEAKTIVIERT As String = "Die Lizenz konnte nicht deaktiviert werden"
 
     ''' <summary>
     ''' Job 25: the form shows the stored local path with its licence row, switches to a server
@@ -62,8 +63,8 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 25: a stored licence is renewed online (the service is not reached: its message, and
-    ''' the manual activation is offered); after clearing, the empty fields get the form's message.
+    ''' Job 25: a stored licence is renewed online and the service refuses with its message; after
+    ''' clearing, the empty fields get the form's message.
     ''' </summary>
     <Fact>
     Public Sub DBEingabe_VerlaengertGespeicherteLizenz()
@@ -77,8 +78,7 @@ Public Class LizenzTests
                     frm.Show()
                     Assert.False(frm.butManuelleAktivierung.Visible)
                     frm.butAutomatischeAktivierung.PerformClick()
-                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen.Single())
-                    Assert.True(frm.butManuelleAktivierung.Visible)
+                    Assert.StartsWith(ABGELEHNT, antwort.Meldungen.Single())
 
                     frm.butLizenzLeeren.PerformClick()
                     frm.butAutomatischeAktivierung.PerformClick()
@@ -116,7 +116,7 @@ Public Class LizenzTests
                     frm.txtTab2Ort.Text = "Köln"
                     frm.txtTab2Lizenzkey.Text = frm.txtTab1Lizenzkey.Text
                     frm.butTab2Aktivieren.PerformClick()
-                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen(1))
+                    Assert.StartsWith(ABGELEHNT, antwort.Meldungen(1))
                 End Using
                 For Each strDB As String In {"MISALOR2", "FGSVIG", "FGSVIS"}
                     Assert.True(File.Exists(Path.Combine(strPfad, strDB & ".fgd")))
@@ -159,10 +159,10 @@ Public Class LizenzTests
     ''' <summary>
     ''' Job 27: the removal form lists the subscription licences of the data folder and the first
     ''' single licence, added as "Einzelbezug"; deactivating the chosen one asks the service, which
-    ''' is not reached, and the rows stay.
+    ''' refuses, and the rows stay.
     ''' </summary>
     <Fact>
-    Public Sub LizenzLoeschen_ListetUndDeaktiviertNichtOhneService()
+    Public Sub LizenzLoeschen_ListetUndDienstLehntDeaktivierungAb()
         Dim strPfad As String = TestData.MakeDataFolder()
         TestData.Exec(strPfad, "MISALOR2",
             "INSERT INTO staAppLizenzen (IDAppLizenzen, AppLizenznummer, Name, Ort, Lizenzkey, Registrierung, Freischaltung) VALUES ('AL-1', 5, 'Einzel GmbH', 'Bonn', 'EINZE-LLIZE-NZKEY-12345-67890', NULL, NULL)")
@@ -189,7 +189,7 @@ Public Class LizenzTests
                     frm.butTab1Weiter.PerformClick()
                     Assert.Equal("Muster GmbH", frm.txtTab2Name.Text)
                     frm.butTab2Aktivieren.PerformClick()
-                    Assert.StartsWith(KEINE_VERBINDUNG, antwort.Meldungen.Single())
+                    Assert.StartsWith(NICHT_DEAKTIVIERT, antwort.Meldungen.Single())
                 End Using
                 Assert.Equal(1L, TestData.Scalar(strPfad, "MISALOR2", "SELECT COUNT(*) FROM staLizenzen"))
                 Assert.Equal(1L, TestData.Scalar(strPfad, "MISALOR2", "SELECT COUNT(*) FROM staAppLizenzen"))
