@@ -71,6 +71,81 @@ Public Class DokumentTests
         frm.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, args)
     End Sub
 
+    ''' <summary>
+    ''' Does what the user does in the next modal window of the given kind (a message box is
+    ''' "MessageBoxForm"): a timer of the window's modal loop finds it and hands it on.
+    ''' </summary>
+    Private Shared Sub Im(strArt As String, aktion As Action(Of Form))
+        Dim tim As New Timer With {.Interval = 100}
+        AddHandler tim.Tick, Sub()
+                                 Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = strArt)
+                                 If f Is Nothing Then Return
+                                 tim.Stop()
+                                 tim.Dispose()
+                                 aktion(f)
+                             End Sub
+        tim.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box; the function gives back its text.</summary>
+    Private Shared Function Antworte(antwort As DialogResult) As Func(Of String)
+        Dim strText As String = Nothing
+        Im("MessageBoxForm", Sub(f)
+                                  strText = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                  f.DialogResult = antwort
+                              End Sub)
+        Return Function() strText
+    End Function
+
+    ''' <summary>Clicks a tool of the window's ribbon, as a click on its menu entry does.</summary>
+    Private Shared Sub Werkzeug(frm As frmPDF, strKey As String)
+        Dim strCaption = frm.MainUltraToolbarsManager.Tools(strKey).SharedProps.Caption
+        Eintraege(frm.Controls).First(Function(i) i.Text = strCaption AndAlso TypeOf i Is ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Iterator Function Eintraege(ctls As Control.ControlCollection) As IEnumerable(Of ToolStripItem)
+        For Each c As Control In ctls
+            If TypeOf c Is ToolStrip Then
+                For Each i In Unter(CType(c, ToolStrip).Items)
+                    Yield i
+                Next
+            End If
+            For Each i In Eintraege(c.Controls)
+                Yield i
+            Next
+        Next
+    End Function
+
+    Private Shared Iterator Function Unter(items As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        For Each i As ToolStripItem In items
+            Yield i
+            If TypeOf i Is ToolStripDropDownItem Then
+                For Each u In Unter(CType(i, ToolStripDropDownItem).DropDownItems)
+                    Yield u
+                Next
+            End If
+        Next
+    End Function
+
+    Private Shared Function Seite(frm As frmPDF) As String
+        Return Teil(Of Control)(frm, "txtSeitenanzahl").Text
+    End Function
+
+    Private Shared Function Ansicht(frm As frmPDF) As O2S.Components.PDFView4NET.PDFPageView
+        Return Teil(Of O2S.Components.PDFView4NET.PDFPageView)(frm, "pdfPageView")
+    End Function
+
+    Private Shared Function Zustand(frm As frmPDF, strKey As String) As Boolean
+        Return CType(frm.MainUltraToolbarsManager.Tools(strKey), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked
+    End Function
+
+    Private Shared Sub Eingabe(frm As frmPDF, strFeld As String, strText As String)
+        Dim txt = CType(frm.GetType().GetProperty(strFeld, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm), TextBox)
+        txt.Text = strText
+        Rufe(frm, strFeld & "_KeyPress", txt, New KeyPressEventArgs(ChrW(13)))
+    End Sub
+
     <Fact>
     Public Sub DokumentOeffnenZeigtSeitenUndTitel()
         Dim frm = Oeffnen("A1.pdf", "A-1")
@@ -78,6 +153,115 @@ Public Class DokumentTests
         Assert.Equal("1 von 2", Teil(Of Control)(frm, "txtSeitenanzahl").Text)
         Assert.Equal("ZTV Asphalt", frm.txtTitel.Text)
         Assert.True(aktfrmHaupt.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SeitenBlaettern()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Teil(Of Button)(frm, "butNavNext").PerformClick()
+        Assert.Equal("2 von 2", Seite(frm))
+        Rufe(frm, "frmPDF_KeyDown", frm, New KeyEventArgs(Keys.PageUp))
+        Assert.Equal("1 von 2", Seite(frm))
+        Teil(Of Button)(frm, "butNavLast").PerformClick()
+        Assert.Equal("2 von 2", Seite(frm))
+        Eingabe(frm, "txtSeitenanzahl", "1")
+        Assert.Equal("1 von 2", Seite(frm))
+        ' a page past the end gives the current page back
+        Eingabe(frm, "txtSeitenanzahl", "7")
+        Assert.Equal("1 von 2", Seite(frm))
+    End Sub
+
+    <Fact>
+    Public Sub AmEndeDasNaechsteDokument()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Teil(Of Button)(frm, "butNavLast").PerformClick()
+        Dim frage = Antworte(DialogResult.Yes)
+        Teil(Of Button)(frm, "butNavNext").PerformClick()
+        Warten(Function() Not bolAktPDFGetOpen)
+        Assert.Contains("nachfolgende Dokument", frage())
+        Dim neu = aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Last()
+        Assert.Equal("A-2", neu.strIDArtikel)
+        Assert.Equal("1 von 1", Seite(neu))
+    End Sub
+
+    <Fact>
+    Public Sub Zoomen()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Dim pv = Ansicht(frm)
+        Werkzeug(frm, "mnuAnzeigeOriginalgroesze")
+        Assert.Equal("100 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        Teil(Of Button)(frm, "butZoomPlus").PerformClick()
+        Assert.Equal(125.0, pv.Zoom)
+        Teil(Of Button)(frm, "butZoomMinus").PerformClick()
+        Teil(Of Button)(frm, "butZoomMinus").PerformClick()
+        Assert.Equal("75 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        Eingabe(frm, "txtZoomProzent", "150")
+        Assert.Equal(150.0, pv.Zoom)
+        Eingabe(frm, "txtZoomProzent", "0")
+        Assert.Equal("150 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        Werkzeug(frm, "mnuAnzeigeFensterbreite")
+        Dim breit = pv.Zoom
+        Werkzeug(frm, "mnuAnzeigeFenstergroesze")
+        Assert.NotEqual(150.0, breit)
+        Assert.True(pv.Zoom < breit)
+        Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
+        Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.ZoomMarquee, pv.WorkMode)
+        Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
+        Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.None, pv.WorkMode)
+    End Sub
+
+    <Fact>
+    Public Sub SeitenlayoutUndDrehen()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Dim pv = Ansicht(frm)
+        Assert.Equal(O2S.Components.PDFView4NET.PDFPageDisplayLayout.OneColumn, pv.PageDisplayLayout)
+        Werkzeug(frm, "mnuAnzeigeDisplayTwoColumns")
+        Assert.Equal(O2S.Components.PDFView4NET.PDFPageDisplayLayout.TwoColumnLeft, pv.PageDisplayLayout)
+        Assert.False(Zustand(frm, "mnuAnzeigeDisplayOneColumn"))
+        Werkzeug(frm, "mnuAnzeigeDisplaySinglePage")
+        Assert.Equal(O2S.Components.PDFView4NET.PDFPageDisplayLayout.SinglePage, pv.PageDisplayLayout)
+        Werkzeug(frm, "mnuAnzeigeRotateRight")
+        Assert.Equal(90, pv.Document.Pages(0).Rotation)
+        Werkzeug(frm, "mnuAnzeigeRotateLeft")
+        Werkzeug(frm, "mnuAnzeigeRotateLeft")
+        Assert.Equal(270, pv.Document.Pages(0).Rotation)
+    End Sub
+
+    <Fact>
+    Public Sub SucheImDokument()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Eingabe(frm, "txtSearch", "Walzasphalt")
+        Assert.Equal(1, frm.tvVolltext.Nodes.Cast(Of Object).Count())
+        Assert.Equal("Seite 2 - Walzasphalt", frm.tvVolltext.Nodes(0).Text)
+        frm.tvVolltext.ActiveNode = frm.tvVolltext.Nodes(0)
+        Rufe(frm, "tvVolltext_DoubleClick", frm.tvVolltext, EventArgs.Empty)
+        Assert.Equal("2 von 2", Seite(frm))
+        Rufe(frm, "txtSuchen_EditorButtonClick", frm.txtSuchen, New Infragistics.Win.UltraWinEditors.EditorButtonEventArgs(frm.txtSuchen.ButtonsRight(0)))
+        Assert.Equal(0, frm.tvVolltext.Nodes.Cast(Of Object).Count())
+        Assert.Equal("", frm.txtSearch.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FavoritHinzuUndWeg()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Werkzeug(frm, "mnuAnzeigeZuFavorit")
+        Assert.Equal(1, dsFavoriten.Tables("Favoriten").Select("ID='A-1'").Length)
+        Assert.Contains("A-1", SeltaTia.My.MySettings.Default.dsFavoriten)
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeVonFavorit").SharedProps.Visible)
+        Werkzeug(frm, "mnuAnzeigeVonFavorit")
+        Assert.Equal(0, dsFavoriten.Tables("Favoriten").Select("ID='A-1'").Length)
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeZuFavorit").SharedProps.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub FensterAusUndInDenReader()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Werkzeug(frm, "mnuAnzeigeAusReader")
+        Assert.Null(frm.MdiParent)
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeInReader").SharedProps.Visible)
+        Werkzeug(frm, "mnuAnzeigeInReader")
+        Assert.Same(aktfrmHaupt, frm.MdiParent)
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeAusReader").SharedProps.Visible)
     End Sub
 
 End Class
