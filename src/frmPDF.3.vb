@@ -372,6 +372,7 @@ Partial Public Class frmPDF
                     ' Errors while re-docking into aktfrmHaupt are ignored. The In/Aus menu
                     ' entries are switched by frmPDF_Resize according to MdiParent.
                     Me.MdiParent = aktfrmHaupt
+                    frmPDF_Resize(Me, EventArgs.Empty)
                     Me.ResumeLayout()
                     Me.Refresh()
                 Catch ex As Exception
@@ -394,6 +395,7 @@ Partial Public Class frmPDF
                     System.Windows.Forms.Application.DoEvents()
                     Me.Width = w
                     Me.Height = h
+                    frmPDF_Resize(Me, EventArgs.Empty)
                     Me.ResumeLayout()
                     Me.Refresh()
                 Catch ex As Exception

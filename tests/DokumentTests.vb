@@ -258,10 +258,10 @@ Public Class DokumentTests
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Werkzeug(frm, "mnuAnzeigeAusReader")
         Assert.Null(frm.MdiParent)
-        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeInReader").SharedProps.Visible)
+        Warten(Function() frm.MainUltraToolbarsManager.Tools("mnuAnzeigeInReader").SharedProps.Visible)
         Werkzeug(frm, "mnuAnzeigeInReader")
         Assert.Same(aktfrmHaupt, frm.MdiParent)
-        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeAusReader").SharedProps.Visible)
+        Warten(Function() frm.MainUltraToolbarsManager.Tools("mnuAnzeigeAusReader").SharedProps.Visible)
     End Sub
 
 End Class

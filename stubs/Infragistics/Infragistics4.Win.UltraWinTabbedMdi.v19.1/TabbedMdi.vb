@@ -82,6 +82,7 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
                 Dim mdi = _parent.Controls.OfType(Of MdiClient).FirstOrDefault()
                 If mdi Is Nothing Then Return
                 _leiste = New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+                AddHandler mdi.ControlRemoved, AddressOf KindEntfernt
                 _parent.Controls.Add(_leiste)
                 _leiste.BringToFront()
                 mdi.BringToFront()
@@ -103,6 +104,18 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
                 knopf.Checked = kind Is _parent.ActiveMdiChild
             Next
             _leiste.Visible = _leiste.Items.Count > 0
+        End Sub
+
+        ' Mono leaves the handlers of its MDI window manager on a child taken out of the MDI area
+        ' (MdiParent = Nothing); they fail as soon as the window moves, so they go with the child.
+        Private Sub KindEntfernt(sender As Object, e As ControlEventArgs)
+            Dim liste = DirectCast(GetType(Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(e.Control), EventHandlerList)
+            For Each feld In GetType(Control).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+                Dim schluessel = feld.GetValue(Nothing)
+                For Each h In If(liste(schluessel)?.GetInvocationList(), {})
+                    If h.Target IsNot Nothing AndAlso h.Target.GetType().Name = "MdiWindowManager" Then liste.RemoveHandler(schluessel, h)
+                Next
+            Next
         End Sub
 
         Private Sub Knopf_MouseDown(sender As Object, e As MouseEventArgs)
