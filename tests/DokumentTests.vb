@@ -253,6 +253,49 @@ Public Class DokumentTests
         Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeZuFavorit").SharedProps.Visible)
     End Sub
 
+    ''' <summary>Writes the comment of the current page in the comment dialog, as a user does.</summary>
+    Private Shared Sub KommentarSchreiben(frm As frmPDF, strText As String)
+        Dim bolLeerGesperrt As Boolean
+        Im("frmKommentar", Sub(f)
+                                Dim k = CType(f, frmKommentar)
+                                k.txtKommentar.Text = ""
+                                bolLeerGesperrt = Not k.butSchreiben.Enabled
+                                k.txtKommentar.Text = strText
+                                k.butSchreiben.PerformClick()
+                            End Sub)
+        frm.butKommentarBearbeiten.PerformClick()
+        ' an empty comment cannot be saved
+        Assert.True(bolLeerGesperrt)
+    End Sub
+
+    <Fact>
+    Public Sub KommentareSchreibenAendernLoeschen()
+        Dim strDatei = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SeltaTia", "A-1.xml")
+        File.Delete(strDatei)
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Werkzeug(frm, "mnuAnzeigeKommentare")
+        Assert.True(frm.panKommentar.Visible)
+        Teil(Of Button)(frm, "butNavNext").PerformClick()
+        KommentarSchreiben(frm, "Verdichtung prüfen")
+        Assert.Equal("Verdichtung prüfen", frm.txtKommentar.Text)
+        Dim ds As New DataSet
+        ds.ReadXml(strDatei)
+        Assert.Equal("2", ds.Tables("Kommentare").Rows(0)("Seite").ToString())
+        KommentarSchreiben(frm, "Verdichtung geprüft")
+        Assert.Contains("Geändert am", frm.txtKommentarDatum.Text)
+        Teil(Of Button)(frm, "butNavFirst").PerformClick()
+        Assert.Equal("", frm.txtKommentar.Text)
+        Teil(Of Button)(frm, "butNavNext").PerformClick()
+        Assert.Equal("Verdichtung geprüft", frm.txtKommentar.Text)
+        Dim frage = Antworte(DialogResult.Yes)
+        frm.butKommentarLoeschen.PerformClick()
+        Assert.Contains("löschen", frage())
+        Assert.Equal("", frm.txtKommentar.Text)
+        ds = New DataSet
+        ds.ReadXml(strDatei)
+        Assert.Equal(0, ds.Tables("Kommentare").Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub FensterAusUndInDenReader()
         Dim frm = Oeffnen("A1.pdf", "A-1")
