@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports SeltaTia
@@ -15,6 +16,7 @@ Public Class DokumentTests
 
     Public Sub New()
         strPfad = TestData.MakeDataFolder()
+        TestData.Exec(strPfad, "MISALOR2", "INSERT INTO vgArtikelLink (IDLink, Link, IDArtikel) VALUES ('LK-1', 'L-2', 'A-2')")
         strSYSDBPfad = strPfad
         strConnectionRead = Verbindung("MISALOR2") : strConnectionWrite = strConnectionRead
         strConnectionIndexRead = Verbindung("FGSVIG") : strConnectionIndexWrite = strConnectionIndexRead
@@ -199,11 +201,11 @@ Public Class DokumentTests
         Assert.Equal(150.0, pv.Zoom)
         Eingabe(frm, "txtZoomProzent", "0")
         Assert.Equal("150 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        ' the page fits the view's width, then its height (points to pixels: 96 / 72)
         Werkzeug(frm, "mnuAnzeigeFensterbreite")
-        Dim breit = pv.Zoom
+        Assert.InRange(612 * pv.Zoom / 75, pv.ClientSize.Width - 60, pv.ClientSize.Width)
         Werkzeug(frm, "mnuAnzeigeFenstergroesze")
-        Assert.NotEqual(150.0, breit)
-        Assert.True(pv.Zoom < breit)
+        Assert.InRange(792 * pv.Zoom / 75, pv.ClientSize.Height - 30, pv.ClientSize.Height)
         Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
         Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.ZoomMarquee, pv.WorkMode)
         Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
@@ -294,6 +296,85 @@ Public Class DokumentTests
         ds = New DataSet
         ds.ReadXml(strDatei)
         Assert.Equal(0, ds.Tables("Kommentare").Rows.Count)
+    End Sub
+
+    ''' <summary>
+    ''' A two-page PDF whose first page holds the word "Verweis" with a link to strZiel over it,
+    ''' and an outline "Kapitel 1", "Kapitel 2".
+    ''' </summary>
+    Private Shared Sub PdfMitVerweis(strDatei As String, strZiel As String)
+        Dim inhalt = {"BT /F1 18 Tf 72 720 Td (Verweis) Tj ET", "BT /F1 18 Tf 72 720 Td (Anhang) Tj ET"}
+        Dim objs As New List(Of String) From {
+            "<< /Type /Catalog /Pages 2 0 R /Outlines 9 0 R >>",
+            "<< /Type /Pages /Kids [4 0 R 6 0 R] /Count 2 >>",
+            "<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica >>",
+            "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 612 792] /Resources << /Font << /F1 3 0 R >> >> /Contents 5 0 R /Annots [8 0 R] >>",
+            "<< /Length " & inhalt(0).Length & " >>" & vbLf & "stream" & vbLf & inhalt(0) & vbLf & "endstream",
+            "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 612 792] /Resources << /Font << /F1 3 0 R >> >> /Contents 7 0 R >>",
+            "<< /Length " & inhalt(1).Length & " >>" & vbLf & "stream" & vbLf & inhalt(1) & vbLf & "endstream",
+            "<< /Type /Annot /Subtype /Link /Rect [72 700 300 745] /Border [0 0 0] /A << /S /URI /URI (" & strZiel & ") >> >>",
+            "<< /Type /Outlines /First 10 0 R /Last 11 0 R /Count 2 >>",
+            "<< /Title (Kapitel 1) /Parent 9 0 R /Next 11 0 R /Dest [4 0 R /XYZ 0 792 0] >>",
+            "<< /Title (Kapitel 2) /Parent 9 0 R /Prev 10 0 R /Dest [6 0 R /XYZ 0 792 0] >>"}
+        Dim sb As New System.Text.StringBuilder("%PDF-1.4" & vbLf)
+        Dim offsets As New List(Of Integer)
+        For i = 0 To objs.Count - 1
+            offsets.Add(sb.Length)
+            sb.Append((i + 1) & " 0 obj" & vbLf & objs(i) & vbLf & "endobj" & vbLf)
+        Next
+        Dim xref = sb.Length
+        sb.Append("xref" & vbLf & "0 " & (objs.Count + 1) & vbLf & "0000000000 65535 f " & vbLf)
+        For Each o In offsets
+            sb.Append(o.ToString("0000000000") & " 00000 n " & vbLf)
+        Next
+        sb.Append("trailer" & vbLf & "<< /Size " & (objs.Count + 1) & " /Root 1 0 R >>" & vbLf & "startxref" & vbLf & xref & vbLf & "%%EOF" & vbLf)
+        File.WriteAllText(strDatei, sb.ToString(), System.Text.Encoding.ASCII)
+    End Sub
+
+    ''' <summary>A mouse press at a (page points, 100 %) and release at b in the page view.</summary>
+    Private Shared Sub Maus(frm As frmPDF, a As PointF, b As PointF)
+        Dim pv = Ansicht(frm)
+        Dim f = 96.0F / 72.0F
+        Dim p1 As New Point(CInt(a.X * f) + 10, CInt(a.Y * f) + 10), p2 As New Point(CInt(b.X * f) + 10, CInt(b.Y * f) + 10)
+        Dim art = GetType(Control)
+        art.GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pv, {New MouseEventArgs(MouseButtons.Left, 1, p1.X, p1.Y, 0)})
+        art.GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pv, {New MouseEventArgs(MouseButtons.Left, 0, p2.X, p2.Y, 0)})
+        art.GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pv, {New MouseEventArgs(MouseButtons.Left, 1, p2.X, p2.Y, 0)})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub LesezeichenDesDokuments()
+        PdfMitVerweis(Path.Combine(strPfad, "V.pdf"), "LNK|L-2")
+        Dim frm = Oeffnen("V.pdf", "A-1")
+        Dim baum = Teil(Of TreeView)(frm, "pdfBookmarksView")
+        Assert.Equal({"Kapitel 1", "Kapitel 2"}, baum.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TextKopieren()
+        PdfMitVerweis(Path.Combine(strPfad, "V.pdf"), "LNK|L-2")
+        Dim frm = Oeffnen("V.pdf", "A-1")
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuAnzeigeTextSelector").SharedProps.Visible)
+        Werkzeug(frm, "mnuAnzeigeOriginalgroesze")
+        Werkzeug(frm, "mnuAnzeigeTextSelector")
+        Maus(frm, New PointF(60, 50), New PointF(200, 80))
+        Assert.Equal("Verweis", Clipboard.GetText())
+        Dim hinweis = Application.OpenForms.OfType(Of frmMSGBox).Single()
+        Assert.Contains("Zwischenablage", hinweis.lblNachrichten.Text)
+        hinweis.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VerweisOeffnetDasVerknuepfteDokument()
+        PdfMitVerweis(Path.Combine(strPfad, "V.pdf"), "LNK|L-2")
+        Dim frm = Oeffnen("V.pdf", "A-1")
+        Werkzeug(frm, "mnuAnzeigeOriginalgroesze")
+        Maus(frm, New PointF(100, 65), New PointF(100, 65))
+        Warten(Function() aktfrmHaupt.MdiChildren.Length = 2 AndAlso Not bolAktPDFGetOpen)
+        Dim neu = aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Last()
+        Assert.Equal("A-2", neu.strIDArtikel)
+        Assert.Equal("200 TL Gestein Lieferbedingungen Gesteinskörnungen", neu.Text)
     End Sub
 
     <Fact>
