@@ -5,36 +5,40 @@ Imports SeltaTia
 Imports SeltaTia.modGlobals
 
 ''' <summary>
-''' The document window frmPDF and the dialogs around it. Each test begins behind the article
-''' licence check: the data a start loads (MakeStart) with the product group rows as a passed
-''' licence check leaves them, then ShowPDF as OpenPDF calls it.
+''' The document window frmPDF and the dialogs around it (JOBS 13-24). The program starts on a data
+''' folder the test made (its licence messages answered); each test begins behind the article
+''' licence check: the product group rows as a passed check leaves them, then ShowPDF as OpenPDF
+''' calls it.
 ''' </summary>
 Public Class DokumentTests
     Implements IDisposable
 
+    Private ReadOnly strSettings As String = Path.Combine(New SettingsManager().GetSpecialFolder("CommonApplicationData"), "SeltaTia", "Settings.xml")
     Private ReadOnly strPfad As String
+    Private ReadOnly dateien As New Dictionary(Of String, Byte())
 
     Public Sub New()
         strPfad = TestData.MakeDataFolder()
         TestData.Exec(strPfad, "MISALOR2", "INSERT INTO vgArtikelLink (IDLink, Link, IDArtikel) VALUES ('LK-1', 'L-2', 'A-2')")
-        strSYSDBPfad = strPfad
-        strConnectionRead = Verbindung("MISALOR2") : strConnectionWrite = strConnectionRead
-        strConnectionIndexRead = Verbindung("FGSVIG") : strConnectionIndexWrite = strConnectionIndexRead
-        strConnectionSeitenIndexRead = Verbindung("FGSVIS") : strConnectionSeitenIndexWrite = strConnectionSeitenIndexRead
-        ' the tables InitializeData creates before the first load
-        For Each f In GetType(frmHaupt).Assembly.GetType("SeltaTia.modGlobals").GetFields()
-            If f.FieldType Is GetType(DataTable) Then f.SetValue(Nothing, New DataTable)
-            If f.FieldType Is GetType(DataSet) Then f.SetValue(Nothing, New DataSet)
+        ' the settings files the tests write are given back afterwards
+        For Each strDatei In {strSettings, Path.Combine(Path.GetDirectoryName(strSettings), "DocSettings.xml")}
+            If File.Exists(strDatei) Then dateien(strDatei) = File.ReadAllBytes(strDatei) Else dateien(strDatei) = Nothing
         Next
-        aktfrmHaupt = New frmHaupt
-        ' the main window shows without its start sequence (the licence dialogs of a start)
-        GetType(frmHaupt).GetField("bolFirsttime", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(aktfrmHaupt, False)
-        aktfrmHaupt.Show()
-        Assert.Equal("", SeltaTia.modDaten.MakeStart())
+        Directory.CreateDirectory(Path.GetDirectoryName(strSettings))
+        Dim aktSettings As New Settings
+        aktSettings.DBParameter.LastDB = strPfad
+        aktSettings.DBParameter.LocalDB = strPfad
+        aktSettings.ALLGEMEIN.Start = "0|0|10|20|1200|900"
+        Call New SettingsManager().Save(aktSettings, strSettings)
+        bolSYSStartReady = False
+        bolSYSClosing = False
+        Using New MsgBoxAntwort()
+            Call New frmHaupt().Show()
+            Warten(Function() bolSYSStartReady)
+        End Using
         For Each r As DataRow In dtProduktgruppen.Rows
             r("Gueltig") = True : r("Drucken") = True : r("PDFTextKopieren") = True
         Next
-        bolAktDruck = False
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -43,11 +47,10 @@ Public Class DokumentTests
         Next
         aktfrmHaupt.Dispose()
         Application.DoEvents()
+        For Each d In dateien
+            If d.Value Is Nothing Then File.Delete(d.Key) Else File.WriteAllBytes(d.Key, d.Value)
+        Next
     End Sub
-
-    Private Function Verbindung(strDB As String) As String
-        Return "Provider='Microsoft.Jet.OLEDB.4.0';Data Source='" & strPfad & "\" & strDB & ".fgd';"
-    End Function
 
     ''' <summary>Opens a document as OpenPDF does once the licence check passed.</summary>
     Private Function Oeffnen(strDatei As String, strIDArtikel As String, Optional strSuchen As String = "") As frmPDF
@@ -74,8 +77,8 @@ Public Class DokumentTests
     End Sub
 
     ''' <summary>
-    ''' Does what the user does in the next modal window of the given kind (a message box is
-    ''' "MessageBoxForm"): a timer of the window's modal loop finds it and hands it on.
+    ''' Does what the user does in the next modal window of the given kind: a timer of the window's
+    ''' modal loop finds it and hands it on.
     ''' </summary>
     Private Shared Sub Im(strArt As String, aktion As Action(Of Form))
         Dim tim As New Timer With {.Interval = 100}
@@ -88,16 +91,6 @@ Public Class DokumentTests
                              End Sub
         tim.Start()
     End Sub
-
-    ''' <summary>Answers the next message box; the function gives back its text.</summary>
-    Private Shared Function Antworte(antwort As DialogResult) As Func(Of String)
-        Dim strText As String = Nothing
-        Im("MessageBoxForm", Sub(f)
-                                  strText = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                                  f.DialogResult = antwort
-                              End Sub)
-        Return Function() strText
-    End Function
 
     ''' <summary>Clicks a tool of the window's ribbon, as a click on its menu entry does.</summary>
     Private Shared Sub Werkzeug(frm As frmPDF, strKey As String)
@@ -177,10 +170,11 @@ Public Class DokumentTests
     Public Sub AmEndeDasNaechsteDokument()
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Teil(Of Button)(frm, "butNavLast").PerformClick()
-        Dim frage = Antworte(DialogResult.Yes)
-        Teil(Of Button)(frm, "butNavNext").PerformClick()
-        Warten(Function() Not bolAktPDFGetOpen)
-        Assert.Contains("nachfolgende Dokument", frage())
+        Using frage As New MsgBoxAntwort(DialogResult.Yes)
+            Teil(Of Button)(frm, "butNavNext").PerformClick()
+            Warten(Function() Not bolAktPDFGetOpen)
+            Assert.Contains("nachfolgende Dokument", frage.Meldungen.Single())
+        End Using
         Dim neu = aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Last()
         Assert.Equal("A-2", neu.strIDArtikel)
         Assert.Equal("1 von 1", Seite(neu))
@@ -289,9 +283,10 @@ Public Class DokumentTests
         Assert.Equal("", frm.txtKommentar.Text)
         Teil(Of Button)(frm, "butNavNext").PerformClick()
         Assert.Equal("Verdichtung geprüft", frm.txtKommentar.Text)
-        Dim frage = Antworte(DialogResult.Yes)
-        frm.butKommentarLoeschen.PerformClick()
-        Assert.Contains("löschen", frage())
+        Using frage As New MsgBoxAntwort(DialogResult.Yes)
+            frm.butKommentarLoeschen.PerformClick()
+            Assert.Contains("löschen", frage.Meldungen.Single())
+        End Using
         Assert.Equal("", frm.txtKommentar.Text)
         ds = New DataSet
         ds.ReadXml(strDatei)
