@@ -198,7 +198,7 @@ Partial Public Class frmPDF
 
                     ' The check below uses the driver name, not the printer name. A queue that has
                     ' been renamed is still matched by the driver it uses.
-                    Dim strDrucker As String = PrinterInfos.pDriverName.ToString
+                    Dim strDrucker As String = PrinterInfos.pDriverName & ""
 
                     ' PDF Drucker nicht erlauben
                     If bolSYSPDFDrucken = False Then
@@ -236,12 +236,14 @@ Partial Public Class frmPDF
                         ' in progress.
                         MsgBox("Es wird bereits gedruckt!" & vbCrLf & vbCrLf & "Bitte warten Sie den vorhergehenden Druckauftrag ab.", MsgBoxStyle.Information)
                         bolAktDruck = False
+                        bolAktPDFGetPrint = False
+                        aktfrmHaupt.Enabled = True
+                        aktfrmHaupt.ResumeLayout()
                         dlg.Dispose()
                         Return
                     End Try
 
-                    ' The main window is enabled again and the print flags are cleared only on
-                    ' this successful path.
+                    ' The main window is enabled again and the print flags are cleared.
                     aktfrmHaupt.Enabled = True
                     System.Windows.Forms.Application.DoEvents()
                     aktfrmHaupt.ResumeLayout()

@@ -373,6 +373,30 @@ Public Class DokumentTests
     End Sub
 
     <Fact>
+    Public Sub DruckenOhneDrucker()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuBearbeitenDrucken").SharedProps.Visible)
+        Im("DialogForm", Sub(f) Alle(f).OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
+        Using antwort As New MsgBoxAntwort()
+            Werkzeug(frm, "mnuBearbeitenDrucken")
+            ' no printer here: the program's own answer, and the windows are usable again
+            Assert.Contains(antwort.Meldungen, Function(m) m.StartsWith("Es wird bereits gedruckt!"))
+        End Using
+        Assert.False(bolAktDruck)
+        Assert.False(bolAktPDFGetPrint)
+        Assert.True(aktfrmHaupt.Enabled)
+    End Sub
+
+    Private Shared Iterator Function Alle(c As Control) As IEnumerable(Of Control)
+        For Each k As Control In c.Controls
+            Yield k
+            For Each u In Alle(k)
+                Yield u
+            Next
+        Next
+    End Function
+
+    <Fact>
     Public Sub FensterAusUndInDenReader()
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Werkzeug(frm, "mnuAnzeigeAusReader")
