@@ -387,6 +387,34 @@ Public Class DokumentTests
         Assert.True(aktfrmHaupt.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub ProblemmeldungZumDokument()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Dim strProxy = strSYSProxyServer
+        strSYSProxyServer = "127.0.0.1:1"
+        Dim strIDDokument As String = Nothing, bolUnvollstaendigGesperrt As Boolean, bolVollstaendigFrei As Boolean
+        Using antwort As New MsgBoxAntwort()
+            Im("frmProblemmeldung", Sub(f)
+                                         Dim p = CType(f, frmProblemmeldung)
+                                         strIDDokument = p.strIDDokument
+                                         p.GetType().GetProperty("cmbIDAppProblemart", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p).Value = 2L
+                                         p.txtProblemTitel.Text = "Seite 2 fehlt"
+                                         bolUnvollstaendigGesperrt = Not p.butSchreiben.Enabled
+                                         p.txtProblemDetail.Text = "Die zweite Seite ist leer."
+                                         bolVollstaendigFrei = p.butSchreiben.Enabled
+                                         ' the service is not reached here: the message, and the report stays open
+                                         p.butSchreiben.PerformClick()
+                                         p.butBeenden.PerformClick()
+                                     End Sub)
+            Werkzeug(frm, "mnuAnzeigeProblemmeldung")
+            Assert.StartsWith("Es ist ein Fehler aufgetreten", antwort.Meldungen.Single())
+        End Using
+        strSYSProxyServer = strProxy
+        Assert.Equal("A-1", strIDDokument)
+        Assert.True(bolUnvollstaendigGesperrt)
+        Assert.True(bolVollstaendigFrei)
+    End Sub
+
     Private Shared Iterator Function Alle(c As Control) As IEnumerable(Of Control)
         For Each k As Control In c.Controls
             Yield k
