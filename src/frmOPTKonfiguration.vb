@@ -57,7 +57,7 @@ Public Class frmOPTKonfiguration
                         txtSYSProxyPassword.Text = strPassword
                         txtSYSProxyPassword2.Text = txtSYSProxyPassword.Text
                         txtSYSProxyDomain.Text = .ProxyDomain
-                        cmbAuthentifizierungstyp.SelectedValue = .ProxyAuthType
+                        cmbAuthentifizierungstyp.SelectedValue = CLng(.ProxyAuthType)
                     End With
 
                 End If
@@ -137,7 +137,7 @@ Public Class frmOPTKonfiguration
         cmbAuthentifizierungstyp.DisplayMember = "strAuthType"
         cmbAuthentifizierungstyp.ValueMember = "intAuthType"
 
-        cmbAuthentifizierungstyp.SelectedValue = 0 'No Auth
+        cmbAuthentifizierungstyp.SelectedValue = 0L 'No Auth
     End Sub
 
     ''' <summary>
@@ -268,7 +268,7 @@ Public Class frmOPTKonfiguration
                 ' Entering a server while Anonymous is selected switches to Basic. That change
                 ' fires the combo handler, which clears nothing because the value is not 0.
                 If cmbAuthentifizierungstyp.SelectedValue = 0 Then
-                    cmbAuthentifizierungstyp.SelectedValue = 1
+                    cmbAuthentifizierungstyp.SelectedValue = 1L
                 End If
             End If
 

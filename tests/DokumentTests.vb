@@ -415,6 +415,60 @@ Public Class DokumentTests
         Assert.True(bolVollstaendigFrei)
     End Sub
 
+    <Fact>
+    Public Sub ProxyEinstellungenSpeichernUndLesen()
+        Dim dlg As New frmOPTKonfiguration
+        dlg.Show()
+        dlg.txtSYSProxyServer.Text = "127.0.0.1:8080"
+        dlg.txtSYSProxyUser.Text = "anna"
+        dlg.txtSYSProxyPassword.Text = "geheim"
+        dlg.txtSYSProxyPassword2.Text = "geheimer"
+        Using antwort As New MsgBoxAntwort()
+            dlg.butSchreiben.PerformClick()
+            Assert.Equal("Die Passwörter sind nicht ident!", antwort.Meldungen.Single())
+        End Using
+        Assert.False(dlg.IsDisposed)
+        dlg.txtSYSProxyPassword2.Text = "geheim"
+        dlg.butSchreiben.PerformClick()
+        Assert.True(dlg.IsDisposed)
+        Assert.Equal("127.0.0.1:8080", strSYSProxyServer)
+        Assert.Equal("geheim", strSYSProxyPassword)
+        Dim gespeichert = New SettingsManager().Load(strSettings).PROXYParameter
+        Assert.Equal("anna", gespeichert.ProxyUser)
+        Assert.NotEqual("geheim", gespeichert.ProxyPassword)
+        Assert.Equal(1S, gespeichert.ProxyAuthType)
+        Dim neu As New frmOPTKonfiguration
+        neu.Show()
+        Assert.Equal("127.0.0.1:8080", neu.txtSYSProxyServer.Text)
+        Assert.Equal("geheim", neu.txtSYSProxyPassword.Text)
+        Assert.Equal(1L, CLng(neu.cmbAuthentifizierungstyp.SelectedValue))
+        neu.butBeenden.PerformClick()
+        strSYSProxyServer = "" : strSYSProxyUser = "" : strSYSProxyPassword = "" : strSYSProxyAuthType = 0
+    End Sub
+
+    <Fact>
+    Public Sub DokumentEinstellungenSpeichernUndLesen()
+        Dim bolStartLaden = SeltaTia.My.MySettings.Default.bolDokumenteStartLaden
+        Dim dlg As New frmOPTPDFKonfiguration
+        dlg.Show()
+        dlg.GetType().GetProperty("cmbSYSPDFDisplayMode", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg).Value = 3L
+        dlg.chkDokumenteStartLaden.Checked = Not bolStartLaden
+        Assert.True(dlg.butSchreiben.Enabled)
+        dlg.butSchreiben.PerformClick()
+        Assert.True(dlg.IsDisposed)
+        Assert.Equal(3S, strSYSPDFDisplayMode)
+        Dim neu As New frmOPTPDFKonfiguration
+        neu.Show()
+        Assert.Equal(3L, CLng(neu.GetType().GetProperty("cmbSYSPDFDisplayMode", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(neu).Value))
+        Assert.Equal(Not bolStartLaden, neu.chkDokumenteStartLaden.Checked)
+        neu.butBeenden.PerformClick()
+        ' a document opens in the chosen layout
+        Assert.Equal(O2S.Components.PDFView4NET.PDFPageDisplayLayout.TwoColumnLeft, Ansicht(Oeffnen("A1.pdf", "A-1")).PageDisplayLayout)
+        SeltaTia.My.MySettings.Default.bolDokumenteStartLaden = bolStartLaden
+        SeltaTia.My.MySettings.Default.Save()
+        strSYSPDFDisplayMode = 2
+    End Sub
+
     Private Shared Iterator Function Alle(c As Control) As IEnumerable(Of Control)
         For Each k As Control In c.Controls
             Yield k

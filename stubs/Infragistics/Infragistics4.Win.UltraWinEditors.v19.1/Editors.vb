@@ -127,6 +127,18 @@ Namespace Infragistics.Win.UltraWinEditors
         Inherits CheckBox
         Implements ISupportInitialize
 
+        Private WithEvents _appearance As New Appearance
+
+        Public ReadOnly Property Appearance As Appearance
+            Get
+                Return _appearance
+            End Get
+        End Property
+
+        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
+            _appearance.ApplyTo(Me)
+        End Sub
+
         Public WriteOnly Property BackColorInternal As Color
             Set(value As Color)
                 BackColor = value
@@ -148,6 +160,18 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Public Event ValueChanged As EventHandler
         Public Event ItemNotInList As EventHandler(Of ValidationErrorEventArgs)
+
+        Private WithEvents _appearance As New Appearance
+
+        Public ReadOnly Property Appearance As Appearance
+            Get
+                Return _appearance
+            End Get
+        End Property
+
+        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
+            _appearance.ApplyTo(Me)
+        End Sub
 
         Public Property LimitToList As Boolean
 
@@ -183,6 +207,10 @@ Namespace Infragistics.Win.UltraWinEditors
                 SelectedIndex = -1
             ElseIf DataSource IsNot Nothing Then
                 SelectedValue = _wert
+                ' Mono finds the value by Equals (2 is not 2L), so the entry is also looked up by its text
+                For i = 0 To MyBase.Items.Count - 1
+                    If SelectedIndex < 0 AndAlso CStr(FilterItemOnProperty(MyBase.Items(i), ValueMember)) = CStr(_wert) Then SelectedIndex = i
+                Next
             Else
                 SelectedItem = _items.FirstOrDefault(Function(i) Object.Equals(i.DataValue, _wert) OrElse CStr(i.DataValue) = CStr(_wert))
             End If
