@@ -113,6 +113,7 @@ Public Class frmOeffnen
             End With
 
             Call NodeFillOrdner(TreeNode, CType(rowGruppe("IDArtikelgruppe"), String))
+            Call NodeFillDateien(TreeNode, CType(rowGruppe("IDArtikelgruppe"), String))
         Next i
 
     End Sub
@@ -126,8 +127,10 @@ Public Class frmOeffnen
 
         Dim i As Integer
 
+        ' The group's articles are looked up in dtArtikel, which holds their titles and files.
+        rowsArtikel = dtArtikelArtikelgruppen.Select("IDArtikelgruppe='" & Replace(strSelect, "'", "''") & "'")
         rowsArtikel = _
-            dtArtikelArtikelgruppen.Select("IDArtikelgruppe='" & Replace(strSelect, "'", "''") & "'", "Ausgabedatum DESC, Bezeichnung")
+            dtArtikel.Select("IDArtikel IN ('" & String.Join("','", rowsArtikel.Select(Function(r) Replace(CStr(r("IDArtikel")), "'", "''"))) & "')", "Ausgabedatum DESC, Bezeichnung")
 
         For i = 0 To rowsArtikel.Length - 1
             rowArtikel = rowsArtikel(i)

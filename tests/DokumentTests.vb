@@ -235,6 +235,10 @@ Public Class DokumentTests
         Rufe(frm, "txtSuchen_EditorButtonClick", frm.txtSuchen, New Infragistics.Win.UltraWinEditors.EditorButtonEventArgs(frm.txtSuchen.ButtonsRight(0)))
         Assert.Equal(0, frm.tvVolltext.Nodes.Cast(Of Object).Count())
         Assert.Equal("", frm.txtSearch.Text)
+        Using antwort As New MsgBoxAntwort()
+            Eingabe(frm, "txtSearch", "Beton")
+            Assert.Equal("Die Suche brachte kein Ergebnis!", antwort.Meldungen.Single())
+        End Using
     End Sub
 
     <Fact>
@@ -468,6 +472,29 @@ Public Class DokumentTests
         SeltaTia.My.MySettings.Default.Save()
         strSYSPDFDisplayMode = 2
     End Sub
+
+    <Fact>
+    Public Sub OeffnenDialogOeffnetEinDokument()
+        strSYSIDProduktgruppe = TestData.IDProduktgruppe
+        Dim dlg As New frmOeffnen With {.aktfrmHaupt = aktfrmHaupt}
+        dlg.Show()
+        Dim artikel = KnotenMitTag(dlg.tvInhalt.Nodes, "A-2|A2.pdf")
+        Assert.StartsWith("Lieferbedingungen Gesteinskörnungen (", artikel.Text)
+        dlg.tvInhalt.ActiveNode = artikel
+        dlg.GetType().GetMethod("tvInhalt_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {dlg.tvInhalt, EventArgs.Empty})
+        Warten(Function() aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Any() AndAlso Not bolAktPDFGetOpen)
+        Assert.Equal("A-2", aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Single().strIDArtikel)
+        dlg.Close()
+    End Sub
+
+    Private Shared Function KnotenMitTag(knoten As Infragistics.Win.UltraWinTree.TreeNodesCollection, strTag As String) As Infragistics.Win.UltraWinTree.UltraTreeNode
+        For Each k As Infragistics.Win.UltraWinTree.UltraTreeNode In knoten
+            If CStr(k.Tag) = strTag Then Return k
+            Dim unter = KnotenMitTag(k.Nodes, strTag)
+            If unter IsNot Nothing Then Return unter
+        Next
+        Return Nothing
+    End Function
 
     Private Shared Iterator Function Alle(c As Control) As IEnumerable(Of Control)
         For Each k As Control In c.Controls
