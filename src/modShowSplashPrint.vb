@@ -29,6 +29,9 @@ Module modShowSplashPrint
         ' painted and responsive.
         Do While bolAktPDFGetPrint
             Application.DoEvents()
+            ' Mono's windows are not safe from two threads: this one pumps seldom, so the two
+            ' threads rarely handle the same window's messages at once.
+            Thread.Sleep(50)
         Loop
 
         fSplash.Close()

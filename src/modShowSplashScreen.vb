@@ -35,6 +35,9 @@ Module modShowSplashScreen
         ' DoEvents keeps it painted meanwhile.
         Do While bolAktPDFGetOpen
             Application.DoEvents()
+            ' Mono's windows are not safe from two threads: this one pumps seldom, so the two
+            ' threads rarely handle the same window's messages at once.
+            Thread.Sleep(50)
         Loop
 
         fSplash.Close()

@@ -79,6 +79,13 @@ Namespace Infragistics.Win.Misc
             Controls.Add(ClientArea)
         End Sub
 
+        ' The client area takes the panel's size at once, also while the designer code holds the
+        ' layout, so the controls anchored in it measure their distances against that size.
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            ClientArea.Size = ClientSize
+        End Sub
+
         Public Property Appearance As Appearance
             Get
                 If _appearance Is Nothing Then _appearance = New Appearance
