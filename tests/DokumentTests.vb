@@ -202,6 +202,9 @@ Public Class DokumentTests
         Assert.InRange(792 * pv.Zoom / 75, pv.ClientSize.Height - 30, pv.ClientSize.Height)
         Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
         Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.ZoomMarquee, pv.WorkMode)
+        Werkzeug(frm, "mnuAnzeigeOriginalgroesze")
+        Maus(frm, New PointF(60, 50), New PointF(200, 80))
+        Assert.True(pv.Zoom > 200)
         Werkzeug(frm, "mnuAnzeigeZoomBereichVergroeszern")
         Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.None, pv.WorkMode)
     End Sub

@@ -1,6 +1,7 @@
 ' Stands in for the page view of O2S PDFView4NET (PDFPageView). Not a renderer: it shows the
 ' current page's words at their places (zoom scales them), marks search hits, selects text with
-' the mouse in TextSelect mode and runs links on a click.
+' the mouse in TextSelect mode, zooms to a marked area in ZoomMarquee mode and runs links on a
+' click.
 Imports System.Drawing.Drawing2D
 Imports O2S.Components.PDFView4NET.Annotations
 Imports O2S.Components.PDFView4NET.Text
@@ -283,6 +284,13 @@ Namespace O2S.Components.PDFView4NET
                 auswahl.Clear()
                 Invalidate()
                 LinkAusfuehren(Seitenpunkt(e.Location))
+            ElseIf WorkMode = UserInteractiveWorkMode.ZoomMarquee Then
+                ' the marked area is zoomed to fill the view
+                Dim r = Rectangle.FromLTRB(Math.Min(start.X, e.X), Math.Min(start.Y, e.Y), Math.Max(start.X, e.X), Math.Max(start.Y, e.Y))
+                Dim f = Math.Min((ClientSize.Width - 2 * Rand) / Math.Max(r.Width, 1), (ClientSize.Height - 2 * Rand) / Math.Max(r.Height, 1))
+                Dim links = (r.X - AutoScrollPosition.X - Rand) * f, oben = (r.Y - AutoScrollPosition.Y - Rand) * f
+                Zoom = zoomWert * f
+                AutoScrollPosition = New Point(CInt(links), CInt(oben))
             ElseIf WorkMode = UserInteractiveWorkMode.TextSelect AndAlso auswahl.Count > 0 Then
                 ' selected words in page order, a new line where the line changes
                 Dim sb As New System.Text.StringBuilder()
