@@ -88,8 +88,8 @@ Module modEncryptDecryptNew
         memoryStream.Close()
         cryptoStream.Close()
 
-        ' Formatierung der eingelesenen Bytes im Default-Encoding.
-        objStrim = System.Text.Encoding.Default.GetString(plainTextBytes, 0, intDecryptedByteCount)
+        ' Formatierung der eingelesenen Bytes in Codepage 1252, die jedes Byte als eigenes Zeichen erhält.
+        objStrim = System.Text.Encoding.GetEncoding(1252).GetString(plainTextBytes, 0, intDecryptedByteCount)
 
         Return objStrim
 

@@ -16,10 +16,11 @@ Module modPDFManipulate
             Dim bytDokument() As Byte
             Dim strMerge As String
             Dim msPDF As IO.MemoryStream = New IO.MemoryStream
-            ' Despite the name, this is the system ANSI code page. The same encoding must turn the
-            ' string into bytes here and the saved bytes back into a string below, or the binary
-            ' PDF data changes.
-            Dim utf8 As System.Text.Encoding = System.Text.Encoding.Default
+            ' Despite the name, this is the ANSI code page 1252, which gives every byte a character of
+            ' its own (Encoding.Default is UTF-8 under Mono). The same encoding must turn the string
+            ' into bytes here and the saved bytes back into a string below, or the binary PDF data
+            ' changes.
+            Dim utf8 As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
             Dim bytPDF() As Byte
 
             bytPDF = utf8.GetBytes(strPDFString)

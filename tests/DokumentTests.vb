@@ -150,6 +150,24 @@ Public Class DokumentTests
         Assert.True(aktfrmHaupt.Enabled)
     End Sub
 
+    ''' <summary>
+    ''' A .fgp file is decrypted to a string that keeps every byte of a binary PDF (under Mono the
+    ''' default encoding, UTF-8, lost them and the stamping of the document failed).
+    ''' </summary>
+    <Fact>
+    Public Sub FgpEntschluesseltBinaerePdf()
+        Dim bytPdf = System.Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf).Concat({&H25, &HE2, &HE3, &HCF, &HD3, &HA, &H80, &H81, &H9D, &HFF}.Select(Function(b) CByte(b))).ToArray()
+        Dim strDatei = Path.Combine(strPfad, "B.fgp")
+        Using aes As New System.Security.Cryptography.RijndaelManaged With {.Mode = System.Security.Cryptography.CipherMode.ECB, .Padding = System.Security.Cryptography.PaddingMode.ISO10126}
+            Dim schluessel = System.Security.Cryptography.SHA256.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes("<file-passphrase>")).Take(16).ToArray()
+            File.WriteAllBytes(strDatei, aes.CreateEncryptor(schluessel, New Byte(15) {}).TransformFinalBlock(bytPdf, 0, bytPdf.Length))
+        End Using
+        Dim strInhalt As String = Nothing
+        Assert.True(modEncryptDecryptNew.DoDecryptToString(strDatei, strInhalt))
+        Assert.Equal(bytPdf.Length, strInhalt.Length)
+        Assert.StartsWith("%PDF-1.4" & vbLf & "%âãÏÓ", strInhalt)
+    End Sub
+
     <Fact>
     Public Sub SeitenBlaettern()
         Dim frm = Oeffnen("A1.pdf", "A-1")
