@@ -412,32 +412,37 @@ Public Class DokumentTests
         Assert.True(aktfrmHaupt.Enabled)
     End Sub
 
+    ''' <summary>
+    ''' The problem report of the document window goes to the stand-in service that .ci/run starts
+    ''' on this machine (proxy setting 127.0.0.1:8097), which keeps it in its data folder.
+    ''' </summary>
     <Fact>
     Public Sub ProblemmeldungZumDokument()
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Dim strProxy = strSYSProxyServer
-        strSYSProxyServer = "127.0.0.1:1"
-        Dim strIDDokument As String = Nothing, bolUnvollstaendigGesperrt As Boolean, bolVollstaendigFrei As Boolean
+        strSYSProxyServer = "127.0.0.1:8097"
+        Dim bolUnvollstaendigGesperrt As Boolean, bolVollstaendigFrei As Boolean
         Using antwort As New MsgBoxAntwort()
             Im("frmProblemmeldung", Sub(f)
                                          Dim p = CType(f, frmProblemmeldung)
-                                         strIDDokument = p.strIDDokument
                                          p.GetType().GetProperty("cmbIDAppProblemart", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p).Value = 2L
                                          p.txtProblemTitel.Text = "Seite 2 fehlt"
                                          bolUnvollstaendigGesperrt = Not p.butSchreiben.Enabled
                                          p.txtProblemDetail.Text = "Die zweite Seite ist leer."
                                          bolVollstaendigFrei = p.butSchreiben.Enabled
-                                         ' the service is not reached here: the message, and the report stays open
                                          p.butSchreiben.PerformClick()
-                                         p.butBeenden.PerformClick()
                                      End Sub)
             Werkzeug(frm, "mnuAnzeigeProblemmeldung")
-            Assert.StartsWith("Es ist ein Fehler aufgetreten", antwort.Meldungen.Single())
+            Assert.StartsWith("Ihre Problemmeldung wurde erfolgreich übertragen!", antwort.Meldungen.Single())
         End Using
         strSYSProxyServer = strProxy
-        Assert.Equal("A-1", strIDDokument)
         Assert.True(bolUnvollstaendigGesperrt)
         Assert.True(bolVollstaendigFrei)
+        Dim meldung As New DataSet
+        meldung.ReadXml(Directory.GetFiles(Path.Combine(Environment.GetEnvironmentVariable("MISALORSERVICE_DATEN"), "Problemmeldungen")).OrderBy(Function(d) File.GetLastWriteTime(d)).Last())
+        Dim inhalt = meldung.Tables(0).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Name")), Function(r) CStr(r("Inhalt")))
+        Assert.Equal("A-1", inhalt("IDDokument"))
+        Assert.Equal("Seite 2 fehlt", inhalt("ProblemTitel"))
     End Sub
 
     <Fact>
