@@ -263,6 +263,13 @@ Public Class DokumentTests
     End Sub
 
     <Fact>
+    Public Sub DokumentMitSuchbegriffGeoeffnet()
+        Dim frm = Oeffnen("A1.pdf", "A-1", "Walzasphalt")
+        Assert.Equal("Walzasphalt", frm.txtSearch.Text)
+        Assert.Equal("Seite 2 - Walzasphalt", frm.tvVolltext.Nodes(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub FavoritHinzuUndWeg()
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Werkzeug(frm, "mnuAnzeigeZuFavorit")
