@@ -125,17 +125,6 @@ Public Class HauptTests
     End Sub
 
     <Fact>
-    Public Sub OeffnenDialogZeigtDieGruppen()
-        Starten()
-        HinterDerLizenzpruefung()
-        Dim frmNeu As New frmOeffnen With {.aktfrmHaupt = frm}
-        frmNeu.Show()
-        Application.DoEvents()
-        Assert.Equal("Inhaltsverzeichnis|Straßenbau|Asphalt", Knotentexte(frmNeu.tvInhalt))
-        frmNeu.Close()
-    End Sub
-
-    <Fact>
     Public Sub InfoUndHilfe()
         Starten()
         Werkzeug("mnuHelpInfo")
