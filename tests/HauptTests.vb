@@ -135,6 +135,21 @@ Public Class HauptTests
     End Sub
 
     <Fact>
+    Public Sub LizenzwerkzeugeImBandOeffnenIhreFormulare()
+        Starten()
+        Dim gruppe = frm.MainUltraToolbarsManager.Ribbon.Tabs("Lizenz").Groups("LizenzLizenz")
+        Assert.Equal({"mnuDatenDatenpfade", "mnuDatenLizenzenHinzu", "mnuDatenLizenzenLoeschen", "mnuDatenLizenzenReaktivieren"}, gruppe.Tools.Select(Function(t) t.Key).ToArray())
+        Assert.True(frm.MainUltraToolbarsManager.Tools("mnuDatenLizenzenLoeschen").SharedProps.Visible)
+        Using dialoge As New MsgBoxAntwort(DialogResult.OK, {GetType(frmLizenzAssistent), GetType(frmLizenzAssistentLoeschen), GetType(frmDBEingabe)})
+            Werkzeug("mnuDatenLizenzenHinzu")
+            Werkzeug("mnuDatenLizenzenLoeschen")
+            Werkzeug("mnuDatenLizenzenReaktivieren")
+            Assert.Equal({"frmLizenzAssistent", "frmLizenzAssistentLoeschen", "frmDBEingabe"}, dialoge.Meldungen.ToArray())
+        End Using
+        Assert.Equal(strPfad, modGlobals.strSYSDBPfad)
+    End Sub
+
+    <Fact>
     Public Sub FensterpositionWirdBeimSchliessenGespeichert()
         Starten()
         frm.Location = New Drawing.Point(33, 44)

@@ -90,6 +90,42 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
+    ''' Job 25: without a licence row the manual activation is offered; the activation data are not
+    ''' made for a made-up key, and a typed unlock key is refused with the form's messages.
+    ''' </summary>
+    <Fact>
+    Public Sub DBEingabe_ManuelleAktivierungLehntEingetippteFreischaltungAb()
+        Dim strLokal As String = TestData.MakeEmptyDataFolder()
+        MitEigenenSettings(
+            Sub()
+                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
+                Dim frm As New frmDBEingabe
+                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+                Using antwort As New MsgBoxAntwort(DialogResult.OK, {GetType(frmInfoManuell)})
+                    frm.Show()
+                    Assert.True(frm.butManuelleAktivierung.Visible)
+                    frm.butClipboardLizenz.PerformClick()
+                    frm.txtName.Text = "Muster GmbH"
+                    frm.txtOrt.Text = "Köln"
+                    frm.txtLizenzkey.Text = "ABCDE-FGHIJ-KLMNO-PQRST-UVWXY-12345"
+                    frm.butAktivierung.PerformClick()
+                    frm.txtFreischaltung.Text = "FREIS-CHALT-UNGSK-EY123-45678"
+                    frm.butManuelleAktivierung.PerformClick()
+                    frm.txtRegistrierung.Text = "AKTIV-IERUN-GSKEY-12345-67890"
+                    frm.butManuelleAktivierung.PerformClick()
+                    Assert.Equal({"Bitte erstellen Sie zuerst die Aktivierung!",
+                                  "Ungültiger Lizenzschlüssel!",
+                                  "Folgende Felder müssen ausgefüllt werden:" & vbNewLine & vbNewLine & "Aktivierung" & vbNewLine,
+                                  "Ungültiger Lizenzschlüssel!" & vbNewLine & vbNewLine & "Die eingegebenen Daten müssen mit den Registrierungsdaten übereinstimmen!"}, antwort.Meldungen.ToArray())
+                End Using
+                Assert.Equal("", frm.txtIDMachine.Text)
+                Assert.Equal(0L, TestData.Scalar(strLokal, "MISALOR2", "SELECT COUNT(*) FROM staLizenzen"))
+                Assert.Equal("", frm.aktGeaendert.IDHaupt)
+                frm.Dispose()
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Job 26: a made-up key is refused; behind the key check the wizard sets up the data folder
     ''' with the three empty databases and asks the service, which is not reached.
     ''' </summary>
