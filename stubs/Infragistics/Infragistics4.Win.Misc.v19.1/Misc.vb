@@ -7,22 +7,16 @@ Namespace Infragistics.Win.Misc
 
     Public Class UltraButton
         Inherits Button
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public WriteOnly Property BackColorInternal As Color
             Set(value As Color)
@@ -43,22 +37,16 @@ Namespace Infragistics.Win.Misc
 
     Public Class UltraLabel
         Inherits Label
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public WriteOnly Property BackColorInternal As Color
             Set(value As Color)
@@ -72,7 +60,7 @@ Namespace Infragistics.Win.Misc
     ' A panel whose controls sit in ClientArea, which fills it.
     Public Class UltraPanel
         Inherits Panel
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
         Public ReadOnly Property ClientArea As New Panel With {.Dock = DockStyle.Fill}
 
         Public Sub New()
@@ -88,38 +76,26 @@ Namespace Infragistics.Win.Misc
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
     End Class
 
     Public Class UltraSplitter
         Inherits Splitter
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public Shadows Property BorderStyle As UIElementBorderStyle
         Public Property RestoreExtent As Integer

@@ -10,7 +10,7 @@ Namespace Infragistics.Win.UltraWinEditors
     Public Class UltraTextEditor
         Inherits TextBox
         Implements ISupportInitialize
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
         Private WithEvents _nullTextAppearance As Appearance
         Private WithEvents _buttonsRight As New EditorButtonsCollection
         Private WithEvents _nullLabel As New Label With {.Dock = DockStyle.Fill, .ForeColor = SystemColors.GrayText, .Visible = False}
@@ -25,18 +25,12 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public Property NullText As String
             Get
@@ -127,17 +121,13 @@ Namespace Infragistics.Win.UltraWinEditors
         Inherits CheckBox
         Implements ISupportInitialize
 
-        Private WithEvents _appearance As New Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public ReadOnly Property Appearance As Appearance
             Get
-                Return _appearance
+                Return _appearance.Value
             End Get
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public WriteOnly Property BackColorInternal As Color
             Set(value As Color)
@@ -161,17 +151,13 @@ Namespace Infragistics.Win.UltraWinEditors
         Public Event ValueChanged As EventHandler
         Public Event ItemNotInList As EventHandler(Of ValidationErrorEventArgs)
 
-        Private WithEvents _appearance As New Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public ReadOnly Property Appearance As Appearance
             Get
-                Return _appearance
+                Return _appearance.Value
             End Get
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public Property LimitToList As Boolean
 
@@ -274,7 +260,7 @@ Namespace Infragistics.Win.UltraWinEditors
         Inherits FlowLayoutPanel
         Implements ISupportInitialize
         Private WithEvents _items As New ValueListItemsCollection
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
         Private _abstand As Integer
 
         Public Sub New()
@@ -304,7 +290,7 @@ Namespace Infragistics.Win.UltraWinEditors
                 AddHandler knopf.CheckedChanged, Sub(s, a) If knopf.Checked Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
                 Controls.Add(knopf)
             Next
-            _appearance?.ApplyTo(Me)
+            _appearance.Apply()
         End Sub
 
         ''' <summary>Raised when another item becomes the chosen one, by a click or by setting Value.</summary>
@@ -324,18 +310,12 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public WriteOnly Property BackColorInternal As Color
             Set(value As Color)

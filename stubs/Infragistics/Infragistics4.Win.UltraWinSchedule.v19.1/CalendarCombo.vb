@@ -10,7 +10,7 @@ Namespace Infragistics.Win.UltraWinSchedule
     Public Class UltraCalendarCombo
         Inherits DateTimePicker
         Implements ISupportInitialize
-        Private WithEvents _appearance As Appearance
+        Private ReadOnly _appearance As New AppearanceHolder(Me)
 
         Public Shadows Property Value As Object
             Get
@@ -37,18 +37,12 @@ Namespace Infragistics.Win.UltraWinSchedule
 
         Public Property Appearance As Appearance
             Get
-                If _appearance Is Nothing Then _appearance = New Appearance
-                Return _appearance
+                Return _appearance.Value
             End Get
             Set(value As Appearance)
-                _appearance = value
-                If value IsNot Nothing Then value.ApplyTo(Me)
+                _appearance.Value = value
             End Set
         End Property
-
-        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
-            _appearance.ApplyTo(Me)
-        End Sub
 
         Public ReadOnly Property DateButtons As New CalendarCombo.DateButtonsCollection
         Public Property AllowNull As Boolean

@@ -315,4 +315,34 @@ Namespace Infragistics.Win
         End Sub
     End Class
 
+    ' A control's Appearance: put on the control when it is set and each time it changes.
+    Public NotInheritable Class AppearanceHolder
+        Private ReadOnly _control As Control
+        Private WithEvents _appearance As Appearance
+
+        Public Sub New(control As Control)
+            _control = control
+        End Sub
+
+        Public Property Value As Appearance
+            Get
+                If _appearance Is Nothing Then _appearance = New Appearance
+                Return _appearance
+            End Get
+            Set(value As Appearance)
+                _appearance = value
+                Apply()
+            End Set
+        End Property
+
+        ' Puts the Appearance on the control again, if one is set.
+        Public Sub Apply()
+            _appearance?.ApplyTo(_control)
+        End Sub
+
+        Private Sub _appearance_Changed(sender As Object, e As EventArgs) Handles _appearance.Changed
+            Apply()
+        End Sub
+    End Class
+
 End Namespace
