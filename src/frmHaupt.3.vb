@@ -734,23 +734,7 @@ Partial Public Class frmHaupt
     ''' Then the data is loaded, again while HauptDatenladen asks for it with a new path.
     ''' </summary>
     Private Sub InitializeData()
-        dtLizenzen = New DataTable
-        dtAppLizenzen = New DataTable
-        dtProduktgruppen = New DataTable
-        dtProduktionen = New DataTable
-        dtNews = New DataTable
-        dtAppLizenzenArtikel = New DataTable
-        dtAppArtikel = New DataTable
-        dtAppArtikelLink = New DataTable
-        dtArtikelGruppe = New DataTable
-        dtArtikelArtikelgruppen = New DataTable
-        dtArtikelSuchbegriff = New DataTable
-        dtArtikelArtikelSuchbegriff = New DataTable
-        dtArtikelLink = New DataTable
-        dtArtikel = New DataTable
-        dsArtikelListe = New DataSet
-        dsFavoriten = New DataSet
-        dsVerlauf = New DataSet
+        TabellenAnlegen()
 
         datPUBStichtag = Date.Today
         datPUBLetzterStichtag = GetLetzterStichtag(datPUBStichtag)

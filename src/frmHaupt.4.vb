@@ -96,6 +96,26 @@ Partial Public Class frmHaupt
         dtArtikel.Dispose()
         dsArtikelListe.Dispose()
 
+        TabellenAnlegen()
+
+
+        bolAufbau = False
+
+
+        ' Liste ausblenden
+        panListBack.Height = 60
+        ShowPanListBack(False)
+        Application.DoEvents()
+
+
+        Me.ResumeLayout()
+        Me.Refresh()
+        Me.Cursor = Cursors.Default
+
+    End Sub
+
+    ''' <summary>Creates the global tables and data sets anew, empty.</summary>
+    Private Sub TabellenAnlegen()
         dtLizenzen = New DataTable
         dtAppLizenzen = New DataTable
         dtProduktgruppen = New DataTable
@@ -118,21 +138,6 @@ Partial Public Class frmHaupt
         ' dsFavoriten is never Nothing after this, so TreeFillFavoriten takes its filling branch.
         dsFavoriten = New DataSet
         dsVerlauf = New DataSet
-
-
-        bolAufbau = False
-
-
-        ' Liste ausblenden
-        panListBack.Height = 60
-        ShowPanListBack(False)
-        Application.DoEvents()
-
-
-        Me.ResumeLayout()
-        Me.Refresh()
-        Me.Cursor = Cursors.Default
-
     End Sub
 
 #End Region
