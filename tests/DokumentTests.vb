@@ -59,15 +59,6 @@ Public Class DokumentTests
         Return aktfrmHaupt.MdiChildren.OfType(Of frmPDF).Last()
     End Function
 
-    Private Shared Sub Warten(bedingung As Func(Of Boolean))
-        Dim bis = Now.AddSeconds(20)
-        While Not bedingung() AndAlso Now < bis
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(bedingung())
-    End Sub
-
     Private Shared Function Teil(Of T As Control)(frm As Form, strName As String) As T
         Return CType(frm.Controls.Find(strName, True)(0), T)
     End Function

@@ -42,15 +42,6 @@ Public Class HauptTests
         Warten(Function() modGlobals.bolSYSStartReady)
     End Sub
 
-    Private Shared Sub Warten(bedingung As Func(Of Boolean))
-        Dim ende As Date = Now.AddSeconds(30)
-        While Not bedingung() AndAlso Now < ende
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(bedingung())
-    End Sub
-
     ''' <summary>What the licence check would have set for a valid licence of the test data.</summary>
     Private Sub HinterDerLizenzpruefung()
         modGlobals.strSYSIDProduktgruppe = TestData.IDProduktgruppe

@@ -208,10 +208,7 @@ Public Class LizenzTests
                 Dim frm As New frmLizenzAssistentLoeschen
                 frm.aktLizenzPur = New clsLizenzPur("", "", "", "", "", "")
                 frm.Show()
-                Dim datEnde As Date = Now.AddSeconds(10)
-                While frm.dgLizenzen.Rows.Count = 0 And Now < datEnde
-                    Application.DoEvents()
-                End While
+                TestData.Warten(Function() frm.dgLizenzen.Rows.Count > 0)
 
                 Dim aktZeilen = frm.dgLizenzen.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().ToList()
                 Assert.Equal(2, aktZeilen.Count)

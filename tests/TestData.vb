@@ -106,4 +106,15 @@ Public Module TestData
         File.WriteAllText(strDatei, sb.ToString(), Text.Encoding.ASCII)
     End Sub
 
+    ''' <summary>Lets the program's events run until the condition holds (at most 30 s), and asserts it.</summary>
+    Public Sub Warten(bedingung As Func(Of Boolean))
+        Dim ende As Date = Now.AddSeconds(30)
+        While Not bedingung() AndAlso Now < ende
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        System.Windows.Forms.Application.DoEvents()
+        Assert.True(bedingung())
+    End Sub
+
 End Module

@@ -75,16 +75,6 @@ Public Class WebUpdateTests
         Return frm.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, args)
     End Function
 
-    ''' <summary>Lets the form's events run until the condition holds (at most 30 s).</summary>
-    Private Shared Sub Warten(bedingung As Func(Of Boolean))
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until bedingung() OrElse sw.Elapsed.TotalSeconds > 30
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Job 28: the connection test reaches the service through the proxy setting.</summary>
     <Fact>
     Public Sub VerbindungstestErreichtDenService()
