@@ -34,9 +34,15 @@ Module modShowSplashScreen
         ' Same wait as for printing: the window closes only once bolAktPDFGetOpen is False, and
         ' DoEvents keeps it painted meanwhile.
         Do While bolAktPDFGetOpen
-            Application.DoEvents()
             ' Mono's windows are not safe from two threads: this one pumps seldom, so the two
-            ' threads rarely handle the same window's messages at once.
+            ' threads rarely handle the same window's messages at once, and when they do, the
+            ' message that the other thread's window changed under it is dropped here instead of
+            ' ending the program.
+            Try
+                Application.DoEvents()
+            Catch ex As NullReferenceException
+            Catch ex As InvalidOperationException
+            End Try
             Thread.Sleep(50)
         Loop
 
