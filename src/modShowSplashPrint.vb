@@ -28,16 +28,7 @@ Module modShowSplashPrint
         ' Spins until bolAktPDFGetPrint is False; these DoEvents calls are what keep the window
         ' painted and responsive.
         Do While bolAktPDFGetPrint
-            ' Mono's windows are not safe from two threads: this one pumps seldom, so the two
-            ' threads rarely handle the same window's messages at once, and when they do, the
-            ' message that the other thread's window changed under it is dropped here instead of
-            ' ending the program.
-            Try
-                Application.DoEvents()
-            Catch ex As NullReferenceException
-            Catch ex As InvalidOperationException
-            End Try
-            Thread.Sleep(50)
+            SplashNachrichtenVerarbeiten()
         Loop
 
         fSplash.Close()

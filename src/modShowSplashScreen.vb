@@ -34,16 +34,7 @@ Module modShowSplashScreen
         ' Same wait as for printing: the window closes only once bolAktPDFGetOpen is False, and
         ' DoEvents keeps it painted meanwhile.
         Do While bolAktPDFGetOpen
-            ' Mono's windows are not safe from two threads: this one pumps seldom, so the two
-            ' threads rarely handle the same window's messages at once, and when they do, the
-            ' message that the other thread's window changed under it is dropped here instead of
-            ' ending the program.
-            Try
-                Application.DoEvents()
-            Catch ex As NullReferenceException
-            Catch ex As InvalidOperationException
-            End Try
-            Thread.Sleep(50)
+            SplashNachrichtenVerarbeiten()
         Loop
 
         fSplash.Close()
@@ -51,5 +42,17 @@ Module modShowSplashScreen
         myThread = Nothing
 
 
+    End Sub
+
+    ' Mono's windows are not safe from two threads: the splash threads pump seldom, so the two
+    ' threads rarely handle the same window's messages at once, and when they do, the message
+    ' that the other thread's window changed under it is dropped here instead of ending the program.
+    Friend Sub SplashNachrichtenVerarbeiten()
+        Try
+            Application.DoEvents()
+        Catch ex As NullReferenceException
+        Catch ex As InvalidOperationException
+        End Try
+        Thread.Sleep(50)
     End Sub
 End Module
