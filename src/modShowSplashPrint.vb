@@ -9,8 +9,7 @@ Module modShowSplashPrint
     Dim myThread As Threading.Thread
     Sub OpenSplashSPrintBGW()
 
-        myThread = New Thread(AddressOf MakeSplashPDFPrintThread)
-        myThread.Start()
+        myThread = SplashThreadStarten(AddressOf MakeSplashPDFPrintThread)
     End Sub
 
     Private Sub MakeSplashPDFPrintThread()
@@ -25,6 +24,7 @@ Module modShowSplashPrint
         fSplash.lblNachrichten.Refresh()
         Application.DoEvents()
         fSplash.Refresh()
+        bolSplashGezeigt = True
         ' Spins until bolAktPDFGetPrint is False; these DoEvents calls are what keep the window
         ' painted and responsive.
         Do While bolAktPDFGetPrint

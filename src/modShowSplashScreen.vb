@@ -8,8 +8,7 @@ Module modShowSplashScreen
     Dim myThread As Threading.Thread
     Sub OpenSplashScreenBGW()
 
-        myThread = New Thread(AddressOf MakeSplashScreenThread)
-        myThread.Start()
+        myThread = SplashThreadStarten(AddressOf MakeSplashScreenThread)
     End Sub
 
     Private Sub MakeSplashScreenThread()
@@ -31,6 +30,7 @@ Module modShowSplashScreen
 
         Application.DoEvents()
         fSplash.Refresh()
+        bolSplashGezeigt = True
         ' Same wait as for printing: the window closes only once bolAktPDFGetOpen is False, and
         ' DoEvents keeps it painted meanwhile.
         Do While bolAktPDFGetOpen
@@ -44,15 +44,22 @@ Module modShowSplashScreen
 
     End Sub
 
-    ' Mono's windows are not safe from two threads: the splash threads pump seldom, so the two
-    ' threads rarely handle the same window's messages at once, and when they do, the message
-    ' that the other thread's window changed under it is dropped here instead of ending the program.
+    ' Mono's windows and its text drawing (libgdiplus) are not safe from two threads at once. The
+    ' caller waits until the splash thread has shown and painted its window; under Mono the splash
+    ' thread then only waits, and the main thread's pump takes its window's messages.
+    Friend bolSplashGezeigt As Boolean
+    Friend Function SplashThreadStarten(ByVal Splash As ThreadStart) As Thread
+        bolSplashGezeigt = False
+        Dim neuerThread As New Thread(Splash)
+        neuerThread.Start()
+        Do Until bolSplashGezeigt
+            Thread.Sleep(10)
+        Loop
+        Return neuerThread
+    End Function
+
     Friend Sub SplashNachrichtenVerarbeiten()
-        Try
-            Application.DoEvents()
-        Catch ex As NullReferenceException
-        Catch ex As InvalidOperationException
-        End Try
+        If Type.GetType("Mono.Runtime") Is Nothing Then Application.DoEvents()
         Thread.Sleep(50)
     End Sub
 End Module
