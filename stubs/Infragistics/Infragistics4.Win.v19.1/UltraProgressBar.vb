@@ -1,6 +1,7 @@
 ' Stand-in for the library Infragistics4.Win.v19.1 (Infragistics.Win.UltraWinProgressBar): own code,
 ' not the vendor's. A Windows Forms progress bar that draws its Text over the bar, with
-' [Completed], [Range] and [Percent] filled in.
+' [Completed], [Range] and [Percent] filled in. Value, Maximum and Text may be set from any thread
+' (the web update's worker sets them); the bar changes on its own thread.
 
 Namespace Infragistics.Win.UltraWinProgressBar
 
@@ -18,6 +19,7 @@ Namespace Infragistics.Win.UltraWinProgressBar
                 Return _wert
             End Get
             Set(value As Integer)
+                If InvokeRequired Then BeginInvoke(Sub() Me.Value = value) : Return
                 _wert = value
                 MyBase.Value = Math.Max(Minimum, Math.Min(value, Maximum))
                 Invalidate()
@@ -29,6 +31,7 @@ Namespace Infragistics.Win.UltraWinProgressBar
                 Return MyBase.Maximum
             End Get
             Set(value As Integer)
+                If InvokeRequired Then BeginInvoke(Sub() Me.Maximum = value) : Return
                 MyBase.Maximum = value
                 Me.Value = _wert
             End Set
@@ -51,6 +54,7 @@ Namespace Infragistics.Win.UltraWinProgressBar
                 Return MyBase.Text
             End Get
             Set(value As String)
+                If InvokeRequired Then BeginInvoke(Sub() Me.Text = value) : Return
                 MyBase.Text = value
                 Invalidate()
             End Set
