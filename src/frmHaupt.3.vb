@@ -768,8 +768,8 @@ Partial Public Class frmHaupt
         bolDatenlesenNochmals = True
         While bolDatenlesenNochmals
             bolDatenlesenNochmals = False
-            aktFRMSplash = New frmSplash
-            aktFRMSplash.Show()
+            aktFRMSplash = New frmSplash With {.TopMost = False}
+            aktFRMSplash.Show(Me)
             aktFRMSplash.lblNachrichten.Text = "Daten werden geladen"
             aktFRMSplash.lblNachrichten.Refresh()
             Application.DoEvents()

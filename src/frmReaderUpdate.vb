@@ -325,7 +325,7 @@ Public Class frmReaderUpdate
             Me.aktLizenzPur.Status = "Close"
             Me.Close()
 
-        Else
+        ElseIf Not cancelled Then
             Me.lblNachrichten.Text = "Download erfolgreich" & vbNewLine & vbNewLine & "Installation starten in wenigen Augenblicken."
             butProxy.Visible = False
             butAbbruch.Visible = False

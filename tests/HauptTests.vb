@@ -83,7 +83,11 @@ Public Class HauptTests
 
     <Fact>
     Public Sub StartLaedtDieDatenUndDieLizenzpruefungLehntAb()
+        ' no message box of the start opens below an always-on-top splash
+        Dim unterSplash As New List(Of Boolean)
+        antwort.Beim = Sub(box) unterSplash.Add(CType(frm.GetType().GetField("aktFRMSplash", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), Form).TopMost AndAlso Not box.TopMost)
         Starten()
+        Assert.Equal({False, False}, unterSplash.ToArray())
         Assert.Equal(strPfad, modGlobals.strSYSDBPfad)
         Assert.True(modGlobals.aktSYSDatenpfad.bolClientPfad)
         Assert.Equal(1, modGlobals.dtLizenzen.Rows.Count)

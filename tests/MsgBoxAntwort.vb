@@ -12,6 +12,8 @@ Public Class MsgBoxAntwort
 
     Public ReadOnly Meldungen As New List(Of String)
     Private ReadOnly timAntwort As New Timer With {.Interval = 100}
+    ''' <summary>Runs for each message box before it is answered, to look at the windows around it.</summary>
+    Public Beim As Action(Of Form)
 
     Public Sub New(Optional ByVal antwort As DialogResult = DialogResult.OK, Optional ByVal dialoge As Type() = Nothing)
         Dim typen As New List(Of Type) From {GetType(SeltaTia.frmMSGBoxNoLizenz)}
@@ -21,6 +23,7 @@ Public Class MsgBoxAntwort
                 For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If frm.GetType().Name = "MessageBoxForm" Then
                         Meldungen.Add(CStr(frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
+                        Beim?.Invoke(frm)
                         frm.DialogResult = antwort
                         frm.Close()
                     ElseIf typen.Contains(frm.GetType()) AndAlso frm.Visible Then

@@ -196,4 +196,27 @@ Public Class WebUpdateTests
         Assert.Equal("Installationsprogramm 9.9.1", File.ReadAllText(strDatei))
     End Sub
 
+    ''' <summary>Job 35: an installer the server no longer has is reported as a server problem, not as done.</summary>
+    <Fact>
+    Public Sub ReaderUpdateMeldetFehlgeschlagenenDownload()
+        Dim strOrdner As String = Path.Combine(strServer.Value, "Reader", "9.9.2")
+        Directory.CreateDirectory(strOrdner)
+        File.WriteAllText(Path.Combine(strOrdner, "MISALORReaderSetup.exe"), "Installationsprogramm 9.9.2")
+        Try
+            Using frm As New SeltaTia.frmReaderUpdate
+                frm.aktLizenzPur = New SeltaTia.clsLizenzPur("", "", "", "", "", "")
+                frm.Show()
+                Warten(Function() frm.lblNachrichten.Text.Contains("(9.9.2)"))
+                File.Delete(Path.Combine(strOrdner, "MISALORReaderSetup.exe"))
+                Aufruf(frm, "butWeiter_Click", frm, EventArgs.Empty)
+                Dim bgw As BackgroundWorker = CType(frm.GetType().GetProperty("BackgroundWorker1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), BackgroundWorker)
+                Warten(Function() Not bgw.IsBusy)
+                Assert.StartsWith("Es ist ein Serverproblem aufgetreten!", frm.lblNachrichten.Text)
+                Assert.Equal("", frm.aktLizenzPur.Status)
+            End Using
+        Finally
+            Directory.Delete(strOrdner, True)
+        End Try
+    End Sub
+
 End Class
