@@ -218,6 +218,25 @@ Public Class DokumentTests
         Assert.Equal(O2S.Components.PDFView4NET.UserInteractiveWorkMode.None, pv.WorkMode)
     End Sub
 
+    ''' <summary>
+    ''' An entry above the top zoom is capped to 6400 % and the page is drawn there (libgdiplus
+    ''' failed on text scaled that far, and the program ended).
+    ''' </summary>
+    <Fact>
+    Public Sub HoechsterZoomZeigtSeite()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Dim pv = Ansicht(frm)
+        Eingabe(frm, "txtZoomProzent", "9000")
+        Assert.Equal("6400 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        ' the view is scrolled into the page's first word, "Einleitung" (18 pt at 72 pt from the left)
+        pv.AutoScrollPosition = New Point(6000, 5000)
+        Assert.Equal(New Point(-6000, -5000), pv.AutoScrollPosition)
+        Using bmp As New Bitmap(pv.Width, pv.Height)
+            pv.DrawToBitmap(bmp, pv.ClientRectangle)
+            Assert.True(Enumerable.Range(0, bmp.Width).Any(Function(x) bmp.GetPixel(x, bmp.Height \ 2).R < 100))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SeitenlayoutUndDrehen()
         Dim frm = Oeffnen("A1.pdf", "A-1")

@@ -209,12 +209,18 @@ Namespace O2S.Components.PDFView4NET
                     If auswahl IsNot Nothing AndAlso auswahl.Contains(i) Then g.FillRectangle(blau, Woerter(i).Value)
                 Next
             End Using
+            ' the words are drawn at their shown size under the map without its scale: libgdiplus
+            ' fails on text the map itself scales far (12 pt at 6400 %), not on as large a font
+            Dim s = CSng(Math.Sqrt(m.Elements(0) ^ 2 + m.Elements(1) ^ 2))
+            Dim ohneMassstab = m.Clone()
+            ohneMassstab.Scale(1 / s, 1 / s)
+            g.Transform = ohneMassstab
             Dim schriften As New Dictionary(Of Single, Font)
             For i = 0 To Woerter.Count - 1
                 Dim gr = Math.Max(1, CSng(Math.Round(Schriftgroessen(i))))
-                If Not schriften.ContainsKey(gr) Then schriften(gr) = New Font(FontFamily.GenericSansSerif, gr, GraphicsUnit.World)
+                If Not schriften.ContainsKey(gr) Then schriften(gr) = New Font(FontFamily.GenericSansSerif, gr * s, GraphicsUnit.World)
                 Dim r = Woerter(i).Value
-                g.DrawString(Woerter(i).Key, schriften(gr), Brushes.Black, r.X, r.Bottom - gr)
+                g.DrawString(Woerter(i).Key, schriften(gr), Brushes.Black, r.X * s, (r.Bottom - gr) * s)
             Next
             For Each f In schriften.Values
                 f.Dispose()
