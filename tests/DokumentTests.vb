@@ -534,8 +534,16 @@ Public Class DokumentTests
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Werkzeug(frm, "mnuAnzeigeAusReader")
         Assert.Null(frm.MdiParent)
-        Warten(Function() frm.MainUltraToolbarsManager.Tools("mnuAnzeigeInReader").SharedProps.Visible)
-        Werkzeug(frm, "mnuAnzeigeInReader")
+        Warten(Function() frm.MainUltraToolbarsManager.Tools("mnuAnzeigeInReader").SharedProps.Visible AndAlso Form.ActiveForm Is frm)
+        ' an X error on the way back hangs the program where Mono's report of it fails (mono --debug)
+        Dim ausgabe As New StringWriter, konsole = Console.Out
+        Console.SetOut(ausgabe)
+        Try
+            Werkzeug(frm, "mnuAnzeigeInReader")
+        Finally
+            Console.SetOut(konsole)
+        End Try
+        Assert.DoesNotContain("X11 Error", ausgabe.ToString())
         Assert.Same(aktfrmHaupt, frm.MdiParent)
         Warten(Function() frm.MainUltraToolbarsManager.Tools("mnuAnzeigeAusReader").SharedProps.Visible)
     End Sub

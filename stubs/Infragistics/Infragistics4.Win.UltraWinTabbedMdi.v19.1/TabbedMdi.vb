@@ -116,6 +116,18 @@ Namespace Infragistics.Win.UltraWinTabbedMdi
                     If h.Target IsNot Nothing AndAlso h.Target.GetType().Name = "MdiWindowManager" Then liste.RemoveHandler(schluessel, h)
                 Next
             Next
+            AddHandler e.Control.ParentChanged, AddressOf KindZurueck
+        End Sub
+
+        ' A floated child set back (MdiParent again) comes with its top-level window, which Mono makes anew
+        ' inside the MDI area only after the area has stacked its windows, that one among them (X error
+        ' BadMatch; where Mono's report of it fails, as under mono --debug, Xlib stays locked and the
+        ' program hangs). The window is made anew as soon as the child is in the area.
+        Private Sub KindZurueck(sender As Object, e As EventArgs)
+            Dim kind = DirectCast(sender, Form)
+            If Not TypeOf kind.Parent Is MdiClient Then Return
+            RemoveHandler kind.ParentChanged, AddressOf KindZurueck
+            If kind.IsHandleCreated Then GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(kind, Nothing)
         End Sub
 
         Private Sub Knopf_MouseDown(sender As Object, e As MouseEventArgs)
