@@ -140,6 +140,22 @@ Public Class HauptTests
         Assert.Equal(strPfad, modGlobals.strSYSDBPfad)
     End Sub
 
+    ''' <summary>
+    ''' The shortcuts of tools that sit only on the hidden toolbars, pressed as the form gets a key
+    ''' (Mono hands it to ProcessCmdKey): Ctrl+O opens frmOeffnen, Ctrl+Q ends the program.
+    ''' </summary>
+    <Fact>
+    Public Sub TastenkuerzelOeffnenUndBeenden()
+        Starten()
+        Dim taste = Function(k As Keys) GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Message.Create(frm.Handle, &H100, New IntPtr(k And Keys.KeyCode), IntPtr.Zero), k})
+        Using dialoge As New MsgBoxAntwort(DialogResult.OK, {GetType(frmOeffnen)})
+            Assert.True(taste(Keys.Control Or Keys.O))
+            Assert.Equal({"frmOeffnen"}, dialoge.Meldungen.ToArray())
+        End Using
+        taste(Keys.Control Or Keys.Q)
+        Assert.True(frm.IsDisposed)
+    End Sub
+
     <Fact>
     Public Sub FensterpositionWirdBeimSchliessenGespeichert()
         Starten()

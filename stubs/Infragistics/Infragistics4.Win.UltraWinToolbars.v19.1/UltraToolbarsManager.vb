@@ -2,7 +2,8 @@
 ' own code, not the vendor's. UltraToolbarsManager builds, in the top dock area of its form, a menu
 ' strip with one menu per ribbon tab (the tools of its groups) and below it a tool strip with the
 ' tools of the selected tab. Tools of one key share their SharedProps (Caption, Visible, Enabled,
-' Shortcut) and the Checked state; every change shows at once. A click raises ToolClick.
+' Shortcut) and the Checked state; every change shows at once. A click raises ToolClick, and so does
+' the shortcut of any tool of Tools while it is enabled.
 Imports System.ComponentModel
 Imports System.Collections.ObjectModel
 Imports Infragistics.Shared
@@ -551,6 +552,13 @@ Namespace Infragistics.Win.UltraWinToolbars
                     Next
                 Next
             End If
+            ' The tools on no tab (e.g. only on the hidden toolbars) sit in a menu that never shows,
+            ' so that their shortcuts raise ToolClick as well.
+            Dim verborgen As New ToolStripMenuItem With {.Available = False}
+            _reiter.Items.Add(verborgen)
+            For Each tool In Tools
+                If TypeOf tool IsNot PopupMenuTool AndAlso Not _eintraege.Any(Function(e) TypeOf e.Item Is ToolStripMenuItem AndAlso e.Tool?.Wurzel() Is tool) Then Hinzu(verborgen.DropDownItems, tool, Nothing, Nothing, False)
+            Next
             bereich.Controls.Add(_band)
             bereich.Controls.Add(_reiter)
             Anwenden()
@@ -615,10 +623,16 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Dim zustand = TryCast(e.Tool, StateButtonTool)
                 If zustand IsNot Nothing AndAlso menue IsNot Nothing Then menue.Checked = zustand.Checked
                 If zustand IsNot Nothing AndAlso knopf IsNot Nothing Then knopf.Checked = zustand.Checked
-                If menue IsNot Nothing AndAlso props.Shortcut <> Shortcut.None Then menue.ShortcutKeys = CType(props.Shortcut, Keys)
+                If menue IsNot Nothing AndAlso menue.ShortcutKeys <> CType(props.Shortcut, Keys) Then
+                    ' Mono's ToolStripManager only takes the shortcut of an item added to its menu with it
+                    menue.ShortcutKeys = CType(props.Shortcut, Keys)
+                    Dim liste = menue.Owner.Items, stelle = liste.IndexOf(menue)
+                    liste.RemoveAt(stelle)
+                    liste.Insert(stelle, menue)
+                End If
             Next
             Dim bereich = _reiter.Parent
-            bereich.Height = If(_reiter.Items.Count = 0, 0, _reiter.GetPreferredSize(Size.Empty).Height + _band.GetPreferredSize(Size.Empty).Height)
+            bereich.Height = If(Not Ribbon.Visible OrElse Ribbon.Tabs.Count = 0, 0, _reiter.GetPreferredSize(Size.Empty).Height + _band.GetPreferredSize(Size.Empty).Height)
         End Sub
     End Class
 
