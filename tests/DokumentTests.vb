@@ -443,6 +443,30 @@ Public Class DokumentTests
         Assert.Equal("Seite 2 fehlt", inhalt("ProblemTitel"))
     End Sub
 
+    ''' <summary>
+    ''' Empty editors as the program reads them: Enter in the cleared search boxes searches nothing,
+    ''' and Senden on a fresh problem report (no category chosen) sends it.
+    ''' </summary>
+    <Fact>
+    Public Sub LeereSucheUndFrischeProblemmeldung()
+        Dim frm = Oeffnen("A1.pdf", "A-1")
+        Rufe(frm, "txtSearch_EditorButtonClick", frm.txtSearch, New Infragistics.Win.UltraWinEditors.EditorButtonEventArgs(frm.txtSearch.ButtonsRight(0)))
+        Eingabe(frm, "txtSearch", "")
+        Eingabe(frm, "txtSuchen", "")
+        Assert.Equal(0, frm.tvVolltext.Nodes.Cast(Of Object).Count())
+        Dim strProxy = strSYSProxyServer
+        strSYSProxyServer = "127.0.0.1:8097"
+        Using antwort As New MsgBoxAntwort()
+            Im("frmProblemmeldung", Sub(f)
+                                         CType(f, frmProblemmeldung).butSchreiben.PerformClick()
+                                         f.Close()
+                                     End Sub)
+            Werkzeug(frm, "mnuAnzeigeProblemmeldung")
+            strSYSProxyServer = strProxy
+            Assert.Equal("Ihre Problemmeldung wurde erfolgreich übertragen! ", antwort.Meldungen.Single())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ProxyEinstellungenSpeichernUndLesen()
         Dim dlg As New frmOPTKonfiguration

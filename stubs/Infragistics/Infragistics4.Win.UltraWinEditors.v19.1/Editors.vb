@@ -14,7 +14,6 @@ Namespace Infragistics.Win.UltraWinEditors
         Private WithEvents _nullTextAppearance As Appearance
         Private WithEvents _buttonsRight As New EditorButtonsCollection
         Private WithEvents _nullLabel As New Label With {.Dock = DockStyle.Fill, .ForeColor = SystemColors.GrayText, .Visible = False}
-        Private _leerWert As Object
 
         Public Event EditorButtonClick As EventHandler(Of EditorButtonEventArgs)
         Public Event ValueChanged As EventHandler
@@ -81,13 +80,12 @@ Namespace Infragistics.Win.UltraWinEditors
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
 
-        ' The text; an empty box gives Nothing, or DBNull once DBNull was set.
+        ' The text; an empty box gives Nothing.
         Public Property Value As Object
             Get
-                Return If(Text = "", _leerWert, Text)
+                Return If(Text = "", Nothing, Text)
             End Get
             Set(value As Object)
-                _leerWert = If(IsDBNull(value), value, Nothing)
                 Text = If(value Is Nothing OrElse IsDBNull(value), "", value.ToString)
             End Set
         End Property
@@ -173,11 +171,11 @@ Namespace Infragistics.Win.UltraWinEditors
             MyBase.Items.AddRange(_items.ToArray())
         End Sub
 
-        ' The value of the chosen entry; DBNull when none is chosen. A value set before the list is
-        ' bound is chosen once it is; binding alone chooses nothing.
+        ' The value of the chosen entry; when none is chosen the Text, or Nothing in the DropDownList
+        ' style. A value set before the list is bound is chosen once it is; binding alone chooses nothing.
         Public Property Value As Object
             Get
-                If SelectedIndex < 0 Then Return DBNull.Value
+                If SelectedIndex < 0 Then Return If(DropDownStyle = ComboBoxStyle.DropDownList, Nothing, Text)
                 If DataSource IsNot Nothing Then Return SelectedValue
                 Return DirectCast(SelectedItem, ValueListItem).DataValue
             End Get
