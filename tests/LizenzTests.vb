@@ -193,6 +193,23 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
+    ''' Job 26: the wizard's 20 px high route buttons show their captions when the form paints them,
+    ''' so the route its messages name can be found.
+    ''' </summary>
+    <Fact>
+    Public Sub LizenzAssistent_NiedrigeKnoepfeZeigenIhreBeschriftung()
+        Using frm As New frmLizenzAssistent
+            For Each knopf In {frm.butTab1DBEingabe1, frm.butTab1DBEingabe2}
+                Using bild As New Drawing.Bitmap(knopf.Width, knopf.Height), g = Drawing.Graphics.FromImage(bild)
+                    g.Clear(Drawing.Color.White)
+                    GetType(Control).GetMethod("OnPaint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(knopf, {New PaintEventArgs(g, knopf.ClientRectangle)})
+                    Assert.True(Enumerable.Range(5, knopf.Width - 10).Count(Function(x) bild.GetPixel(x, knopf.Height \ 2).GetBrightness() < 0.5) > 10, knopf.Text)
+                End Using
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Job 27: the removal form lists the subscription licences of the data folder and the first
     ''' single licence, added as "Einzelbezug"; deactivating the chosen one asks the service, which
     ''' refuses, and the rows stay.

@@ -33,6 +33,15 @@ Namespace Infragistics.Win.Misc
                 Return ShowFocusRect AndAlso MyBase.ShowFocusCues
             End Get
         End Property
+
+        ' Mono lays a caption out only where a whole line fits 4 px inside each edge, so a low button
+        ' (the licence wizard's are 20 px high) would show none; its caption is drawn centred over the
+        ' full height, as the forms align it.
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If ClientSize.Height - 8 >= Font.Height Then Return
+            TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis)
+        End Sub
     End Class
 
     Public Class UltraLabel
