@@ -24,6 +24,18 @@ Public Class LizenzTests
         End Try
     End Sub
 
+    ''' <summary>frmDBEingabe, not yet shown, with strLokal stored as the local path (in MitEigenenSettings).</summary>
+    Private Shared Sub MitDBEingabe(strLokal As String, aktion As Action(Of frmDBEingabe))
+        MitEigenenSettings(
+            Sub()
+                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
+                Using frm As New frmDBEingabe
+                    frm.aktGeaendert = New clsGeaendert("", "", "", "")
+                    aktion(frm)
+                End Using
+            End Sub)
+    End Sub
+
     Private Const ABGELEHNT As String = "Die Lizenz wurde vom MISALOR-Service nicht bestätigt."
     Private Const NICHT_DEAKTIVIERT As String = "Die Lizenz konnte nicht deaktiviert werden"
 
@@ -35,11 +47,8 @@ Public Class LizenzTests
     Public Sub DBEingabe_ZeigtLokalenPfadUndSpeichertServerpfad()
         Dim strLokal As String = TestData.MakeDataFolder()
         Dim strServer As String = TestData.MakeEmptyDataFolder()
-        MitEigenenSettings(
-            Sub()
-                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
-                Dim frm As New frmDBEingabe
-                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+        MitDBEingabe(strLokal,
+            Sub(frm)
                 frm.Show()
                 Assert.Equal(strLokal, frm.txtPfad.Text)
                 Assert.Equal("lokal", frm.optDatenort.Value)
@@ -58,7 +67,6 @@ Public Class LizenzTests
                 Dim aktPfad As modGetCheckDatenpfad.DatenpfadAktiv = modGetCheckDatenpfad.CheckDatenpfad()
                 Assert.True(aktPfad.bolServerPfad)
                 Assert.Equal(Date.Today, aktPfad.datServerDatum)
-                frm.Dispose()
             End Sub)
     End Sub
 
@@ -69,11 +77,8 @@ Public Class LizenzTests
     <Fact>
     Public Sub DBEingabe_VerlaengertGespeicherteLizenz()
         Dim strLokal As String = TestData.MakeDataFolder()
-        MitEigenenSettings(
-            Sub()
-                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
-                Dim frm As New frmDBEingabe
-                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+        MitDBEingabe(strLokal,
+            Sub(frm)
                 Using antwort As New MsgBoxAntwort
                     frm.Show()
                     Assert.False(frm.butManuelleAktivierung.Visible)
@@ -85,7 +90,6 @@ Public Class LizenzTests
                     Assert.Equal("Folgende Felder müssen ausgefüllt werden:" & vbNewLine & vbNewLine & "Kundenname" & vbNewLine & "Ort" & vbNewLine & "Lizenzkey" & vbNewLine, antwort.Meldungen(1))
                 End Using
                 Assert.Equal("", frm.aktGeaendert.IDHaupt)
-                frm.Dispose()
             End Sub)
     End Sub
 
@@ -96,11 +100,8 @@ Public Class LizenzTests
     <Fact>
     Public Sub DBEingabe_ManuelleAktivierungLehntEingetippteFreischaltungAb()
         Dim strLokal As String = TestData.MakeEmptyDataFolder()
-        MitEigenenSettings(
-            Sub()
-                Assert.True(modGetSetRegistry.RegDatenschreiben(strLokal, strLokal, "", "", "", ""))
-                Dim frm As New frmDBEingabe
-                frm.aktGeaendert = New clsGeaendert("", "", "", "")
+        MitDBEingabe(strLokal,
+            Sub(frm)
                 Using antwort As New MsgBoxAntwort(DialogResult.OK, {GetType(frmInfoManuell)})
                     frm.Show()
                     Assert.True(frm.butManuelleAktivierung.Visible)
@@ -121,7 +122,6 @@ Public Class LizenzTests
                 Assert.Equal("", frm.txtIDMachine.Text)
                 Assert.Equal(0L, TestData.Scalar(strLokal, "MISALOR2", "SELECT COUNT(*) FROM staLizenzen"))
                 Assert.Equal("", frm.aktGeaendert.IDHaupt)
-                frm.Dispose()
             End Sub)
     End Sub
 
