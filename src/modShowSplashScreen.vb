@@ -30,14 +30,14 @@ Module modShowSplashScreen
 
         Application.DoEvents()
         fSplash.Refresh()
-        bolSplashGezeigt = True
+        SplashGezeigt(fSplash)
         ' Same wait as for printing: the window closes only once bolAktPDFGetOpen is False, and
         ' DoEvents keeps it painted meanwhile.
         Do While bolAktPDFGetOpen
             SplashNachrichtenVerarbeiten()
         Loop
 
-        fSplash.Close()
+        fSplash.Dispose()
         myThread.Abort()
         myThread = Nothing
 
@@ -57,6 +57,17 @@ Module modShowSplashScreen
         Loop
         Return neuerThread
     End Function
+
+    ' Under Mono a message box of the main thread is only as high as its owner, so an always-on-top
+    ' splash would cover it; there the splash stays above the active window as a window it owns.
+    Friend Sub SplashGezeigt(ByVal fSplash As Form)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Dim aktForm As Form = Form.ActiveForm
+            If aktForm IsNot fSplash Then fSplash.Owner = aktForm
+            fSplash.TopMost = False
+        End If
+        bolSplashGezeigt = True
+    End Sub
 
     Friend Sub SplashNachrichtenVerarbeiten()
         If Type.GetType("Mono.Runtime") Is Nothing Then Application.DoEvents()

@@ -554,6 +554,34 @@ Public Class DokumentTests
         dlg.Close()
     End Sub
 
+    <Fact>
+    Public Sub OeffnenDialogOhneDateiLaesstKeinenSplashStehen()
+        strSYSIDProduktgruppe = TestData.IDProduktgruppe
+        Dim dlg As New frmOeffnen With {.aktfrmHaupt = aktfrmHaupt}
+        Dim unterSplash As Boolean = True
+        Dim splashOffen As Boolean = True
+        Using antwort As New MsgBoxAntwort()
+            ' the box of the missing file does not open below the always-on-top splash
+            antwort.Beim = Sub(box) unterSplash = Application.OpenForms.OfType(Of frmSplashkl)().Any(Function(s) s.TopMost AndAlso Not box.TopMost)
+            Im("frmOeffnen", Sub(f)
+                                 ' the root of the tree carries no file of the data folder
+                                 dlg.tvInhalt.ActiveNode = dlg.tvInhalt.Nodes(0)
+                                 Rufe(dlg, "tvInhalt_DoubleClick", dlg.tvInhalt, EventArgs.Empty)
+                                 Dim ende As Date = Now.AddSeconds(10)
+                                 Do
+                                     Application.DoEvents()
+                                     Threading.Thread.Sleep(20)
+                                     splashOffen = Application.OpenForms.OfType(Of frmSplashkl)().Any(Function(s) Not s.IsDisposed AndAlso s.Visible)
+                                 Loop While (bolAktPDFGetOpen OrElse splashOffen) AndAlso Now < ende
+                                 dlg.Close()
+                             End Sub)
+            dlg.ShowDialog(aktfrmHaupt)
+            Assert.Equal({"Die gewünschte Datei konnte nicht gefunden werden!"}, antwort.Meldungen)
+        End Using
+        Assert.False(unterSplash)
+        Assert.False(splashOffen)
+    End Sub
+
     Private Shared Function KnotenMitTag(knoten As Infragistics.Win.UltraWinTree.TreeNodesCollection, strTag As String) As Infragistics.Win.UltraWinTree.UltraTreeNode
         For Each k As Infragistics.Win.UltraWinTree.UltraTreeNode In knoten
             If CStr(k.Tag) = strTag Then Return k
