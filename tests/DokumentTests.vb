@@ -567,12 +567,7 @@ Public Class DokumentTests
                                  ' the root of the tree carries no file of the data folder
                                  dlg.tvInhalt.ActiveNode = dlg.tvInhalt.Nodes(0)
                                  Rufe(dlg, "tvInhalt_DoubleClick", dlg.tvInhalt, EventArgs.Empty)
-                                 Dim ende As Date = Now.AddSeconds(10)
-                                 Do
-                                     Application.DoEvents()
-                                     Threading.Thread.Sleep(20)
-                                     splashOffen = Application.OpenForms.OfType(Of frmSplashkl)().Any(Function(s) Not s.IsDisposed AndAlso s.Visible)
-                                 Loop While (bolAktPDFGetOpen OrElse splashOffen) AndAlso Now < ende
+                                 splashOffen = Not Bis(Function() Not bolAktPDFGetOpen AndAlso Not Application.OpenForms.OfType(Of frmSplashkl)().Any(Function(s) Not s.IsDisposed AndAlso s.Visible), 10)
                                  dlg.Close()
                              End Sub)
             dlg.ShowDialog(aktfrmHaupt)

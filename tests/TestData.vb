@@ -108,13 +108,21 @@ Public Module TestData
 
     ''' <summary>Lets the program's events run until the condition holds (at most 30 s), and asserts it.</summary>
     Public Sub Warten(bedingung As Func(Of Boolean))
-        Dim ende As Date = Now.AddSeconds(30)
+        Assert.True(Bis(bedingung))
+    End Sub
+
+    ''' <summary>
+    ''' Lets the program's events run until the condition holds or the time is up, and gives the
+    ''' condition; for a modal loop, where a failed assertion would not reach the test.
+    ''' </summary>
+    Public Function Bis(bedingung As Func(Of Boolean), Optional sekunden As Integer = 30) As Boolean
+        Dim ende As Date = Now.AddSeconds(sekunden)
         While Not bedingung() AndAlso Now < ende
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
         System.Windows.Forms.Application.DoEvents()
-        Assert.True(bedingung())
-    End Sub
+        Return bedingung()
+    End Function
 
 End Module
