@@ -38,7 +38,7 @@ Public Class PDFSettingsManager
     Public Sub Save(ByVal pdfsettings As PDFSettings, ByVal fileName As String)
         If File.Exists(fileName) Then
             Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
-            Dim stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Write)
+            Using stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Write)
             ' Truncating first stops a shorter new XML from leaving trailing bytes of the old file
             ' behind.
             stream.SetLength(0)
@@ -46,12 +46,12 @@ Public Class PDFSettingsManager
             serializer.Serialize(stream, pdfsettings)
             ' Trims the file to exactly the bytes just serialized.
             stream.SetLength(stream.Position)
-            stream.Close()
+            End Using
         Else
             Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
-            Dim stream As Stream = File.Open(fileName, FileMode.Create, FileAccess.Write)
+            Using stream As Stream = File.Open(fileName, FileMode.Create, FileAccess.Write)
             serializer.Serialize(stream, pdfsettings)
-            stream.Close()
+            End Using
         End If
 
     End Sub
@@ -62,11 +62,11 @@ Public Class PDFSettingsManager
     ''' </summary>
     Public Function Load(ByVal fileName As String) As PDFSettings
         Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
-        Dim stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Read)
+        Using stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Read)
 
         Dim pdfsettings As PDFSettings = CType(serializer.Deserialize(stream), PDFSettings)
-        stream.Close()
         Return pdfsettings
+        End Using
     End Function
 
     ''' <summary>
