@@ -24,7 +24,7 @@ Public Class MISALORService
         Dim webRequest As System.Net.HttpWebRequest = MyBase.GetWebRequest(uri)
         If strSYSProxyServer <> "" Then
             If InStr(LCase(strSYSProxyServer), "https://") = 0 Then
-                strSYSProxyServer = Replace(strSYSProxyServer, "http://", "")
+                strSYSProxyServer = Replace(strSYSProxyServer, "http://", "", 1, -1, Microsoft.VisualBasic.CompareMethod.Text)
                 strSYSProxyServer = "http://" & strSYSProxyServer
             End If
 
