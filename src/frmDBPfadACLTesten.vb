@@ -46,6 +46,8 @@ Public Class frmDBPfadACLTesten
                 ' Lets pending paint messages run so the filled tabs show before layout resumes.
                 Application.DoEvents()
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' This sits outside the Try, so layout resumes even when a check throws.
