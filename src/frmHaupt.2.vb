@@ -501,6 +501,7 @@ Partial Public Class frmHaupt
 
                 Application.DoEvents()
                 Application.Exit()
+                Exit Sub
             End If
 
 
@@ -529,6 +530,7 @@ Partial Public Class frmHaupt
                         .StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
 
                         .ShowDialog(Me)
+                        .Dispose()
                     End With
 
                     ' An empty IDHaupt means the dialog gave no new path, so the current
