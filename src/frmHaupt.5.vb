@@ -425,7 +425,7 @@ Partial Public Class frmHaupt
             With tvInhalt.ActiveNode
                 Select Case .Tag
                     Case "I"
-                    Case "G"
+                    Case "G", "E"
                     Case Else
                         Me.SuspendLayout()
                         ListFillArtikel("Einzelbezug", intSYSAppLizenznummer)
