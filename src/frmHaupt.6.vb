@@ -70,7 +70,7 @@ Partial Public Class frmHaupt
 			NewForm.BringToFront() 'nach oben holen
 			
 		Catch ex As Exception
-			
+			MsgBox(ex.Message, MsgBoxStyle.Critical)
 		End Try
 		
 		Me.ResumeLayout()
@@ -744,6 +744,7 @@ ExitSub:
 		frmNeu.ControlBox = False
 		frmNeu.StartPosition = FormStartPosition.CenterParent
 		frmNeu.ShowDialog(Me)
+		frmNeu.Dispose()
 
 		' "JA" in IDHaupt means the CD update changed data. The old data is removed before the new
 		' load.
