@@ -226,9 +226,9 @@ Partial Public Class frmHaupt
 
     Public Sub CheckPurple(ByVal strID As String)
         For Each aktDGRow As UltraGridRow In dgArtikel.Rows
-            ' InStr matches by substring, so any row whose ID contains strID is marked. For
-            ' example, strID "12" also colours "112" and "A12B".
-            If InStr(aktDGRow.GetCellValue("IDArtikel").ToString, strID) > 0 Then
+            ' Only rows whose ID equals strID are marked. For example, strID "12" does not
+            ' colour "112" or "A12B".
+            If aktDGRow.GetCellValue("IDArtikel").ToString = strID Then
                 aktDGRow.Appearance.ForeColor = Color.Purple
             End If
         Next
@@ -236,7 +236,7 @@ Partial Public Class frmHaupt
         ' Only root nodes are checked here. CheckPurpleDetail then walks every descendant, so
         ' nodes at all depths get the same marking.
         For Each aktNode As UltraTreeNode In tvFavoriten.Nodes
-            If InStr(aktNode.DataKey, strID) > 0 Then
+            If Split(aktNode.DataKey, "|")(0) = strID Then
                 aktNode.Override.NodeAppearance.ForeColor = Color.Purple
                 aktNode.Override.NodeAppearance.FontData.Bold = DefaultableBoolean.False
             End If
@@ -258,7 +258,7 @@ Partial Public Class frmHaupt
 
     Private Sub CheckPurpleDetail(ByVal strID As String, ByRef tnAktuell As UltraTreeNode)
         For Each aktNode As UltraTreeNode In tnAktuell.Nodes
-            If InStr(aktNode.DataKey, strID) > 0 Then
+            If Split(aktNode.DataKey, "|")(0) = strID Then
                 aktNode.Override.NodeAppearance.ForeColor = Color.Purple
                 aktNode.Override.NodeAppearance.FontData.Bold = DefaultableBoolean.False
             End If
@@ -510,11 +510,12 @@ Partial Public Class frmHaupt
         Dim strLinkPDF As String = ""
         Dim strBezeichung As String
 
-        ' The rows are sorted newest first and each pass overwrites the values. So the link and
-        ' label kept are those of the earliest row dated on or before datPUBStichtag.
+        ' The rows are sorted newest first and the loop stops after the first row. So the link and
+        ' label kept are those of the latest row dated on or before datPUBStichtag.
         For Each aktDataRow As DataRow In aktDataRows
             strLinkPDF = aktDataRow("InhaltLink")
             strBezeichung = aktDataRow("Bezeichnung")
+            Exit For
         Next
 
         ' If no row qualifies, strLinkPDF stays empty and only the message is shown, so
