@@ -353,7 +353,7 @@ Public Class frmInhalt
         Next
     End Sub
     ''' <summary>
-    ''' Marks every tree node, at any depth, whose DataKey contains strID as viewed. In the document
+    ''' Marks every tree node, at any depth, whose DataKey holds the ID strID as viewed. In the document
     ''' list, grid rows are marked too.
     ''' </summary>
     Public Sub CheckPurple(ByVal strID As String)
@@ -365,9 +365,8 @@ Public Class frmInhalt
         For Each aktNode In tvInhalt.Nodes
 
             '* ID  Artikel
-            If InStr(aktNode.DataKey, strID) > 0 Then
-                ' The match is by substring, so an ID contained in a longer key also marks that
-                ' node.
+            If Split(aktNode.DataKey, "|")(0) = strID Then
+                ' The ID part of the key, before any "|", must equal strID exactly.
                 aktNode.Override.NodeAppearance.ForeColor = Color.Purple
                 aktNode.Override.NodeAppearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.False
                 aktNode.Override.NodeAppearance.FontData.Underline = Infragistics.Win.DefaultableBoolean.True
@@ -383,7 +382,7 @@ Public Class frmInhalt
 
                 ' Grid rows exist only in the document list view, so the other views skip this
                 ' part.
-                If InStr(aktRowDV.GetCellValue("IDArtikel").ToString, strID) > 0 Then
+                If aktRowDV.GetCellValue("IDArtikel").ToString = strID Then
                     aktRowDV.Appearance.ForeColor = Color.Purple
                 End If
 
@@ -400,7 +399,7 @@ Public Class frmInhalt
         For Each aktNode In tnAktuell.Nodes
 
             '* ID  Artikel
-            If InStr(aktNode.DataKey, strID) > 0 Then
+            If Split(aktNode.DataKey, "|")(0) = strID Then
                 aktNode.Override.NodeAppearance.ForeColor = Color.Purple
                 aktNode.Override.NodeAppearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.False
                 aktNode.Override.NodeAppearance.FontData.Underline = Infragistics.Win.DefaultableBoolean.True
@@ -790,13 +789,12 @@ Public Class frmInhalt
             aktDataRowS = dtArtikel.Select("IDArtikel='" & aktDataRow("ID") & "'", "")
             If aktDataRowS.Length > 0 Then
                 '* Artikel gefunden
-                bolFound = True
 
                 aktDataRowArtikel = aktDataRowS(0)
 
-                ' A row found in dtArtikel without LizenzOK still counts as found, but it keeps an
-                ' empty title, tag and key.
+                ' A row found in dtArtikel without LizenzOK does not count as found.
                 If aktDataRowArtikel("LizenzOK") = True Then
+                    bolFound = True
                     If aktDataRowArtikel("NUMMER") <> "" Then
                         strAktTitel = aktDataRowArtikel("NUMMER") & " - " & aktDataRowArtikel("Titel")
                     Else
@@ -1114,6 +1112,7 @@ Public Class frmInhalt
         '** only if set
         If strAktSuchenText = "" Then
             ' With no search text, nothing is searched and the current result page stays as it is.
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -1234,7 +1233,7 @@ Public Class frmInhalt
         aktText.Append("   font-size: 12px;").AppendLine()
         aktText.Append("   font-weight: bold;").AppendLine()
         aktText.Append("   color: #0d59ab;").AppendLine()
-        aktText.Append("        Text(-decoration) : none()").AppendLine()
+        aktText.Append("   text-decoration: none;").AppendLine()
         aktText.Append("}").AppendLine()
         aktText.Append("</style>").AppendLine()
         aktText.Append("</head>").AppendLine()
