@@ -434,7 +434,7 @@ Public Class frmLizenzAssistentLoeschen
         End Try
         ' Every row matching key, Registrierung and Freischaltung is marked deleted, so duplicates
         ' all go. Quotes are doubled because of DataTable filter syntax.
-        drAllDatarow = dtComDataTable.Select("Lizenzkey='" & Replace(strLizenzkey, "'", "''") & "' AND Registrierung='" & Replace(strRegistrierung, "'", "''") & "' AND Freischaltung='" & Replace(strFreischaltung, "'", "''") & "'", "")
+        drAllDatarow = dtComDataTable.Select("Lizenzkey='" & Replace(strLizenzkey, "'", "''") & "' AND ISNULL(Registrierung,'')='" & Replace(strRegistrierung, "'", "''") & "' AND ISNULL(Freischaltung,'')='" & Replace(strFreischaltung, "'", "''") & "'", "")
         For Each drComDatarow In drAllDatarow
             drComDatarow.Delete()
         Next
@@ -517,7 +517,7 @@ DatenschreibenExit:
         Finally
         End Try
         ' Same matching rule as the single-user branch, but applied to staLizenzen.
-        drAllDatarow = dtComDataTable.Select("Lizenzkey='" & Replace(strLizenzkey, "'", "''") & "' AND Registrierung='" & Replace(strRegistrierung, "'", "''") & "' AND Freischaltung='" & Replace(strFreischaltung, "'", "''") & "'", "")
+        drAllDatarow = dtComDataTable.Select("Lizenzkey='" & Replace(strLizenzkey, "'", "''") & "' AND ISNULL(Registrierung,'')='" & Replace(strRegistrierung, "'", "''") & "' AND ISNULL(Freischaltung,'')='" & Replace(strFreischaltung, "'", "''") & "'", "")
         For Each drComDatarow In drAllDatarow
             drComDatarow.Delete()
         Next
