@@ -343,7 +343,7 @@ Public Class frmLokalCDUpdate
     End Function
     Private Sub butMeldungenLogfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butMeldungenLogfile.Click
         Dim dlgSpeicher As New SaveFileDialog
-        Dim ObjStreamToFile As StreamWriter
+        Dim ObjStreamToFile As StreamWriter = Nothing
         Dim strDateiname As String
 
         dlgSpeicher.Filter = "LOG Dateien (*.log)|*.log"
@@ -368,6 +368,12 @@ Public Class frmLokalCDUpdate
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
             Finally
+                If ObjStreamToFile IsNot Nothing Then
+                    Try
+                        ObjStreamToFile.Dispose()
+                    Catch
+                    End Try
+                End If
                 Me.Cursor = Cursors.Default
             End Try
         End If
