@@ -316,6 +316,9 @@ Public Class frmLokalWebUpdate
         ' Both flags must be set before RunWorkerAsync: ReportProgress and CancelAsync throw
         ' InvalidOperationException when they are False. FormClosing avoids this by calling
         ' CancelAsync only while IsBusy.
+        pgbFile.Text = ""
+        pgbFile.Value = 0
+        pgbFile.Maximum = 0
         bgwCopyThread.WorkerReportsProgress = True
         bgwCopyThread.WorkerSupportsCancellation = True
         bgwCopyThread.RunWorkerAsync()
@@ -340,9 +343,6 @@ Public Class frmLokalWebUpdate
                 strCopyPgbDetailFileText = ""
                 intCopyPgbDetailFileValue = 0
                 intCopyPgbDetailFileMaximum = 0
-                pgbFile.Text = ""
-                pgbFile.Value = 0
-                pgbFile.Maximum = 0
 
                 ' Exceptions from the update are caught and shown here, so RunWorkerCompleted sees
                 ' them as a normal completion with e.Error left Nothing.
@@ -362,11 +362,11 @@ Public Class frmLokalWebUpdate
         pgbGesamt.Text = strCopyPgbGesamtText
         pgbGesamt.Value = CInt(intCopyPgbGesamtValue)
         pgbDetail.Text = strCopyPgbDetailText
-        pgbDetail.Value = CInt(intCopyPgbDetailValue)
         pgbDetail.Maximum = CInt(intCopyPgbDetailMaximum)
+        pgbDetail.Value = CInt(intCopyPgbDetailValue)
         pgbFile.Text = strCopyPgbDetailFileText
-        pgbFile.Value = CInt(intCopyPgbDetailFileValue)
         pgbFile.Maximum = CInt(intCopyPgbDetailFileMaximum)
+        pgbFile.Value = CInt(intCopyPgbDetailFileValue)
     End Sub
 
     Private Sub bgwCopyThread_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCopyThread.RunWorkerCompleted
@@ -424,8 +424,11 @@ Public Class frmLokalWebUpdate
                 End If
 
                 myStreamWriter = File.CreateText(ObjSaveDialog.FileName)
-                myStreamWriter.Write(txtLog.Text)
-                myStreamWriter.Close()
+                Try
+                    myStreamWriter.Write(txtLog.Text)
+                Finally
+                    myStreamWriter.Close()
+                End Try
 
             Catch Except As Exception
                 MsgBox(Except.Message, MsgBoxStyle.Critical)
