@@ -95,6 +95,7 @@ Public Class frmMISALORServiceTesten
 
         'modal darstellen
         frmNeu.ShowDialog(Me)
+        frmNeu.Dispose()
 
         'Proxy-Eigenschaften neu einlesen
         GetProxydaten()
