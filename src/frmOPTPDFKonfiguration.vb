@@ -213,7 +213,8 @@ Public Class frmOPTPDFKonfiguration
 
     Private Sub chk_CheckedChanged(sender As Object, e As EventArgs) Handles chkSYSPDFPrerenderDocumentPages.CheckedChanged, _
                                                                              chkPanListBackLaden.CheckedChanged, _
-                                                                             chkFormInhaltLaden.CheckedChanged
+                                                                             chkFormInhaltLaden.CheckedChanged, _
+                                                                             chkDokumenteStartLaden.CheckedChanged
         ' Ignores changes made while the form is being filled; see the Load handler.
         If Not bolAufbau Then
             sender.Appearance.ForeColor = Color.Red
