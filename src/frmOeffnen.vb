@@ -183,7 +183,7 @@ Public Class frmOeffnen
             Case "Ex"
                 MsgBox("Diese RVS wurde zurückgezogen", MsgBoxStyle.Information, "MISALOR Reader")
 
-            Case "0"
+            Case "0", "G"
                 Exit Sub
 
             Case "7"
@@ -229,14 +229,14 @@ Public Class frmOeffnen
                         Case "Ex"
                             MsgBox("Dieses Dokument wurde zurückgezogen", MsgBoxStyle.Information, "MISALOR Reader")
 
-                        Case "0"
+                        Case "0", "G"
                             Exit For
 
                         Case "7"
                             OpenRTF(crntNode.DataKey, aktfrmHaupt)
 
                         Case Else
-                            aktfrmHaupt.FindNode(tvInhalt.ActiveNode.DataKey)
+                            aktfrmHaupt.FindNode(crntNode.DataKey)
                             OpenPDF(crntNode.Tag, crntNode.Text, aktfrmHaupt, False)
 
                     End Select
