@@ -118,7 +118,7 @@ Partial Public Class frmPDF
 
             txtSuchen.Focus()
 
-            aktfrmHaupt.MakeRibbonTabSelect(Me)
+            If Not IsNothing(aktfrmHaupt) Then aktfrmHaupt.MakeRibbonTabSelect(Me)
         End If
     End Sub
 
