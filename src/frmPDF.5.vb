@@ -53,7 +53,11 @@ Partial Public Class frmPDF
             Dim lngNewZoom As Long
             If IsNumeric(Me.txtZoomProzent.Text) = True Then
                 ' eine gültige Zahl
-                lngNewZoom = CLng(Me.txtZoomProzent.Text)
+                Try
+                    lngNewZoom = CLng(Me.txtZoomProzent.Text)
+                Catch ex As OverflowException
+                    lngNewZoom = 0
+                End Try
                 ' Zero and negative entries are rejected and the current zoom is shown again;
                 ' entries above 6400 are capped in pdfPageView_ZoomChanged.
                 If lngNewZoom > 0 Then
@@ -249,10 +253,14 @@ Partial Public Class frmPDF
                 strAktSuchenText = ""
             End If
         End If
-        ' These lines run for every key press, not only Enter, and copy the text into txtSearch so
-        ' both boxes show the same search.
+        ' This runs for every key press, not only Enter, and copies the text into txtSearch once
+        ' the key has been applied, so both boxes show the same search.
+        Me.BeginInvoke(New Action(Of Control, Control)(AddressOf SuchenSpiegeln), txtSuchen, txtSearch)
+    End Sub
+
+    Private Sub SuchenSpiegeln(ByVal ctlVon As Control, ByVal ctlNach As Control)
         bolAufbau = True
-        txtSearch.Text = txtSuchen.Text
+        ctlNach.Text = ctlVon.Text
         bolAufbau = False
     End Sub
 
@@ -322,11 +330,9 @@ Partial Public Class frmPDF
                 strAktSuchenText = ""
             End If
         End If
-        ' These lines run for every key press, not only Enter, and copy the text into txtSuchen so
-        ' both boxes show the same search.
-        bolAufbau = True
-        txtSuchen.Text = txtSearch.Text
-        bolAufbau = False
+        ' This runs for every key press, not only Enter, and copies the text into txtSuchen once
+        ' the key has been applied, so both boxes show the same search.
+        Me.BeginInvoke(New Action(Of Control, Control)(AddressOf SuchenSpiegeln), txtSearch, txtSuchen)
     End Sub
 
     Private Sub txtSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged, txtSuchen.TextChanged
