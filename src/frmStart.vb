@@ -618,7 +618,7 @@ Public Class frmStart
                     ' without clearing bolAufbau. RunWorkerCompleted clears it instead.
                     Dim b() As Byte = System.Convert.FromBase64String(strCopyHTMLText)
                     strCopyHTMLText = System.Text.Encoding.UTF8.GetString(b)
-                    Me.webStartWerbung.DocumentText = strCopyHTMLText
+                    Me.Invoke(New Action(Of String)(AddressOf SetStartDocumentText), strCopyHTMLText)
                 Else
                     Try
                         Dim html As System.IO.Stream
@@ -627,7 +627,7 @@ Public Class frmStart
                         html = asm.GetManifestResourceStream("SeltaTia.htmlStartReader2.html")
 
 
-                        Me.webStartWerbung.DocumentStream = html
+                        Me.Invoke(New Action(Of System.IO.Stream)(AddressOf SetStartDocumentStream), html)
                     Catch ex As Exception
 
                     End Try
@@ -643,6 +643,12 @@ Public Class frmStart
         Finally
         End Try
 
+    End Sub
+    Private Sub SetStartDocumentText(ByVal text As String)
+        Me.webStartWerbung.DocumentText = text
+    End Sub
+    Private Sub SetStartDocumentStream(ByVal stream As System.IO.Stream)
+        Me.webStartWerbung.DocumentStream = stream
     End Sub
     Private Sub bgwCopyThread_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bgwCopyThread.ProgressChanged
 

@@ -106,6 +106,8 @@ Public Class WebUpdateTests
     <Fact>
     Public Sub StartseiteKommtVomServer()
         Using frm As New SeltaTia.frmStart
+            ' the window exists, as when Load starts the worker; DoWork hands the page to it
+            Dim hwnd As IntPtr = frm.Handle
             Dim bgw As BackgroundWorker = CType(frm.GetType().GetProperty("bgwCopyThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), BackgroundWorker)
             bgw.WorkerReportsProgress = True
             Aufruf(frm, "bgwCopyThread_DoWork", bgw, New DoWorkEventArgs(Nothing))
