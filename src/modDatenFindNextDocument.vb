@@ -55,6 +55,9 @@ Module modDatenFindNextDocument
                     bolPrevFound = True
                     Continue For
                 End If
+                If strArtNexttId = "" Then
+                    Exit For
+                End If
                 GetNextIDArtikel = strArtNexttId
 
                 If MessageBox.Show("Sie sind am Anfang des Dokumentes angelangt." & vbCrLf & vbCrLf & _
