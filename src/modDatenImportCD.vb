@@ -49,10 +49,14 @@ Module modDatenImportCD
             myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
             myConnMISALOR02.Open()
         Catch ex As Exception
+            If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
+            If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         End Try
 
+        ' A step that throws closes both connections; the exception is passed on.
+        Try
         frmAktFileCopy.proDateien.Value = 0
         ' 11 covers nine table steps in phase one and one index step in each of phases two and
         ' three. Value is later set up to 11, so a smaller Maximum would make those assignments
@@ -114,6 +118,8 @@ Module modDatenImportCD
             myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
             myConnMISALOR02.Open()
         Catch ex As Exception
+            If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
+            If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         End Try
@@ -145,6 +151,8 @@ Module modDatenImportCD
             myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
             myConnMISALOR02.Open()
         Catch ex As Exception
+            If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
+            If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         End Try
@@ -165,6 +173,11 @@ Module modDatenImportCD
         myConnMISALOR01.Dispose()
         myConnMISALOR02.Close()
         myConnMISALOR02.Dispose()
+        Catch
+            myConnMISALOR01.Dispose()
+            myConnMISALOR02.Dispose()
+            Throw
+        End Try
 
         ' This line is reached whenever all three pairs could connect. A step that gave up on its
         ' read inside a phase does not change the result.
@@ -232,7 +245,7 @@ Module modDatenImportCD
             Next
             LineNeu.EndEdit()
             ' Exceptions from here to the end of the sub are not caught locally. They leave
-            ' MakeDatenImportCD while both connections are still open.
+            ' MakeDatenImportCD, which closes both connections.
             TabellenNeu.Rows.Add(LineNeu)
         Next
 
