@@ -34,11 +34,14 @@ Module modDatenimportMISALOR01
             myConnMISALOR02.Open()
 
         Catch ex As Exception
+            If myConnMISALOR01 IsNot Nothing Then myConnMISALOR01.Dispose()
+            If myConnMISALOR02 IsNot Nothing Then myConnMISALOR02.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             MakeDatenimportMISALOR01 = False
             Exit Function
         End Try
 
+        Try
         ' The source path is passed on so that the article document files can be found next to the
         ' source database.
         MakeArtikel(strMISALOR01Pfad)
@@ -53,11 +56,13 @@ Module modDatenimportMISALOR01
         MakeProduktgruppe()
         MakeSoftwareClient()
 
-        ' Reached only when every copy step above returned without an exception.
+        Finally
+        ' Runs whether or not a copy step above throws an exception.
         myConnMISALOR01.Close()
         myConnMISALOR01.Dispose()
         myConnMISALOR02.Close()
         myConnMISALOR02.Dispose()
+        End Try
 
         MakeDatenimportMISALOR01 = True
     End Function
