@@ -232,6 +232,7 @@ Module modDatumDaten
                 dbAdapterLizenzen.UpdateCommand = dbCommandBuilder.GetUpdateCommand()
                 dbAdapterLizenzen.Update(dtLizenzen)
                 dtLizenzen.AcceptChanges()
+                SetDBLastUpdateDatum = True
                 dbCommandBuilder.Dispose()
                 dbAdapterLizenzen.Dispose()
 
@@ -362,6 +363,7 @@ Module modDatumDaten
                 dbAdapterLizenzen.UpdateCommand = dbCommandBuilder.GetUpdateCommand()
                 dbAdapterLizenzen.Update(dtAppLizenzen)
                 dtAppLizenzen.AcceptChanges()
+                SetDBLastAppUpdateDatum = True
                 dbCommandBuilder.Dispose()
                 dbAdapterLizenzen.Dispose()
 
