@@ -18,24 +18,24 @@ Module modExtractDBFile
             Select Case strResourceName
                 Case "MISALOR2"
                     Using output As MemoryStream = New MemoryStream(My.Resources.MISALOR2)
-                        Dim fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
-                        output.WriteTo(fileStream)
-                        fileStream.Close()
-                        fileStream.Dispose()
+                        Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
+                            output.WriteTo(fileStream)
+                            fileStream.Close()
+                        End Using
                     End Using
                 Case "FGSVIG"
                     Using output As MemoryStream = New MemoryStream(My.Resources.FGSVIG)
-                        Dim fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
-                        output.WriteTo(fileStream)
-                        fileStream.Close()
-                        fileStream.Dispose()
+                        Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
+                            output.WriteTo(fileStream)
+                            fileStream.Close()
+                        End Using
                     End Using
                 Case "FGSVIS"
                     Using output As MemoryStream = New MemoryStream(My.Resources.FGSVIS)
-                        Dim fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
-                        output.WriteTo(fileStream)
-                        fileStream.Close()
-                        fileStream.Dispose()
+                        Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
+                            output.WriteTo(fileStream)
+                            fileStream.Close()
+                        End Using
                     End Using
                 Case Else
                     Exit Function
