@@ -9,7 +9,8 @@ Module modForm
     Public Sub OpenForm(ByVal strFormName As String, ByVal frmAktuell As Form)
 
         If FormIsLoaded(strFormName, frmAktuell) = False Then
-            Dim childForm As New Form
+            Dim childForm As Form = CType(Activator.CreateInstance(Type.GetType("SeltaTia." & strFormName)), Form)
+            childForm.Name = strFormName
             childForm.MdiParent = frmAktuell
             childForm.ControlBox = False
             childForm.StartPosition = FormStartPosition.CenterParent
