@@ -81,9 +81,9 @@ Module modGetCheckDatenpfad
 				If objFind.bolTreffer = True Then
 					objDatenpfadAktiv.strServerPfad = objFind.strServerPfad
 					objDatenpfadAktiv.strOfflinePfad = objFind.strOfflinePfad
-					' Only "NO" skips the parse. Any other value must match "MMyyyydd" exactly,
+					' Only "NO" or an empty value skips the parse. Any other value must match "MMyyyydd" exactly,
 					' that is month, four-digit year, then day.
-					If objFind.strServerDatum <> "NO" Then
+					If objFind.strServerDatum <> "NO" And objFind.strServerDatum <> "" Then
 						objDatenpfadAktiv.datServerDatum = Date.ParseExact(objFind.strServerDatum, "MMyyyydd", New System.Globalization.DateTimeFormatInfo())
 					End If
 					objDatenpfadAktiv.bolServerPfad = True
@@ -154,7 +154,7 @@ Module modGetCheckDatenpfad
 				dsDatenbanken.AcceptChanges()
 				
 				'Schreiben
-				Datenschreiben()
+				WriteServerConnection = Datenschreiben()
 				
 				'Dataset freigeben
                 dsDatenbanken.Dispose()
@@ -357,7 +357,7 @@ Module modGetCheckDatenpfad
                 Else
                     strServer = strServer & "|" & dtrNewRow("Pfad")
                 End If
-                If strOffline = "" Then
+                If InStr(strServer, "|") = 0 Then
                     If dtrNewRow("Pfad") <> "" Then
                         strOffline = strOffline & dtrNewRow("Offline")
                     Else
@@ -371,7 +371,7 @@ Module modGetCheckDatenpfad
                         strOffline = strOffline & "|NO"
                     End If
                 End If
-                If strDatum = "" Then
+                If InStr(strServer, "|") = 0 Then
                     If dtrNewRow("Pfad") <> "" Then
                         strDatum = strDatum & dtrNewRow("Last")
                     Else
@@ -438,9 +438,9 @@ Module modGetCheckDatenpfad
         For Each dtrDatei In dsDatenbanken.Tables("staServer").Rows
             If dtrDatei("Pfad") = strAktPfad Then
                 objFind.bolTreffer = True
-                objFind.strServerDatum = dtrDatei("Last")
+                objFind.strServerDatum = dtrDatei("Last").ToString()
                 objFind.strServerPfad = dtrDatei("Pfad")
-                objFind.strOfflinePfad = dtrDatei("Offline")
+                objFind.strOfflinePfad = dtrDatei("Offline").ToString()
                 Exit For
             End If
         Next dtrDatei
@@ -462,7 +462,7 @@ Module modGetCheckDatenpfad
         objFind.strOfflinePfad = ""
 
         For Each dtrDatei In dsDatenbanken.Tables("staServer").Rows
-            If dtrDatei("Offline") = strAktPfad Then
+            If dtrDatei("Offline").ToString() = strAktPfad Then
                 objFind.bolTreffer = True
                 objFind.strServerDatum = dtrDatei("Last")
                 objFind.strServerPfad = dtrDatei("Pfad")
