@@ -24,8 +24,9 @@ Module modGetDriveInformation
         ' The first two characters give the WMI key, for example "C:" from "C:\"; a shorter name
         ' (a mount point such as "/") is taken whole.
         strDrive = "Win32_LogicalDisk='" + Left(strDrive, 2) + "'"
-        Dim driveTyp As New ManagementObject(strDrive)
-        GetDriveType = [Enum].Parse(GetType(DriveType), driveTyp("DriveType").ToString())
+        Using driveTyp As New ManagementObject(strDrive)
+            GetDriveType = [Enum].Parse(GetType(DriveType), driveTyp("DriveType").ToString())
+        End Using
     End Function
 
     Public Sub MakeGetDrives()

@@ -9,6 +9,7 @@ Namespace Global.System.Management
     ''' starts with it; DriveType gives its type in WMI's codes (the same numbers as IO.DriveType).
     ''' </summary>
     Public Class ManagementObject
+        Implements IDisposable
 
         Private ReadOnly strPfad As String
 
@@ -30,6 +31,10 @@ Namespace Global.System.Management
                 Throw New ManagementException("Not found")
             End Get
         End Property
+
+        ' Holds nothing that needs releasing.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
 End Namespace
