@@ -16,6 +16,7 @@ Module modRTFForm
         AktfrmRTF.ControlBox = True
         AktfrmRTF.StartPosition = FormStartPosition.CenterParent
         AktfrmRTF.ShowDialog(parentForm)
+        AktfrmRTF.Dispose()
 
     End Function
 
