@@ -35,6 +35,7 @@ Module modSuchen
             MsgBox(x.Message)
             Return DoSearchIndex
         End Try
+        Try
 
         strSearchNeu = ""
         strSearchNeu = Trim(strSearch)
@@ -85,6 +86,7 @@ Module modSuchen
 
         Catch x As Exception
             MsgBox(x.Message)
+            Return DoSearchIndex
         Finally
             adapterGesamt.Dispose()
             cmdGesamt.Dispose()
@@ -266,8 +268,10 @@ Module modSuchen
         tabGesamt.Columns.Remove("Inhalt")
         tabGesamt.AcceptChanges()
 
+        Finally
         myConn.Close()
         myConn.Dispose()
+        End Try
 
         Return DoSearchIndex
     End Function
@@ -281,13 +285,13 @@ Module modSuchen
     End Function
 
     ''' <summary>
-    ''' strSearch is used as a regular expression, not literal text. The "([%])" groups from
+    ''' strSearch is matched as literal text, except that the "([%])" groups from
     ''' DoSearchIndex match a literal percent sign. Matches are counted case-insensitively and do
     ''' not overlap.
     ''' </summary>
     Private Function CountSearchPhrase(ByVal strSearch As String, ByVal strFind As String) As Integer
         Dim matches As MatchCollection
-        matches = Regex.Matches(strFind, strSearch, RegexOptions.IgnoreCase)
+        matches = Regex.Matches(strFind, Regex.Escape(strSearch).Replace(Regex.Escape("([%])"), "([%])"), RegexOptions.IgnoreCase)
         Return matches.Count
     End Function
 
@@ -322,7 +326,7 @@ Module modSuchen
         If intPos > 50 Then
             Dim offset As Long = intPos - 50
             GetSnippet = GetSnippet.Substring(offset, GetSnippet.Length - offset)
-            intPos = GetSnippet.IndexOf(strSearch)
+            intPos = GetSnippet.IndexOf(strSearch, StringComparison.OrdinalIgnoreCase)
             prae = "..."
         End If
 
@@ -339,11 +343,11 @@ Module modSuchen
             Return GetSnippet
         End If
 
-        GetSnippet = GetSnippet.Substring(0, 150)
         Dim nach As String = GetSnippet.Substring(150, GetSnippet.Length - 150)
+        GetSnippet = GetSnippet.Substring(0, 150)
         intSpace = nach.IndexOf(" ")
         If intSpace > 0 And intSpace < 15 Then
-            nach = nach.Substring(intSpace, nach.Length - intSpace)
+            nach = nach.Substring(0, intSpace)
         Else
             nach = ""
         End If
@@ -405,8 +409,8 @@ Module modSuchen
         Catch x As Exception
             MsgBox(x.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            adapterAssSearch.Dispose()
-            cmdAssSearch.Dispose()
+            If adapterAssSearch IsNot Nothing Then adapterAssSearch.Dispose()
+            If cmdAssSearch IsNot Nothing Then cmdAssSearch.Dispose()
         End Try
 
         myConn.Close()
@@ -451,11 +455,11 @@ Module modSuchen
         strSearch1 = ""
         strSearch2 = ""
 
-        ' "*" counts as a word separator for the split. Two adjacent spaces give an empty word
-        ' whose pattern "%%" matches every page of the document.
+        ' "*" counts as a word separator for the split. Empty words from adjacent separators
+        ' are dropped.
         strSearch1 = Replace(strSearch, "*", " ")
 
-        arrSearch = Split(strSearch1, " ")
+        arrSearch = strSearch1.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
         lngSearch = 0
         strSearch1 = Replace(strSearch, " ", "%")
