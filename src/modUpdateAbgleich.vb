@@ -132,8 +132,8 @@ Module modUpdateAbgleich
         Dim rowNew As DataRow
         ' Only indexes 1 to 9 are used; slots 0 and 10 stay empty.
         Dim strTables(10) As String
-        ' j is Short, so a table with more than 32768 matching rows overflows in the loop.
-        Dim i, j As Short
+        ' j is Integer, so it can count every matching row of a table.
+        Dim i, j As Integer
         Dim drTemp() As DataRow
 
         strTables(1) = "vgProduktgruppe"
