@@ -37,6 +37,7 @@ Module modUpdateAppGetClientDaten
         If bolMakeMD5Lokal = True Then
             Call MakeLocalMD5()
         End If
+        Return True
     End Function
 
     Private Function WriteAppLizenzenArtikel() As String
@@ -179,7 +180,11 @@ Module modUpdateAppGetClientDaten
                     ' e.g. C:\Daten plus docs\a.pdf.
                     bolExist = IO.File.Exists(strSYSDBPfad & "\" & strMediaPfad)
                     If bolExist = True Then
-                        strMd5 = MD5FileHash(strSYSDBPfad & "\" & strMediaPfad)
+                        Try
+                            strMd5 = MD5FileHash(strSYSDBPfad & "\" & strMediaPfad)
+                        Catch oEx As Exception
+                            strMd5 = ""
+                        End Try
                         drArtikel("md5FGDCheck") = strMd5
                     Else
                         drArtikel("md5FGDCheck") = ""
@@ -198,7 +203,7 @@ Module modUpdateAppGetClientDaten
             ' This returns the rows changed by the hash column to Unchanged.
             dsUpdate.Tables("staArtikel").AcceptChanges()
         Catch oEx As Exception
-
+            MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         End Try
         ' After an exception, earlier rows keep their hashes and AcceptChanges is skipped, but the
         ' form is still closed here.
