@@ -94,10 +94,10 @@ Module modUpdateAppLSAbgleich
 							drClient(dcServer.ColumnName) = False
 							drClient.EndEdit()
 						End If
-						If IsDBNull(drClient(dcServer.ColumnName)) = True Then
-							drClient.BeginEdit()
-							drClient(dcServer.ColumnName) = False
-							drClient.EndEdit()
+						If IsDBNull(drServer(dcServer.ColumnName)) = True Then
+							drServer.BeginEdit()
+							drServer(dcServer.ColumnName) = False
+							drServer.EndEdit()
 						End If
 					End If
 					' Null strings on both sides become "", so null and "" never count as a
