@@ -48,13 +48,14 @@ Module modUpdateAppLSClientSchreiben
         strAktOfflinePfad = strOfflinePfad
 
         ' An exception not caught inside a step ends the run here, and the later steps do not run.
+        Try
         WriteLizenzen()
         WriteAppLizenzenArtikel()
         WriteNews()
         WriteLink()
         WriteStruktur()
 
-
+        Finally
         myConnData.Close()
         myConnIndex.Close()
         myConnSeitenIndex.Close()
@@ -62,7 +63,7 @@ Module modUpdateAppLSClientSchreiben
         myConnData.Dispose()
         myConnIndex.Dispose()
         myConnSeitenIndex.Dispose()
-
+        End Try
 
     End Function
 
@@ -100,9 +101,9 @@ Module modUpdateAppLSClientSchreiben
             WriteFile.strMeldung = "Datei " & strTitel & " ist nicht vorhanden"
         Else
             Dim strFGDTMP As String = strFilename & ".tmp"
-            Dim fsInput As Stream = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
+            Using fsInput As Stream = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
             ' FileMode.Create overwrites an existing local copy of the file.
-            Dim fsOutput As Stream = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
+            Using fsOutput As Stream = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
 
             Dim bytes(1023) As Byte
             Dim numBytesRead As Integer = bytes.Length
@@ -119,6 +120,8 @@ Module modUpdateAppLSClientSchreiben
 
             fsInput.Close()
             fsOutput.Close()
+            End Using
+            End Using
             System.IO.File.SetAttributes(strAktOfflinePfad & "\" & strFilename, 0)
 
             subMeldung("Datei " & strTitel & " korrekt übertragen")
