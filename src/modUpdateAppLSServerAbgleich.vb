@@ -81,7 +81,7 @@ Module modUpdateAppLSServerAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -105,7 +105,7 @@ Module modUpdateAppLSServerAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -130,7 +130,7 @@ Module modUpdateAppLSServerAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -155,7 +155,7 @@ Module modUpdateAppLSServerAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -179,7 +179,7 @@ Module modUpdateAppLSServerAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
     End Function
