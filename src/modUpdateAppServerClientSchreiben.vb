@@ -52,9 +52,9 @@ Module modUpdateAppServerClientSchreiben
             myConnSeitenIndex = New OleDbConnection(strConnectionSeitenIndexWrite)
             myConnSeitenIndex.Open()
         Catch ex As Exception
-            myConnData.Dispose()
-            myConnIndex.Dispose()
-            myConnSeitenIndex.Dispose()
+            If myConnData IsNot Nothing Then myConnData.Dispose()
+            If myConnIndex IsNot Nothing Then myConnIndex.Dispose()
+            If myConnSeitenIndex IsNot Nothing Then myConnSeitenIndex.Dispose()
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
@@ -85,6 +85,7 @@ Module modUpdateAppServerClientSchreiben
         strLokalFreischaltkey = strFreischaltkey
         strLokalMachineID = strMachineID
 
+        Try
         WriteAppLizenzenArtikel()
         If bgwCopyThread.CancellationPending Then
             myConnData.Dispose()
@@ -111,12 +112,14 @@ Module modUpdateAppServerClientSchreiben
 
         WriteStruktur()
 
+        Finally
         myConnData.Close()
         myConnIndex.Close()
         myConnSeitenIndex.Close()
         myConnData.Dispose()
         myConnIndex.Dispose()
         myConnSeitenIndex.Dispose()
+        End Try
 
     End Function
 
@@ -170,8 +173,9 @@ Module modUpdateAppServerClientSchreiben
             If aktUpdateWebFileDaten.bolInOrdnung Then
                 subMeldung("Download" & " von " & GetFileSizeKB(aktUpdateWebFileDaten.dblFileSize) & " für die Datei " & aktUpdateWebFileDaten.strName)
             Else
-                ' When the service marks the file as not in order, both fields stay empty, so the
-                ' caller sees no message.
+                ' When the service marks the file as not in order, strIDIndex stays empty and
+                ' strMeldung is set, so the caller skips the row.
+                wcWrtieClient.strMeldung = "Fehlerhafte Übertragung"
                 Return wcWrtieClient
             End If
 
@@ -320,6 +324,7 @@ Module modUpdateAppServerClientSchreiben
                 Dim readBuffer As Byte() = New Byte(4095) {}
                 Dim chunkLength As Long
 
+                Try
                 'Download des Files
                 Do
                     chunkLength = testResponse.GetResponseStream.Read(readBuffer, 0, 4096)
@@ -334,6 +339,11 @@ Module modUpdateAppServerClientSchreiben
                     Windows.Forms.Application.DoEvents()
                     writeStream.Write(readBuffer, 0, chunkLength)
                 Loop
+                Catch
+                    writeStream.Close()
+                    testResponse.Close()
+                    Throw
+                End Try
 
                 testResponse.GetResponseStream.Close()
                 writeStream.Close()
