@@ -42,18 +42,21 @@ Module modUpdateCDClientSchreiben
         ' The steps run in a fixed sequence: product groups, tables of contents with their files,
         ' news, links, then article groups, search terms, their assignments and articles with
         ' their files.
-        WriteProduktgruppe()
-        WriteInhalt()
-        WriteNews()
-        WriteLink()
-        WriteStruktur()
-
-        myConnData.Close()
-        myConnIndex.Close()
-        myConnSeitenIndex.Close()
-        myConnData.Dispose()
-        myConnIndex.Dispose()
-        myConnSeitenIndex.Dispose()
+        Try
+            WriteProduktgruppe()
+            WriteInhalt()
+            WriteNews()
+            WriteLink()
+            WriteStruktur()
+            WriteUpdateCDClient = True
+        Finally
+            myConnData.Close()
+            myConnIndex.Close()
+            myConnSeitenIndex.Close()
+            myConnData.Dispose()
+            myConnIndex.Dispose()
+            myConnSeitenIndex.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -101,21 +104,26 @@ Module modUpdateCDClientSchreiben
             Dim aktTmpStream As System.IO.Stream
 
             aktStream = System.IO.File.Open(strAktCDPfad & "\" & strFilename, IO.FileMode.Open, IO.FileAccess.Read)
-            ' FileMode.Create overwrites an existing local file of the same name, so the previous
-            ' document is replaced in place.
-            aktTmpStream = System.IO.File.Open(strSYSDBPfad & "\" & strFilename, IO.FileMode.Create, IO.FileAccess.Write)
-
-            Dim Buffer(1023) As Byte
-            Dim Bytes As Integer = Buffer.Length
-            ' The copy runs in blocks of at most 1024 bytes until Read returns 0 at the end of the
-            ' stream.
-            Do
-                Bytes = aktStream.Read(Buffer, 0, Bytes)
-                If Bytes = 0 Then Exit Do
-                aktTmpStream.Write(Buffer, 0, Bytes)
-            Loop
-            aktStream.Close()
-            aktTmpStream.Close()
+            Try
+                ' FileMode.Create overwrites an existing local file of the same name, so the previous
+                ' document is replaced in place.
+                aktTmpStream = System.IO.File.Open(strSYSDBPfad & "\" & strFilename, IO.FileMode.Create, IO.FileAccess.Write)
+                Try
+                    Dim Buffer(1023) As Byte
+                    Dim Bytes As Integer = Buffer.Length
+                    ' The copy runs in blocks of at most 1024 bytes until Read returns 0 at the end of the
+                    ' stream.
+                    Do
+                        Bytes = aktStream.Read(Buffer, 0, Bytes)
+                        If Bytes = 0 Then Exit Do
+                        aktTmpStream.Write(Buffer, 0, Bytes)
+                    Loop
+                Finally
+                    aktTmpStream.Close()
+                End Try
+            Finally
+                aktStream.Close()
+            End Try
             ' Sets the attribute flags of the local copy to none.
             System.IO.File.SetAttributes(strSYSDBPfad & "\" & strFilename, CType(0, System.IO.FileAttributes))
 
