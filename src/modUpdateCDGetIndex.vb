@@ -46,6 +46,7 @@ Module modUpdateCDGetIndex
 
         Catch excError As Exception
             structResult.strMeldung = excError.Message
+            If myConnIGDatenDB IsNot Nothing Then myConnIGDatenDB.Dispose()
             Return structResult
         End Try
 
