@@ -50,6 +50,7 @@ Module modUpdateGetClientDaten
         If bolMakeMD5Lokal = True Then
             Call MakeLocalMD5()
         End If
+        GetUpdateClientDaten = True
     End Function
 
     Private Function WriteProduktgruppe() As String
@@ -255,7 +256,7 @@ Module modUpdateGetClientDaten
         Dim bolExist As Boolean
         Dim frmFortschritt As frmMD5Fortschritt
 
-        If dsUpdate.Tables("staArtikel").Rows.Count = 0 Then
+        If dsUpdate.Tables.Contains("staArtikel") = False OrElse dsUpdate.Tables("staArtikel").Rows.Count = 0 Then
             Exit Sub
         End If
 
