@@ -154,19 +154,18 @@ Module modUpdateLSAbgleich
                 For Each drclCol In dsServer.Tables("staLizenzen").Columns
                     'Prüfen, ob dynamische Datenfelder identisch sind
                     If drclCol.DataType.ToString = "System.Boolean" Then
-                        ' A DBNull Boolean on the client becomes False. The server side is not
-                        ' normalised, so a DBNull server Boolean next to a client False still
-                        ' counts as a change.
+                        ' A DBNull Boolean becomes False on both sides, so a DBNull server
+                        ' Boolean next to a client False does not count as a change.
                         If IsDBNull(drNaviC(drclCol.ColumnName)) Then
                             drNaviC.BeginEdit()
                             drNaviC(drclCol.ColumnName) = False
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -306,10 +305,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -416,10 +415,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -528,10 +527,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -651,10 +650,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -773,10 +772,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -897,10 +896,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -1020,10 +1019,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
@@ -1140,10 +1139,10 @@ Module modUpdateLSAbgleich
                             drNaviC.EndEdit()
                         End If
 
-                        If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                            drNaviC.BeginEdit()
-                            drNaviC(drclCol.ColumnName) = False
-                            drNaviC.EndEdit()
+                        If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                            drNaviS.BeginEdit()
+                            drNaviS(drclCol.ColumnName) = False
+                            drNaviS.EndEdit()
                         End If
                     End If
 
