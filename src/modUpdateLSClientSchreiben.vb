@@ -121,6 +121,7 @@ Module modUpdateLSClientSchreiben
         strAktOfflinePfad = strOfflinePfad
 
         '--- Übergebe einzelne Tabellen
+        Try
         Call WriteProduktgruppe()
 
         ' The steps run in this order: product groups, tables of contents, news and links.
@@ -134,6 +135,9 @@ Module modUpdateLSClientSchreiben
 
         Call WriteStruktur()
 
+        WriteUpdateLSClient = True
+
+        Finally
         '--- Connection schließen
         myConnData.Close()
         myConnIndex.Close()
@@ -141,6 +145,7 @@ Module modUpdateLSClientSchreiben
         myConnData.Dispose()
         myConnIndex.Dispose()
         myConnSeitenIndex.Dispose()
+        End Try
 
     End Function
 
@@ -195,6 +200,8 @@ Module modUpdateLSClientSchreiben
             ' leaves the local copy untouched. FileMode.Create below then truncates any existing
             ' local copy.
             objFile = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
+            objNewFile = Nothing
+            Try
             objNewFile = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
 
             ReDim mybytebuffer(1023)
@@ -209,8 +216,10 @@ Module modUpdateLSClientSchreiben
                 If blocksread = 0 Then Exit Do
                 objNewFile.Write(mybytebuffer, 0, blocksread)
             Loop
+            Finally
             objFile.Close()
-            objNewFile.Close()
+            If objNewFile IsNot Nothing Then objNewFile.Close()
+            End Try
 
             ' Clears every attribute on the local copy, read-only included, so the file does not
             ' block a later overwrite with FileMode.Create.
