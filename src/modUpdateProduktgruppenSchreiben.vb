@@ -24,6 +24,7 @@ Module modUpdateProduktgruppenSchreiben
             oleConn = New OleDb.OleDbConnection(strConnectionWrite)
             oleConn.Open()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OKOnly, "BRARIRA Reader")
             Exit Function
         End Try
 
@@ -81,6 +82,7 @@ Module modUpdateProduktgruppenSchreiben
             ' database.
             oleDA.Update(dt)
             dt.AcceptChanges()
+            WriteProduktgruppenUpdate = True
             oleCB.Dispose()
             oleDA.Dispose()
 
