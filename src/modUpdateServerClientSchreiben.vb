@@ -98,6 +98,7 @@ Module modUpdateServerClientSchreiben
             myConnData.Close()
             myConnIndex.Close()
             myConnSeitenIndex.Close()
+            WriteUpdateServerClient = True
 
         Catch ex As Exception
             ' An exception in any step skips all remaining steps. Rows written by earlier steps
@@ -146,8 +147,9 @@ Module modUpdateServerClientSchreiben
                 subMeldung("Download von " & modFilesize.GetFileSizeKB(webFileDaten.dblFileSize) & " für die Datei " & webFileDaten.strName)
             Else
                 ' When the service reports the file as not available, nothing is downloaded and ua
-                ' comes back with both fields still empty. This jump also bypasses the progress
-                ' reset at the end.
+                ' comes back with a failure message and an empty strIDIndex. This jump also
+                ' bypasses the progress reset at the end.
+                ua.strMeldung = "Fehlerhafte Übertragung"
                 GoTo EndeWriteFile
             End If
             Dim strID As String = ""
@@ -306,6 +308,7 @@ Module modUpdateServerClientSchreiben
                 Dim intLenBytes As Long
                 Dim intProzent As Long
 
+                Try
                 Do
                     bytesRead = responseStream.Read(data, 0, 4096)
                     If bytesRead = 0 Then
@@ -324,8 +327,11 @@ Module modUpdateServerClientSchreiben
 
                     fstrm.Write(data, 0, CInt(bytesRead))
                 Loop
-                responseStream.Close()
-                fstrm.Close()
+                Finally
+                    responseStream.Close()
+                    fstrm.Close()
+                    res.Close()
+                End Try
 
                 Dim fiDateiDownload As New System.IO.FileInfo(strFilenameNewTemp)
                 ' The reference is dblFileSize from UpdateGetFileDaten, not the HTTP
