@@ -153,11 +153,11 @@ Module modWebWerbungStart
                 ' Pipe-separated key=value pairs with a trailing pipe, encrypted as one string.
                 strCryptText = "ID" & "|"
                 strCryptText = strCryptText & "strName=" & strClientKunde & "|"
-                strCryptText = strCryptText & "strOrt=" & strSYSOrt & "|"
+                strCryptText = strCryptText & "strOrt=" & strClientOrt & "|"
                 strCryptText = strCryptText & "strMachineID=" & strSYSMachineID & "|"
                 strCryptText = strCryptText & "strLizenzkey=" & strClientLizenzkey & "|"
                 strCryptText = strCryptText & "strRegistrierkey=" & strClientRegistrierkey & "|"
-                strCryptText = strCryptText & "strFreischaltkey=" & strSYSFreischaltkey & "|"
+                strCryptText = strCryptText & "strFreischaltkey=" & strClientFreischaltkey & "|"
                 strCryptText = strCryptText & "strClientRechnerName=" & strClientRechnerName & "|"
                 strCryptText = strCryptText & "strClientDomainName=" & strClientDomainName & "|"
                 strCryptText = strCryptText & "strClientUserName=" & strClientUserName & "|"
@@ -202,7 +202,13 @@ Module modWebWerbungStart
                 Dim receiveStream As Stream = m_resp.GetResponseStream()
                 Dim encode As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
                 Dim readStream As New StreamReader(receiveStream, encode)
-                frmAktStart.strCopyHTMLText = readStream.ReadToEnd
+                Try
+                    frmAktStart.strCopyHTMLText = readStream.ReadToEnd
+                Catch
+                    readStream.Close()
+                    m_resp.Close()
+                    Throw
+                End Try
                 m_resp.GetResponseStream.Close()
             End If
             m_resp.Close()
