@@ -204,6 +204,9 @@ Public Class DokumentTests
         Assert.Equal(150.0, pv.Zoom)
         Eingabe(frm, "txtZoomProzent", "0")
         Assert.Equal("150 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
+        ' a number too large for a Long is refused in the same way
+        Eingabe(frm, "txtZoomProzent", "99999999999999999999")
+        Assert.Equal("150 %", Teil(Of Control)(frm, "txtZoomProzent").Text)
         ' the page fits the view's width, then its height (points to pixels: 96 / 72)
         Werkzeug(frm, "mnuAnzeigeFensterbreite")
         Assert.InRange(612 * pv.Zoom / 75, pv.ClientSize.Width - 60, pv.ClientSize.Width)
@@ -545,6 +548,12 @@ Public Class DokumentTests
         strSYSIDProduktgruppe = TestData.IDProduktgruppe
         Dim dlg As New frmOeffnen With {.aktfrmHaupt = aktfrmHaupt}
         dlg.Show()
+        Using antwort As New MsgBoxAntwort()
+            ' a double-click on a group folder opens no document
+            dlg.tvInhalt.ActiveNode = KnotenMitTag(dlg.tvInhalt.Nodes, "G")
+            Rufe(dlg, "tvInhalt_DoubleClick", dlg.tvInhalt, EventArgs.Empty)
+            Assert.Empty(antwort.Meldungen)
+        End Using
         Dim artikel = KnotenMitTag(dlg.tvInhalt.Nodes, "A-2|A2.pdf")
         Assert.StartsWith("Lieferbedingungen Gesteinskörnungen (", artikel.Text)
         dlg.tvInhalt.ActiveNode = artikel

@@ -226,6 +226,12 @@ Public Class HauptTests
         frm.butSuchen.PerformClick()
         Dim frmSuche = frm.MdiChildren.OfType(Of frmInhalt)().FirstOrDefault()
         Assert.NotNull(frmSuche)
+        ' the search text is counted as plain text, a parenthesis included
+        TestData.Exec(strPfad, "FGSVIG", "UPDATE staArtikelInhalt SET Inhalt = 'Splitt und Kies (Körnung 2/32)' WHERE IDArtikel = 'A-2'")
+        frm.chkSearchHaeufigkeit.Checked = True
+        frm.txtVolltextSuchen.Text = "Kies (Körnung"
+        frm.butSuchen.PerformClick()
+        Assert.Contains("Kies (Körnung 2/32)", frmSuche.webSuchergebnis.Text)
     End Sub
 
     <Fact>
