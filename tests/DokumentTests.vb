@@ -5,7 +5,7 @@ Imports SeltaTia
 Imports SeltaTia.modGlobals
 
 ''' <summary>
-''' The document window frmPDF and the dialogs around it (JOBS 13-24). The program starts on a data
+''' The document window frmPDF and the dialogs around it. The program starts on a data
 ''' folder the test made (its licence messages answered); each test begins behind the article
 ''' licence check: the product group rows as a passed check leaves them, then ShowPDF as OpenPDF
 ''' calls it.

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports SeltaTia
 
 ''' <summary>
-''' The main window (JOBS 1-12), started as the program starts it: Settings.xml names a data folder
+''' The main window, started as the program starts it: Settings.xml names a data folder
 ''' made by the test, frmHaupt is shown and its start timer loads the data.
 ''' </summary>
 Public Class HauptTests

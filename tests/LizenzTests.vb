@@ -40,7 +40,7 @@ Public Class LizenzTests
     Private Const NICHT_DEAKTIVIERT As String = "Die Lizenz konnte nicht deaktiviert werden"
 
     ''' <summary>
-    ''' Job 25: the form shows the stored local path with its licence row, switches to a server
+    ''' The form shows the stored local path with its licence row, switches to a server
     ''' path and saves it; the next start reads the server path.
     ''' </summary>
     <Fact>
@@ -71,7 +71,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 25: a stored licence is renewed online and the service refuses with its message; after
+    ''' A stored licence is renewed online and the service refuses with its message; after
     ''' clearing, the empty fields get the form's message.
     ''' </summary>
     <Fact>
@@ -94,7 +94,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 25: without a licence row the manual activation is offered; the activation data are not
+    ''' Without a licence row the manual activation is offered; the activation data are not
     ''' made for a made-up key, and a typed unlock key is refused with the form's messages.
     ''' </summary>
     <Fact>
@@ -126,7 +126,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 26: a made-up key is refused; behind the key check the wizard sets up the data folder
+    ''' A made-up key is refused; behind the key check the wizard sets up the data folder
     ''' with the three empty databases and asks the service, which is not reached.
     ''' </summary>
     <Fact>
@@ -164,7 +164,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 26: the wizard's server choice, from a page whose button has the focus, stores the
+    ''' The wizard's server choice, from a page whose button has the focus, stores the
     ''' chosen server folder as the last path and ends with "Erfolg".
     ''' </summary>
     <Fact>
@@ -193,7 +193,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 26: the wizard's 20 px high route buttons show their captions when the form paints them,
+    ''' The wizard's 20 px high route buttons show their captions when the form paints them,
     ''' so the route its messages name can be found.
     ''' </summary>
     <Fact>
@@ -210,7 +210,7 @@ Public Class LizenzTests
     End Sub
 
     ''' <summary>
-    ''' Job 27: the removal form lists the subscription licences of the data folder and the first
+    ''' The removal form lists the subscription licences of the data folder and the first
     ''' single licence, added as "Einzelbezug"; deactivating the chosen one asks the service, which
     ''' refuses, and the rows stay.
     ''' </summary>

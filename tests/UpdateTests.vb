@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Jobs 31, 32, 34: update from a folder (CD), from a LAN server folder into the offline copy, and
+''' Update from a folder (CD), from a LAN server folder into the offline copy, and
 ''' the MD5 check of the local documents, each on data folders made from the template databases.
 ''' </summary>
 Public Class UpdateTests
@@ -53,7 +53,7 @@ Public Class UpdateTests
         End Try
     End Sub
 
-    ''' <summary>Job 31: the medium's new and changed articles, documents and index reach the data folder; the main window is told to reload.</summary>
+    ''' <summary>The medium's new and changed articles, documents and index reach the data folder; the main window is told to reload.</summary>
     <Fact>
     Public Sub CDUpdateBringtNeueUndGeaenderteArtikel()
         Dim strDaten As String = TestData.MakeDataFolder()
@@ -73,7 +73,7 @@ Public Class UpdateTests
         Assert.Equal("JA", aktGeaendert.IDHaupt)
     End Sub
 
-    ''' <summary>Job 31: a medium of another product group does not match the licence and is refused with the form's message.</summary>
+    ''' <summary>A medium of another product group does not match the licence and is refused with the form's message.</summary>
     <Fact>
     Public Sub CDUpdateVerweigertAndereProduktgruppe()
         Dim strDaten As String = TestData.MakeDataFolder()
@@ -89,7 +89,7 @@ Public Class UpdateTests
         Assert.Equal(0L, TestData.Scalar(strDaten, "MISALOR2", "SELECT COUNT(*) FROM staArtikel WHERE IDArtikel = 'A-4'"))
     End Sub
 
-    ''' <summary>Job 32: the server folder's changes (paths from Settings.xml) reach the offline folder.</summary>
+    ''' <summary>The server folder's changes (paths from Settings.xml) reach the offline folder.</summary>
     <Fact>
     Public Sub ServerUpdateBringtAenderungenInsOffline()
         Dim strServer As String = MakeNeuereDaten()
@@ -105,7 +105,7 @@ Public Class UpdateTests
         AssertNeuereDaten(strServer, strOffline)
     End Sub
 
-    ''' <summary>Job 34: with the MD5 option, a local document whose MD5 differs from md5FGD is fetched again.</summary>
+    ''' <summary>With the MD5 option, a local document whose MD5 differs from md5FGD is fetched again.</summary>
     <Fact>
     Public Sub MD5PruefungHoltAbweichendesDokument()
         Dim strServer As String = TestData.MakeDataFolder()

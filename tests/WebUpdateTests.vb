@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Jobs 9, 24, 28, 30, 35: the online jobs against the stand-in MISALORService (stubs/), which
+''' The online jobs against the stand-in MISALORService (stubs/), which
 ''' .ci/run starts on 127.0.0.1:8097 with the folder named in MISALORSERVICE_DATEN; the first test
 ''' fills that folder with the server's data. The program reaches it through its proxy setting.
 ''' </summary>
@@ -75,7 +75,7 @@ Public Class WebUpdateTests
         Return frm.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, args)
     End Function
 
-    ''' <summary>Job 28: the connection test reaches the service through the proxy setting.</summary>
+    ''' <summary>The connection test reaches the service through the proxy setting.</summary>
     <Fact>
     Public Sub VerbindungstestErreichtDenService()
         Using frm As New SeltaTia.frmMISALORServiceTesten
@@ -84,7 +84,7 @@ Public Class WebUpdateTests
         End Using
     End Sub
 
-    ''' <summary>Job 24: the problem report is sent and the service has stored it.</summary>
+    ''' <summary>The problem report is sent and the service has stored it.</summary>
     <Fact>
     Public Sub ProblemmeldungKommtAn()
         Dim strTitel As String = "Seite fehlt " & Guid.NewGuid().ToString("N")
@@ -102,7 +102,7 @@ Public Class WebUpdateTests
         Assert.Contains("Auf Seite 2 fehlt die Tabelle.", strGespeichert)
     End Sub
 
-    ''' <summary>Job 9: the start page's worker fetches the web start page, decodes and shows it.</summary>
+    ''' <summary>The start page's worker fetches the web start page, decodes and shows it.</summary>
     <Fact>
     Public Sub StartseiteKommtVomServer()
         Using frm As New SeltaTia.frmStart
@@ -117,7 +117,7 @@ Public Class WebUpdateTests
     End Sub
 
     ''' <summary>
-    ''' Job 30 as a user starts it: the product groups are brought in, then the update refuses with
+    ''' The web update as a user starts it: the product groups are brought in, then the update refuses with
     ''' the licence message of the client's own licence check.
     ''' </summary>
     <Fact>
@@ -135,7 +135,7 @@ Public Class WebUpdateTests
     End Sub
 
     ''' <summary>
-    ''' Job 30 behind the licence checks (as GetWebdatenAbo goes on after CheckLizenz): the server
+    ''' The web update behind the licence checks (as GetWebdatenAbo goes on after CheckLizenz): the server
     ''' compare and writer bring the new and changed articles, their documents from getit.aspx and
     ''' the index into the data folder.
     ''' </summary>
@@ -161,7 +161,7 @@ Public Class WebUpdateTests
     End Sub
 
     ''' <summary>
-    ''' Job 30 for a single-purchase licence behind the checks (as GetWebdatenEinzel goes on after
+    ''' The web update for a single-purchase licence behind the checks (as GetWebdatenEinzel goes on after
     ''' CheckAppLizenz): its article, document and index arrive.
     ''' </summary>
     <Fact>
@@ -181,7 +181,7 @@ Public Class WebUpdateTests
         Assert.Equal("Einzelbezug", TestData.Scalar(strDaten, "FGSVIG", "SELECT Inhalt FROM staArtikelInhalt WHERE IDArtikel = 'E-1'"))
     End Sub
 
-    ''' <summary>Job 35: the reader update finds the newer version and downloads the installer.</summary>
+    ''' <summary>The reader update finds the newer version and downloads the installer.</summary>
     <Fact>
     Public Sub ReaderUpdateLaedtNeuereVersion()
         Dim strDatei As String = Path.Combine(Path.GetTempPath(), SeltaTia.modGlobals.strSYSUpdateDatei)
@@ -198,7 +198,7 @@ Public Class WebUpdateTests
         Assert.Equal("Installationsprogramm 9.9.1", File.ReadAllText(strDatei))
     End Sub
 
-    ''' <summary>Job 35: an installer the server no longer has is reported as a server problem, not as done.</summary>
+    ''' <summary>An installer the server no longer has is reported as a server problem, not as done.</summary>
     <Fact>
     Public Sub ReaderUpdateMeldetFehlgeschlagenenDownload()
         Dim strOrdner As String = Path.Combine(strServer.Value, "Reader", "9.9.2")
