@@ -39,18 +39,18 @@ Public Class PDFSettingsManager
         If File.Exists(fileName) Then
             Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
             Using stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Write)
-            ' Truncating first stops a shorter new XML from leaving trailing bytes of the old file
-            ' behind.
-            stream.SetLength(0)
-            stream.Position = 0
-            serializer.Serialize(stream, pdfsettings)
-            ' Trims the file to exactly the bytes just serialized.
-            stream.SetLength(stream.Position)
+                ' Truncating first stops a shorter new XML from leaving trailing bytes of the old file
+                ' behind.
+                stream.SetLength(0)
+                stream.Position = 0
+                serializer.Serialize(stream, pdfsettings)
+                ' Trims the file to exactly the bytes just serialized.
+                stream.SetLength(stream.Position)
             End Using
         Else
             Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
             Using stream As Stream = File.Open(fileName, FileMode.Create, FileAccess.Write)
-            serializer.Serialize(stream, pdfsettings)
+                serializer.Serialize(stream, pdfsettings)
             End Using
         End If
 
@@ -64,8 +64,8 @@ Public Class PDFSettingsManager
         Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
         Using stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Read)
 
-        Dim pdfsettings As PDFSettings = CType(serializer.Deserialize(stream), PDFSettings)
-        Return pdfsettings
+            Dim pdfsettings As PDFSettings = CType(serializer.Deserialize(stream), PDFSettings)
+            Return pdfsettings
         End Using
     End Function
 

@@ -57,122 +57,122 @@ Module modDatenImportCD
 
         ' A step that throws closes both connections; the exception is passed on.
         Try
-        frmAktFileCopy.proDateien.Value = 0
-        ' 11 covers nine table steps in phase one and one index step in each of phases two and
-        ' three. Value is later set up to 11, so a smaller Maximum would make those assignments
-        ' throw ArgumentOutOfRangeException.
-        frmAktFileCopy.proDateien.Maximum = 11
-        frmAktFileCopy.lblDateien.Text = "Datenabgleich wird durchgeführt, bitte warten!"
-        frmAktFileCopy.lblDateien.Refresh()
+            frmAktFileCopy.proDateien.Value = 0
+            ' 11 covers nine table steps in phase one and one index step in each of phases two and
+            ' three. Value is later set up to 11, so a smaller Maximum would make those assignments
+            ' throw ArgumentOutOfRangeException.
+            frmAktFileCopy.proDateien.Maximum = 11
+            frmAktFileCopy.lblDateien.Text = "Datenabgleich wird durchgeführt, bitte warten!"
+            frmAktFileCopy.lblDateien.Refresh()
 
-        ' The step subs read and write through the module-level connections, not parameters. Each
-        ' one therefore acts on whichever pair is open when it is called. These nine must run
-        ' while TEMPFGSV2 is the source and MISALOR2 the target.
-        MakeArtikel()
-        frmAktFileCopy.proDateien.Value = 1
-        frmAktFileCopy.proDateien.Refresh()
-        MakeArtikelArtikelgruppen()
-        frmAktFileCopy.proDateien.Value = 2
-        frmAktFileCopy.proDateien.Refresh()
-        MakeArtikelArtikelSuchbegriff()
-        frmAktFileCopy.proDateien.Value = 3
-        frmAktFileCopy.proDateien.Refresh()
-        MakeCDProduktion()
-        frmAktFileCopy.proDateien.Value = 4
-        frmAktFileCopy.proDateien.Refresh()
-        MakeLizenzenNews()
-        frmAktFileCopy.proDateien.Value = 5
-        frmAktFileCopy.proDateien.Refresh()
-        MakeArtikelGruppe()
-        frmAktFileCopy.proDateien.Value = 6
-        frmAktFileCopy.proDateien.Refresh()
-        MakeArtikelLink()
-        frmAktFileCopy.proDateien.Value = 7
-        frmAktFileCopy.proDateien.Refresh()
-        MakeArtikelSuchbegriff()
-        frmAktFileCopy.proDateien.Value = 8
-        frmAktFileCopy.proDateien.Refresh()
-        MakeProduktgruppe()
-        frmAktFileCopy.proDateien.Value = 9
-        frmAktFileCopy.proDateien.Refresh()
+            ' The step subs read and write through the module-level connections, not parameters. Each
+            ' one therefore acts on whichever pair is open when it is called. These nine must run
+            ' while TEMPFGSV2 is the source and MISALOR2 the target.
+            MakeArtikel()
+            frmAktFileCopy.proDateien.Value = 1
+            frmAktFileCopy.proDateien.Refresh()
+            MakeArtikelArtikelgruppen()
+            frmAktFileCopy.proDateien.Value = 2
+            frmAktFileCopy.proDateien.Refresh()
+            MakeArtikelArtikelSuchbegriff()
+            frmAktFileCopy.proDateien.Value = 3
+            frmAktFileCopy.proDateien.Refresh()
+            MakeCDProduktion()
+            frmAktFileCopy.proDateien.Value = 4
+            frmAktFileCopy.proDateien.Refresh()
+            MakeLizenzenNews()
+            frmAktFileCopy.proDateien.Value = 5
+            frmAktFileCopy.proDateien.Refresh()
+            MakeArtikelGruppe()
+            frmAktFileCopy.proDateien.Value = 6
+            frmAktFileCopy.proDateien.Refresh()
+            MakeArtikelLink()
+            frmAktFileCopy.proDateien.Value = 7
+            frmAktFileCopy.proDateien.Refresh()
+            MakeArtikelSuchbegriff()
+            frmAktFileCopy.proDateien.Value = 8
+            frmAktFileCopy.proDateien.Refresh()
+            MakeProduktgruppe()
+            frmAktFileCopy.proDateien.Value = 9
+            frmAktFileCopy.proDateien.Refresh()
 
-        ' Both fields are reassigned below, so the current connections have to be closed and
-        ' disposed first. Otherwise they would stay open with no reference left.
-        myConnMISALOR01.Close()
-        myConnMISALOR01.Dispose()
-        myConnMISALOR02.Close()
-        myConnMISALOR02.Dispose()
+            ' Both fields are reassigned below, so the current connections have to be closed and
+            ' disposed first. Otherwise they would stay open with no reference left.
+            myConnMISALOR01.Close()
+            myConnMISALOR01.Dispose()
+            myConnMISALOR02.Close()
+            myConnMISALOR02.Dispose()
 
-        ' Phase two uses TEMPFGSVIG as the source and FGSVIG as the target. A failure to open here
-        ' returns False even though phase one has already written its rows.
-        Try
-            Dim myConnString As String
-            myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
-                "Data Source='" & strPfad & "\TEMPFGSVIG.fgd';"
-            myConnMISALOR01 = New System.Data.OleDb.OleDbConnection(myConnString)
-            myConnMISALOR01.Open()
-
-
-            myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
-                "Data Source='" & strPfad & "\FGSVIG.fgd';"
-            myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
-            myConnMISALOR02.Open()
-        Catch ex As Exception
-            If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
-            If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
-            Exit Function
-        End Try
-
-        ' This step must stay after the reopen above, because it uses the connections as they
-        ' stand now.
-        MakeIndexGesamt()
-
-        frmAktFileCopy.proDateien.Value = 10
-        frmAktFileCopy.proDateien.Refresh()
-
-        myConnMISALOR01.Close()
-        myConnMISALOR01.Dispose()
-        myConnMISALOR02.Close()
-        myConnMISALOR02.Dispose()
-
-        ' Phase three uses TEMPFGSVIS as the source and FGSVIS as the target. It has the same
-        ' early-return rule as phase two.
-        Try
-            Dim myConnString As String
-            myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
-                "Data Source='" & strPfad & "\TEMPFGSVIS.fgd';"
-            myConnMISALOR01 = New System.Data.OleDb.OleDbConnection(myConnString)
-            myConnMISALOR01.Open()
+            ' Phase two uses TEMPFGSVIG as the source and FGSVIG as the target. A failure to open here
+            ' returns False even though phase one has already written its rows.
+            Try
+                Dim myConnString As String
+                myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
+                    "Data Source='" & strPfad & "\TEMPFGSVIG.fgd';"
+                myConnMISALOR01 = New System.Data.OleDb.OleDbConnection(myConnString)
+                myConnMISALOR01.Open()
 
 
-            myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
-                "Data Source='" & strPfad & "\FGSVIS.fgd';"
-            myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
-            myConnMISALOR02.Open()
-        Catch ex As Exception
-            If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
-            If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
-            Exit Function
-        End Try
+                myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
+                    "Data Source='" & strPfad & "\FGSVIG.fgd';"
+                myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
+                myConnMISALOR02.Open()
+            Catch ex As Exception
+                If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
+                If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
+                Exit Function
+            End Try
 
-        ' This step must run after the phase-three connections are open, for the same reason as
-        ' MakeIndexGesamt.
-        MakeIndexSeiten()
+            ' This step must stay after the reopen above, because it uses the connections as they
+            ' stand now.
+            MakeIndexGesamt()
 
-        frmAktFileCopy.proDateien.Value = 11
-        frmAktFileCopy.proDateien.Refresh()
+            frmAktFileCopy.proDateien.Value = 10
+            frmAktFileCopy.proDateien.Refresh()
 
-        frmAktFileCopy.lblDateien.Text = ""
-        frmAktFileCopy.lblDateien.Refresh()
-        frmAktFileCopy.proDateien.Value = 11
-        frmAktFileCopy.proDateien.Refresh()
+            myConnMISALOR01.Close()
+            myConnMISALOR01.Dispose()
+            myConnMISALOR02.Close()
+            myConnMISALOR02.Dispose()
 
-        myConnMISALOR01.Close()
-        myConnMISALOR01.Dispose()
-        myConnMISALOR02.Close()
-        myConnMISALOR02.Dispose()
+            ' Phase three uses TEMPFGSVIS as the source and FGSVIS as the target. It has the same
+            ' early-return rule as phase two.
+            Try
+                Dim myConnString As String
+                myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
+                    "Data Source='" & strPfad & "\TEMPFGSVIS.fgd';"
+                myConnMISALOR01 = New System.Data.OleDb.OleDbConnection(myConnString)
+                myConnMISALOR01.Open()
+
+
+                myConnString = "Provider='Microsoft.Jet.OLEDB.4.0';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';Jet OLEDB:Database Locking Mode=0;" & _
+                    "Data Source='" & strPfad & "\FGSVIS.fgd';"
+                myConnMISALOR02 = New System.Data.OleDb.OleDbConnection(myConnString)
+                myConnMISALOR02.Open()
+            Catch ex As Exception
+                If Not myConnMISALOR01 Is Nothing Then myConnMISALOR01.Dispose()
+                If Not myConnMISALOR02 Is Nothing Then myConnMISALOR02.Dispose()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
+                Exit Function
+            End Try
+
+            ' This step must run after the phase-three connections are open, for the same reason as
+            ' MakeIndexGesamt.
+            MakeIndexSeiten()
+
+            frmAktFileCopy.proDateien.Value = 11
+            frmAktFileCopy.proDateien.Refresh()
+
+            frmAktFileCopy.lblDateien.Text = ""
+            frmAktFileCopy.lblDateien.Refresh()
+            frmAktFileCopy.proDateien.Value = 11
+            frmAktFileCopy.proDateien.Refresh()
+
+            myConnMISALOR01.Close()
+            myConnMISALOR01.Dispose()
+            myConnMISALOR02.Close()
+            myConnMISALOR02.Dispose()
         Catch
             myConnMISALOR01.Dispose()
             myConnMISALOR02.Dispose()

@@ -42,26 +42,26 @@ Module modDatenimportMISALOR01
         End Try
 
         Try
-        ' The source path is passed on so that the article document files can be found next to the
-        ' source database.
-        MakeArtikel(strMISALOR01Pfad)
-        MakeArtikelArtikelgruppen()
-        MakeArtikelArtikelSuchbegriff()
-        MakeCDProduktion()
-        MakeLizenzen()
-        MakeLizenzenNews()
-        MakeArtikelGruppe()
-        MakeArtikelLink()
-        MakeArtikelSuchbegriff()
-        MakeProduktgruppe()
-        MakeSoftwareClient()
+            ' The source path is passed on so that the article document files can be found next to the
+            ' source database.
+            MakeArtikel(strMISALOR01Pfad)
+            MakeArtikelArtikelgruppen()
+            MakeArtikelArtikelSuchbegriff()
+            MakeCDProduktion()
+            MakeLizenzen()
+            MakeLizenzenNews()
+            MakeArtikelGruppe()
+            MakeArtikelLink()
+            MakeArtikelSuchbegriff()
+            MakeProduktgruppe()
+            MakeSoftwareClient()
 
         Finally
-        ' Runs whether or not a copy step above throws an exception.
-        myConnMISALOR01.Close()
-        myConnMISALOR01.Dispose()
-        myConnMISALOR02.Close()
-        myConnMISALOR02.Dispose()
+            ' Runs whether or not a copy step above throws an exception.
+            myConnMISALOR01.Close()
+            myConnMISALOR01.Dispose()
+            myConnMISALOR02.Close()
+            myConnMISALOR02.Dispose()
         End Try
 
         MakeDatenimportMISALOR01 = True

@@ -37,240 +37,240 @@ Module modSuchen
         End Try
         Try
 
-        strSearchNeu = ""
-        strSearchNeu = Trim(strSearch)
-        strSearchNeu = Replace(strSearchNeu, "*", "%")
-        ' The same escaped string feeds the SQL Like parameter, both title filters, the regex in
-        ' CountSearchPhrase and the snippet search, so changing this escaping affects all four.
-        ' Example: "abc*" becomes "abc%" and then "abc([%])".
-        strSearchNeu = Replace(strSearchNeu, "%", "([%])")
+            strSearchNeu = ""
+            strSearchNeu = Trim(strSearch)
+            strSearchNeu = Replace(strSearchNeu, "*", "%")
+            ' The same escaped string feeds the SQL Like parameter, both title filters, the regex in
+            ' CountSearchPhrase and the snippet search, so changing this escaping affects all four.
+            ' Example: "abc*" becomes "abc%" and then "abc([%])".
+            strSearchNeu = Replace(strSearchNeu, "%", "([%])")
 
-        Dim mySelectQuery As String
-        mySelectQuery = "SELECT staArtikelInhalt.IDArtikel, staArtikelInhalt.Inhalt"
-        mySelectQuery += " FROM staArtikelInhalt"
-        ' Title-only mode still runs the query, so tabGesamt gets the IDArtikel and Inhalt columns
-        ' that later steps use. The ID IS NULL filter takes the place of the content match.
-        If bolSYSSearchNurImTitel = True Then
-            mySelectQuery += " WHERE staArtikelInhalt.ID IS NULL"
-        Else
-            mySelectQuery += " WHERE staArtikelInhalt.Inhalt Like ?"
-        End If
-
-        Try
-
-            cmdGesamt = New OleDbCommand(mySelectQuery, myConn)
-            If bolSYSSearchNurImTitel = False Then
-                ' OLE DB binds "?" by position, not by parameter name. The pattern is wrapped in %
-                ' so the term may appear anywhere in Inhalt.
-                cmdGesamt.Parameters.AddWithValue("@Inhalt", "%" & strSearchNeu & "%")
+            Dim mySelectQuery As String
+            mySelectQuery = "SELECT staArtikelInhalt.IDArtikel, staArtikelInhalt.Inhalt"
+            mySelectQuery += " FROM staArtikelInhalt"
+            ' Title-only mode still runs the query, so tabGesamt gets the IDArtikel and Inhalt columns
+            ' that later steps use. The ID IS NULL filter takes the place of the content match.
+            If bolSYSSearchNurImTitel = True Then
+                mySelectQuery += " WHERE staArtikelInhalt.ID IS NULL"
+            Else
+                mySelectQuery += " WHERE staArtikelInhalt.Inhalt Like ?"
             End If
 
-            adapterGesamt = New OleDbDataAdapter(cmdGesamt)
-            adapterGesamt.Fill(tabGesamt)
+            Try
 
-            ' Columns are added after Fill, so tabGesamt must not already contain them, or Add
-            ' throws into the Catch below. The new columns start as DBNull until the loop below
-            ' sets defaults.
-            tabGesamt.Columns.Add("IDArtikelArtikelDatei", Type.GetType("System.String"))
-            tabGesamt.Columns.Add("ArtikelTitel", Type.GetType("System.String"))
-            tabGesamt.Columns.Add("ArtikelLink", Type.GetType("System.String"))
-            tabGesamt.Columns.Add("ArtikelDatei", Type.GetType("System.String"))
-            tabGesamt.Columns.Add("ArtikelExt", Type.GetType("System.String"))
-            tabGesamt.Columns.Add("IDProduktgruppe", Type.GetType("System.String"))
+                cmdGesamt = New OleDbCommand(mySelectQuery, myConn)
+                If bolSYSSearchNurImTitel = False Then
+                    ' OLE DB binds "?" by position, not by parameter name. The pattern is wrapped in %
+                    ' so the term may appear anywhere in Inhalt.
+                    cmdGesamt.Parameters.AddWithValue("@Inhalt", "%" & strSearchNeu & "%")
+                End If
 
-            tabGesamt.Columns.Add("bolEinzelbezug", Type.GetType("System.Boolean"))
-            tabGesamt.Columns.Add("bolTitel", Type.GetType("System.Boolean"))
-            tabGesamt.Columns.Add("bolInhalt", Type.GetType("System.Boolean"))
-            tabGesamt.Columns.Add("intInhaltAnzahl", Type.GetType("System.Int64"))
-            tabGesamt.Columns.Add("strSnippet", Type.GetType("System.String"))
+                adapterGesamt = New OleDbDataAdapter(cmdGesamt)
+                adapterGesamt.Fill(tabGesamt)
 
-        Catch x As Exception
-            MsgBox(x.Message)
-            Return DoSearchIndex
-        Finally
-            adapterGesamt.Dispose()
-            cmdGesamt.Dispose()
-        End Try
+                ' Columns are added after Fill, so tabGesamt must not already contain them, or Add
+                ' throws into the Catch below. The new columns start as DBNull until the loop below
+                ' sets defaults.
+                tabGesamt.Columns.Add("IDArtikelArtikelDatei", Type.GetType("System.String"))
+                tabGesamt.Columns.Add("ArtikelTitel", Type.GetType("System.String"))
+                tabGesamt.Columns.Add("ArtikelLink", Type.GetType("System.String"))
+                tabGesamt.Columns.Add("ArtikelDatei", Type.GetType("System.String"))
+                tabGesamt.Columns.Add("ArtikelExt", Type.GetType("System.String"))
+                tabGesamt.Columns.Add("IDProduktgruppe", Type.GetType("System.String"))
 
-        ' Every row from the SQL query is a content hit, hence bolInhalt True. Counts and snippets
-        ' are taken only when their options are on and the search is not title-only.
-        For Each rowSearch In tabGesamt.Rows
-            rowSearch("IDArtikelArtikelDatei") = ""
-            rowSearch("ArtikelTitel") = ""
-            rowSearch("ArtikelLink") = ""
-            rowSearch("ArtikelDatei") = ""
-            rowSearch("ArtikelExt") = ""
-            rowSearch("IDProduktgruppe") = "0"
+                tabGesamt.Columns.Add("bolEinzelbezug", Type.GetType("System.Boolean"))
+                tabGesamt.Columns.Add("bolTitel", Type.GetType("System.Boolean"))
+                tabGesamt.Columns.Add("bolInhalt", Type.GetType("System.Boolean"))
+                tabGesamt.Columns.Add("intInhaltAnzahl", Type.GetType("System.Int64"))
+                tabGesamt.Columns.Add("strSnippet", Type.GetType("System.String"))
 
-            rowSearch("bolEinzelbezug") = False
-            rowSearch("bolTitel") = False
-            rowSearch("bolInhalt") = True
-            rowSearch("intInhaltAnzahl") = 0
-            rowSearch("strSnippet") = ""
-            If bolSYSSearchHaeufigkeit = True And bolSYSSearchNurImTitel = False Then
-                rowSearch("intInhaltAnzahl") = CountSearchPhrase(strSearchNeu, rowSearch("Inhalt"))
-            Else
+            Catch x As Exception
+                MsgBox(x.Message)
+                Return DoSearchIndex
+            Finally
+                adapterGesamt.Dispose()
+                cmdGesamt.Dispose()
+            End Try
+
+            ' Every row from the SQL query is a content hit, hence bolInhalt True. Counts and snippets
+            ' are taken only when their options are on and the search is not title-only.
+            For Each rowSearch In tabGesamt.Rows
+                rowSearch("IDArtikelArtikelDatei") = ""
+                rowSearch("ArtikelTitel") = ""
+                rowSearch("ArtikelLink") = ""
+                rowSearch("ArtikelDatei") = ""
+                rowSearch("ArtikelExt") = ""
+                rowSearch("IDProduktgruppe") = "0"
+
+                rowSearch("bolEinzelbezug") = False
+                rowSearch("bolTitel") = False
+                rowSearch("bolInhalt") = True
                 rowSearch("intInhaltAnzahl") = 0
-            End If
-            If bolSYSSearchSnippet = True And bolSYSSearchNurImTitel = False Then
-                rowSearch("strSnippet") = GetSnippet(strSearchNeu, rowSearch("Inhalt"))
-            Else
                 rowSearch("strSnippet") = ""
-            End If
-        Next
-        tabGesamt.AcceptChanges()
+                If bolSYSSearchHaeufigkeit = True And bolSYSSearchNurImTitel = False Then
+                    rowSearch("intInhaltAnzahl") = CountSearchPhrase(strSearchNeu, rowSearch("Inhalt"))
+                Else
+                    rowSearch("intInhaltAnzahl") = 0
+                End If
+                If bolSYSSearchSnippet = True And bolSYSSearchNurImTitel = False Then
+                    rowSearch("strSnippet") = GetSnippet(strSearchNeu, rowSearch("Inhalt"))
+                Else
+                    rowSearch("strSnippet") = ""
+                End If
+            Next
+            tabGesamt.AcceptChanges()
 
-        ' Single quotes are doubled for the DataTable filter syntax. A title hit either marks the
-        ' existing content row with bolTitel or adds a new row whose bolInhalt stays False.
-        For Each rowSearch In dtArtikel.Select("Bezeichnung Like '%" & Replace(strSearchNeu, "'", "''") & "%'", "")
+            ' Single quotes are doubled for the DataTable filter syntax. A title hit either marks the
+            ' existing content row with bolTitel or adds a new row whose bolInhalt stays False.
+            For Each rowSearch In dtArtikel.Select("Bezeichnung Like '%" & Replace(strSearchNeu, "'", "''") & "%'", "")
 
-            strIDArtikelArtikelDatei = ""
-            strArtikelTitel = ""
-
-            ' Only the first row with this IDArtikel is updated, since the SQL query may return
-            ' more than one row per document.
-            arrRowsFind = tabGesamt.Select("IDArtikel = '" & rowSearch("IDArtikel") & "'", "")
-            If arrRowsFind.Length = 0 Then
-
-                rowFind = tabGesamt.NewRow
-                rowFind("IDArtikel") = rowSearch("IDArtikel")
-
-                rowFind("IDArtikelArtikelDatei") = ""
-                rowFind("ArtikelTitel") = ""
-                rowFind("ArtikelLink") = ""
-                rowFind("ArtikelDatei") = ""
-                rowFind("ArtikelExt") = ""
-                rowFind("IDProduktgruppe") = "0"
-                rowFind("bolEinzelbezug") = False
-                rowFind("bolTitel") = False
-                rowFind("bolInhalt") = False
-                rowFind("intInhaltAnzahl") = 0
-                rowFind("strSnippet") = ""
-                tabGesamt.Rows.Add(rowFind)
-            Else
-                rowFind = arrRowsFind(0)
-            End If
-            rowFind("ArtikelLink") = rowSearch("ArtikelLink")
-            rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
-            rowFind("ArtikelExt") = rowSearch("ArtikelExt")
-            rowFind("bolTitel") = True
-        Next
-        tabGesamt.AcceptChanges()
-
-        ' Same merge as above for dtAppArtikel, but these rows are also flagged bolEinzelbezug.
-        arrRowsSearch = dtAppArtikel.Select("Bezeichnung Like '%" & Replace(strSearchNeu, "'", "''") & "%'", "")
-        For Each rowSearch In arrRowsSearch
-
-            arrRowsFind = tabGesamt.Select("IDArtikel = '" & rowSearch("IDArtikel") & "'", "")
-            If arrRowsFind.Length = 0 Then
-
-                rowFind = tabGesamt.NewRow
-                rowFind("IDArtikel") = rowSearch("IDArtikel")
-                rowFind("IDArtikelArtikelDatei") = ""
-                rowFind("ArtikelTitel") = ""
-                rowFind("ArtikelLink") = ""
-                rowFind("ArtikelDatei") = ""
-                rowFind("ArtikelExt") = ""
-                rowFind("IDProduktgruppe") = "0"
-                rowFind("bolEinzelbezug") = False
-                rowFind("bolTitel") = False
-                rowFind("bolInhalt") = False
-                rowFind("intInhaltAnzahl") = 0
-                rowFind("strSnippet") = ""
-                tabGesamt.Rows.Add(rowFind)
-            Else
-                rowFind = arrRowsFind(0)
-            End If
-
-            rowFind("ArtikelLink") = rowSearch("ArtikelLink")
-            rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
-            rowFind("ArtikelExt") = rowSearch("ArtikelExt")
-            rowFind("IDProduktgruppe") = "0"
-            rowFind("bolEinzelbezug") = True
-            rowFind("bolTitel") = True
-        Next
-        tabGesamt.AcceptChanges()
-
-
-        ' Builds the display fields for every row. IDArtikelArtikelDatei is "ID|file", e.g.
-        ' "17|a.pdf", or "17|" when there is no file. The title joins Artikelnr, Abkuerzung and
-        ' Bezeichnung with spaces, followed by "(Month Year)" or "(Month Year - Month Year)",
-        ' using the current culture's month names.
-        For Each rowFind In tabGesamt.Rows
-
-            arrRowsSearch = dtArtikel.Select("IDArtikel='" & rowFind("IDArtikel") & "'", "")
-            If arrRowsSearch.Length > 0 Then
-                rowSearch = arrRowsSearch(0)
                 strIDArtikelArtikelDatei = ""
                 strArtikelTitel = ""
-                If Not IsDBNull(rowSearch("IDArtikel")) Then strIDArtikelArtikelDatei = rowSearch("IDArtikel")
-                strIDArtikelArtikelDatei += "|"
-                If Not IsDBNull(rowSearch("ArtikelDatei")) Then strIDArtikelArtikelDatei &= rowSearch("ArtikelDatei")
 
-                If Not IsDBNull(rowSearch("Artikelnr")) Then strArtikelTitel = rowSearch("Artikelnr")
-                If Not IsDBNull(rowSearch("Abkuerzung")) Then strArtikelTitel &= " " & rowSearch("Abkuerzung")
-                If Not IsDBNull(rowSearch("Bezeichnung")) Then strArtikelTitel &= " " & rowSearch("Bezeichnung")
+                ' Only the first row with this IDArtikel is updated, since the SQL query may return
+                ' more than one row per document.
+                arrRowsFind = tabGesamt.Select("IDArtikel = '" & rowSearch("IDArtikel") & "'", "")
+                If arrRowsFind.Length = 0 Then
 
-                If Not IsDBNull(rowSearch("Ausgabedatum")) Then
-                    strArtikelTitel &= " (" & Format(rowSearch("Ausgabedatum"), "MMMM yyyy")
-                    ' The end date is shown only when a start date exists.
-                    If Not IsDBNull(rowSearch("Ausserkraftdatum")) Then
-                        strArtikelTitel &= " - " & Format(rowSearch("Ausserkraftdatum"), "MMMM yyyy")
-                    End If
-                    strArtikelTitel &= ")"
+                    rowFind = tabGesamt.NewRow
+                    rowFind("IDArtikel") = rowSearch("IDArtikel")
+
+                    rowFind("IDArtikelArtikelDatei") = ""
+                    rowFind("ArtikelTitel") = ""
+                    rowFind("ArtikelLink") = ""
+                    rowFind("ArtikelDatei") = ""
+                    rowFind("ArtikelExt") = ""
+                    rowFind("IDProduktgruppe") = "0"
+                    rowFind("bolEinzelbezug") = False
+                    rowFind("bolTitel") = False
+                    rowFind("bolInhalt") = False
+                    rowFind("intInhaltAnzahl") = 0
+                    rowFind("strSnippet") = ""
+                    tabGesamt.Rows.Add(rowFind)
+                Else
+                    rowFind = arrRowsFind(0)
                 End If
-                strArtikelTitel = Trim(strArtikelTitel)
-
-                rowFind("IDArtikelArtikelDatei") = strIDArtikelArtikelDatei
-                rowFind("ArtikelTitel") = strArtikelTitel
                 rowFind("ArtikelLink") = rowSearch("ArtikelLink")
                 rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
                 rowFind("ArtikelExt") = rowSearch("ArtikelExt")
+                rowFind("bolTitel") = True
+            Next
+            tabGesamt.AcceptChanges()
 
-            End If
+            ' Same merge as above for dtAppArtikel, but these rows are also flagged bolEinzelbezug.
+            arrRowsSearch = dtAppArtikel.Select("Bezeichnung Like '%" & Replace(strSearchNeu, "'", "''") & "%'", "")
+            For Each rowSearch In arrRowsSearch
 
-            ' This runs after the dtArtikel lookup, so for an ID present in both tables these
-            ' values win and the row is marked bolEinzelbezug.
-            arrRowsSearch = dtAppArtikel.Select("IDArtikel='" & rowFind("IDArtikel") & "'", "")
-            If arrRowsSearch.Length > 0 Then
-                rowSearch = arrRowsSearch(0)
-                strIDArtikelArtikelDatei = ""
-                strArtikelTitel = ""
-                If Not IsDBNull(rowSearch("IDArtikel")) Then strIDArtikelArtikelDatei = rowSearch("IDArtikel")
-                strIDArtikelArtikelDatei += "|"
-                If Not IsDBNull(rowSearch("ArtikelDatei")) Then strIDArtikelArtikelDatei &= rowSearch("ArtikelDatei")
+                arrRowsFind = tabGesamt.Select("IDArtikel = '" & rowSearch("IDArtikel") & "'", "")
+                If arrRowsFind.Length = 0 Then
 
-                If Not IsDBNull(rowSearch("Artikelnr")) Then strArtikelTitel = rowSearch("Artikelnr")
-                If Not IsDBNull(rowSearch("Abkuerzung")) Then strArtikelTitel &= " " & rowSearch("Abkuerzung")
-                If Not IsDBNull(rowSearch("Bezeichnung")) Then strArtikelTitel &= " " & rowSearch("Bezeichnung")
-
-                If Not IsDBNull(rowSearch("Ausgabedatum")) Then
-                    strArtikelTitel &= " (" & Format(rowSearch("Ausgabedatum"), "MMMM yyyy")
-                    If Not IsDBNull(rowSearch("Ausserkraftdatum")) Then
-                        strArtikelTitel &= " - " & Format(rowSearch("Ausserkraftdatum"), "MMMM yyyy")
-                    End If
-                    strArtikelTitel &= ")"
+                    rowFind = tabGesamt.NewRow
+                    rowFind("IDArtikel") = rowSearch("IDArtikel")
+                    rowFind("IDArtikelArtikelDatei") = ""
+                    rowFind("ArtikelTitel") = ""
+                    rowFind("ArtikelLink") = ""
+                    rowFind("ArtikelDatei") = ""
+                    rowFind("ArtikelExt") = ""
+                    rowFind("IDProduktgruppe") = "0"
+                    rowFind("bolEinzelbezug") = False
+                    rowFind("bolTitel") = False
+                    rowFind("bolInhalt") = False
+                    rowFind("intInhaltAnzahl") = 0
+                    rowFind("strSnippet") = ""
+                    tabGesamt.Rows.Add(rowFind)
+                Else
+                    rowFind = arrRowsFind(0)
                 End If
-                strArtikelTitel = Trim(strArtikelTitel)
 
-                rowFind("IDArtikelArtikelDatei") = strIDArtikelArtikelDatei
-                rowFind("ArtikelTitel") = strArtikelTitel
                 rowFind("ArtikelLink") = rowSearch("ArtikelLink")
                 rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
                 rowFind("ArtikelExt") = rowSearch("ArtikelExt")
+                rowFind("IDProduktgruppe") = "0"
                 rowFind("bolEinzelbezug") = True
-            End If
+                rowFind("bolTitel") = True
+            Next
+            tabGesamt.AcceptChanges()
 
 
-        Next
-        ' Inhalt is dropped only after counts and snippets have been taken from it, so callers
-        ' never receive the full text. Anything that reads Inhalt must run above this line.
-        tabGesamt.Columns.Remove("Inhalt")
-        tabGesamt.AcceptChanges()
+            ' Builds the display fields for every row. IDArtikelArtikelDatei is "ID|file", e.g.
+            ' "17|a.pdf", or "17|" when there is no file. The title joins Artikelnr, Abkuerzung and
+            ' Bezeichnung with spaces, followed by "(Month Year)" or "(Month Year - Month Year)",
+            ' using the current culture's month names.
+            For Each rowFind In tabGesamt.Rows
+
+                arrRowsSearch = dtArtikel.Select("IDArtikel='" & rowFind("IDArtikel") & "'", "")
+                If arrRowsSearch.Length > 0 Then
+                    rowSearch = arrRowsSearch(0)
+                    strIDArtikelArtikelDatei = ""
+                    strArtikelTitel = ""
+                    If Not IsDBNull(rowSearch("IDArtikel")) Then strIDArtikelArtikelDatei = rowSearch("IDArtikel")
+                    strIDArtikelArtikelDatei += "|"
+                    If Not IsDBNull(rowSearch("ArtikelDatei")) Then strIDArtikelArtikelDatei &= rowSearch("ArtikelDatei")
+
+                    If Not IsDBNull(rowSearch("Artikelnr")) Then strArtikelTitel = rowSearch("Artikelnr")
+                    If Not IsDBNull(rowSearch("Abkuerzung")) Then strArtikelTitel &= " " & rowSearch("Abkuerzung")
+                    If Not IsDBNull(rowSearch("Bezeichnung")) Then strArtikelTitel &= " " & rowSearch("Bezeichnung")
+
+                    If Not IsDBNull(rowSearch("Ausgabedatum")) Then
+                        strArtikelTitel &= " (" & Format(rowSearch("Ausgabedatum"), "MMMM yyyy")
+                        ' The end date is shown only when a start date exists.
+                        If Not IsDBNull(rowSearch("Ausserkraftdatum")) Then
+                            strArtikelTitel &= " - " & Format(rowSearch("Ausserkraftdatum"), "MMMM yyyy")
+                        End If
+                        strArtikelTitel &= ")"
+                    End If
+                    strArtikelTitel = Trim(strArtikelTitel)
+
+                    rowFind("IDArtikelArtikelDatei") = strIDArtikelArtikelDatei
+                    rowFind("ArtikelTitel") = strArtikelTitel
+                    rowFind("ArtikelLink") = rowSearch("ArtikelLink")
+                    rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
+                    rowFind("ArtikelExt") = rowSearch("ArtikelExt")
+
+                End If
+
+                ' This runs after the dtArtikel lookup, so for an ID present in both tables these
+                ' values win and the row is marked bolEinzelbezug.
+                arrRowsSearch = dtAppArtikel.Select("IDArtikel='" & rowFind("IDArtikel") & "'", "")
+                If arrRowsSearch.Length > 0 Then
+                    rowSearch = arrRowsSearch(0)
+                    strIDArtikelArtikelDatei = ""
+                    strArtikelTitel = ""
+                    If Not IsDBNull(rowSearch("IDArtikel")) Then strIDArtikelArtikelDatei = rowSearch("IDArtikel")
+                    strIDArtikelArtikelDatei += "|"
+                    If Not IsDBNull(rowSearch("ArtikelDatei")) Then strIDArtikelArtikelDatei &= rowSearch("ArtikelDatei")
+
+                    If Not IsDBNull(rowSearch("Artikelnr")) Then strArtikelTitel = rowSearch("Artikelnr")
+                    If Not IsDBNull(rowSearch("Abkuerzung")) Then strArtikelTitel &= " " & rowSearch("Abkuerzung")
+                    If Not IsDBNull(rowSearch("Bezeichnung")) Then strArtikelTitel &= " " & rowSearch("Bezeichnung")
+
+                    If Not IsDBNull(rowSearch("Ausgabedatum")) Then
+                        strArtikelTitel &= " (" & Format(rowSearch("Ausgabedatum"), "MMMM yyyy")
+                        If Not IsDBNull(rowSearch("Ausserkraftdatum")) Then
+                            strArtikelTitel &= " - " & Format(rowSearch("Ausserkraftdatum"), "MMMM yyyy")
+                        End If
+                        strArtikelTitel &= ")"
+                    End If
+                    strArtikelTitel = Trim(strArtikelTitel)
+
+                    rowFind("IDArtikelArtikelDatei") = strIDArtikelArtikelDatei
+                    rowFind("ArtikelTitel") = strArtikelTitel
+                    rowFind("ArtikelLink") = rowSearch("ArtikelLink")
+                    rowFind("ArtikelDatei") = rowSearch("ArtikelDatei")
+                    rowFind("ArtikelExt") = rowSearch("ArtikelExt")
+                    rowFind("bolEinzelbezug") = True
+                End If
+
+
+            Next
+            ' Inhalt is dropped only after counts and snippets have been taken from it, so callers
+            ' never receive the full text. Anything that reads Inhalt must run above this line.
+            tabGesamt.Columns.Remove("Inhalt")
+            tabGesamt.AcceptChanges()
 
         Finally
-        myConn.Close()
-        myConn.Dispose()
+            myConn.Close()
+            myConn.Dispose()
         End Try
 
         Return DoSearchIndex

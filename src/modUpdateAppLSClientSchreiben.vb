@@ -49,20 +49,20 @@ Module modUpdateAppLSClientSchreiben
 
         ' An exception not caught inside a step ends the run here, and the later steps do not run.
         Try
-        WriteLizenzen()
-        WriteAppLizenzenArtikel()
-        WriteNews()
-        WriteLink()
-        WriteStruktur()
+            WriteLizenzen()
+            WriteAppLizenzenArtikel()
+            WriteNews()
+            WriteLink()
+            WriteStruktur()
 
         Finally
-        myConnData.Close()
-        myConnIndex.Close()
-        myConnSeitenIndex.Close()
+            myConnData.Close()
+            myConnIndex.Close()
+            myConnSeitenIndex.Close()
 
-        myConnData.Dispose()
-        myConnIndex.Dispose()
-        myConnSeitenIndex.Dispose()
+            myConnData.Dispose()
+            myConnIndex.Dispose()
+            myConnSeitenIndex.Dispose()
         End Try
 
     End Function
@@ -102,25 +102,25 @@ Module modUpdateAppLSClientSchreiben
         Else
             Dim strFGDTMP As String = strFilename & ".tmp"
             Using fsInput As Stream = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
-            ' FileMode.Create overwrites an existing local copy of the file.
-            Using fsOutput As Stream = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
+                ' FileMode.Create overwrites an existing local copy of the file.
+                Using fsOutput As Stream = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
 
-            Dim bytes(1023) As Byte
-            Dim numBytesRead As Integer = bytes.Length
-            While True
-                ' Each Read asks for as many bytes as the previous Read returned, so the chunk
-                ' size starts at 1024 and can only shrink. The loop ends only when Read returns 0.
-                ' For a 2500-byte file the reads return 1024, 1024, 452 and then 0.
-                numBytesRead = fsInput.Read(bytes, 0, numBytesRead)
-                If numBytesRead = 0 Then
-                    Exit While
-                End If
-                fsOutput.Write(bytes, 0, numBytesRead)
-            End While
+                    Dim bytes(1023) As Byte
+                    Dim numBytesRead As Integer = bytes.Length
+                    While True
+                        ' Each Read asks for as many bytes as the previous Read returned, so the chunk
+                        ' size starts at 1024 and can only shrink. The loop ends only when Read returns 0.
+                        ' For a 2500-byte file the reads return 1024, 1024, 452 and then 0.
+                        numBytesRead = fsInput.Read(bytes, 0, numBytesRead)
+                        If numBytesRead = 0 Then
+                            Exit While
+                        End If
+                        fsOutput.Write(bytes, 0, numBytesRead)
+                    End While
 
-            fsInput.Close()
-            fsOutput.Close()
-            End Using
+                    fsInput.Close()
+                    fsOutput.Close()
+                End Using
             End Using
             System.IO.File.SetAttributes(strAktOfflinePfad & "\" & strFilename, 0)
 

@@ -86,39 +86,39 @@ Module modUpdateAppServerClientSchreiben
         strLokalMachineID = strMachineID
 
         Try
-        WriteAppLizenzenArtikel()
-        If bgwCopyThread.CancellationPending Then
-            myConnData.Dispose()
-            myConnIndex.Dispose()
-            myConnSeitenIndex.Dispose()
-            Exit Function
-        End If
+            WriteAppLizenzenArtikel()
+            If bgwCopyThread.CancellationPending Then
+                myConnData.Dispose()
+                myConnIndex.Dispose()
+                myConnSeitenIndex.Dispose()
+                Exit Function
+            End If
 
-        WriteNews()
-        If bgwCopyThread.CancellationPending Then
-            myConnData.Dispose()
-            myConnIndex.Dispose()
-            myConnSeitenIndex.Dispose()
-            Exit Function
-        End If
+            WriteNews()
+            If bgwCopyThread.CancellationPending Then
+                myConnData.Dispose()
+                myConnIndex.Dispose()
+                myConnSeitenIndex.Dispose()
+                Exit Function
+            End If
 
-        WriteLink()
-        If bgwCopyThread.CancellationPending Then
-            myConnData.Dispose()
-            myConnIndex.Dispose()
-            myConnSeitenIndex.Dispose()
-            Exit Function
-        End If
+            WriteLink()
+            If bgwCopyThread.CancellationPending Then
+                myConnData.Dispose()
+                myConnIndex.Dispose()
+                myConnSeitenIndex.Dispose()
+                Exit Function
+            End If
 
-        WriteStruktur()
+            WriteStruktur()
 
         Finally
-        myConnData.Close()
-        myConnIndex.Close()
-        myConnSeitenIndex.Close()
-        myConnData.Dispose()
-        myConnIndex.Dispose()
-        myConnSeitenIndex.Dispose()
+            myConnData.Close()
+            myConnIndex.Close()
+            myConnSeitenIndex.Close()
+            myConnData.Dispose()
+            myConnIndex.Dispose()
+            myConnSeitenIndex.Dispose()
         End Try
 
     End Function
@@ -325,20 +325,20 @@ Module modUpdateAppServerClientSchreiben
                 Dim chunkLength As Long
 
                 Try
-                'Download des Files
-                Do
-                    chunkLength = testResponse.GetResponseStream.Read(readBuffer, 0, 4096)
-                    If chunkLength = 0 Then Exit Do
-                    intDownload = intDownload + chunkLength
-                    ' Example: 2048 of 8192 bytes gives 25. The base is the HTTP ContentLength,
-                    ' not the metadata size.
-                    Dim intPercent As Long = (intDownload * 100) / dblFileSize
-                    frmAktLokalWebUpdate.strCopyPgbDetailFileText = "Download " & FormatNumber((intDownload / 1024), 0, TriState.True, TriState.True, TriState.True) & " kB von " & FormatNumber((dblFileSize / 1024), 0, TriState.True, TriState.True, TriState.True) & "kB " & "(" & intPercent & "%)"
-                    frmAktLokalWebUpdate.intCopyPgbDetailFileValue = intPercent
-                    bgwAktCopyThread.ReportProgress(0)
-                    Windows.Forms.Application.DoEvents()
-                    writeStream.Write(readBuffer, 0, chunkLength)
-                Loop
+                    'Download des Files
+                    Do
+                        chunkLength = testResponse.GetResponseStream.Read(readBuffer, 0, 4096)
+                        If chunkLength = 0 Then Exit Do
+                        intDownload = intDownload + chunkLength
+                        ' Example: 2048 of 8192 bytes gives 25. The base is the HTTP ContentLength,
+                        ' not the metadata size.
+                        Dim intPercent As Long = (intDownload * 100) / dblFileSize
+                        frmAktLokalWebUpdate.strCopyPgbDetailFileText = "Download " & FormatNumber((intDownload / 1024), 0, TriState.True, TriState.True, TriState.True) & " kB von " & FormatNumber((dblFileSize / 1024), 0, TriState.True, TriState.True, TriState.True) & "kB " & "(" & intPercent & "%)"
+                        frmAktLokalWebUpdate.intCopyPgbDetailFileValue = intPercent
+                        bgwAktCopyThread.ReportProgress(0)
+                        Windows.Forms.Application.DoEvents()
+                        writeStream.Write(readBuffer, 0, chunkLength)
+                    Loop
                 Catch
                     writeStream.Close()
                     testResponse.Close()

@@ -122,29 +122,29 @@ Module modUpdateLSClientSchreiben
 
         '--- Übergebe einzelne Tabellen
         Try
-        Call WriteProduktgruppe()
+            Call WriteProduktgruppe()
 
-        ' The steps run in this order: product groups, tables of contents, news and links.
-        ' WriteStruktur then handles licences, article groups, search terms, their assignments and
-        ' articles. Every step uses the same open connections.
-        Call WriteInhalt()
+            ' The steps run in this order: product groups, tables of contents, news and links.
+            ' WriteStruktur then handles licences, article groups, search terms, their assignments and
+            ' articles. Every step uses the same open connections.
+            Call WriteInhalt()
 
-        Call WriteNews()
+            Call WriteNews()
 
-        Call WriteLink()
+            Call WriteLink()
 
-        Call WriteStruktur()
+            Call WriteStruktur()
 
-        WriteUpdateLSClient = True
+            WriteUpdateLSClient = True
 
         Finally
-        '--- Connection schließen
-        myConnData.Close()
-        myConnIndex.Close()
-        myConnSeitenIndex.Close()
-        myConnData.Dispose()
-        myConnIndex.Dispose()
-        myConnSeitenIndex.Dispose()
+            '--- Connection schließen
+            myConnData.Close()
+            myConnIndex.Close()
+            myConnSeitenIndex.Close()
+            myConnData.Dispose()
+            myConnIndex.Dispose()
+            myConnSeitenIndex.Dispose()
         End Try
 
     End Function
@@ -202,23 +202,23 @@ Module modUpdateLSClientSchreiben
             objFile = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
             objNewFile = Nothing
             Try
-            objNewFile = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
+                objNewFile = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
 
-            ReDim mybytebuffer(1023)
-            ' Starting with the full buffer length makes the loop condition true on entry.
-            blocksread = mybytebuffer.Length
+                ReDim mybytebuffer(1023)
+                ' Starting with the full buffer length makes the loop condition true on entry.
+                blocksread = mybytebuffer.Length
 
-            Do While blocksread > 0
-                ' Each read asks for at most as many bytes as the previous one returned. Example:
-                ' a 2500-byte file is read as 1024, 1024 and 452 bytes. The next request for 452
-                ' returns 0 and ends the loop.
-                blocksread = objFile.Read(mybytebuffer, 0, blocksread)
-                If blocksread = 0 Then Exit Do
-                objNewFile.Write(mybytebuffer, 0, blocksread)
-            Loop
+                Do While blocksread > 0
+                    ' Each read asks for at most as many bytes as the previous one returned. Example:
+                    ' a 2500-byte file is read as 1024, 1024 and 452 bytes. The next request for 452
+                    ' returns 0 and ends the loop.
+                    blocksread = objFile.Read(mybytebuffer, 0, blocksread)
+                    If blocksread = 0 Then Exit Do
+                    objNewFile.Write(mybytebuffer, 0, blocksread)
+                Loop
             Finally
-            objFile.Close()
-            If objNewFile IsNot Nothing Then objNewFile.Close()
+                objFile.Close()
+                If objNewFile IsNot Nothing Then objNewFile.Close()
             End Try
 
             ' Clears every attribute on the local copy, read-only included, so the file does not

@@ -309,24 +309,24 @@ Module modUpdateServerClientSchreiben
                 Dim intProzent As Long
 
                 Try
-                Do
-                    bytesRead = responseStream.Read(data, 0, 4096)
-                    If bytesRead = 0 Then
-                        Exit Do
-                    End If
-                    intLenBytes = intLenBytes + bytesRead
-                    ' This is the percentage of the Content-Length sent by the server. Example:
-                    ' 204800 bytes read of 819200 gives 25, and the text shows "Download 200 kB
-                    ' von 800kB (25%)".
-                    intProzent = CLng(intLenBytes * 100 / responseLength)
+                    Do
+                        bytesRead = responseStream.Read(data, 0, 4096)
+                        If bytesRead = 0 Then
+                            Exit Do
+                        End If
+                        intLenBytes = intLenBytes + bytesRead
+                        ' This is the percentage of the Content-Length sent by the server. Example:
+                        ' 204800 bytes read of 819200 gives 25, and the text shows "Download 200 kB
+                        ' von 800kB (25%)".
+                        intProzent = CLng(intLenBytes * 100 / responseLength)
 
-                    frmAktLokalWebUpdate.strCopyPgbDetailFileText = "Download " & FormatNumber((intLenBytes / 1024), 0, TriState.True, TriState.True, TriState.True) & " kB von " & FormatNumber((responseLength / 1024), 0, TriState.True, TriState.True, TriState.True) & "kB (" & intProzent & "%)"
-                    frmAktLokalWebUpdate.intCopyPgbDetailFileValue = intProzent
-                    bgwAktCopyThread.ReportProgress(0)
-                    System.Windows.Forms.Application.DoEvents()
+                        frmAktLokalWebUpdate.strCopyPgbDetailFileText = "Download " & FormatNumber((intLenBytes / 1024), 0, TriState.True, TriState.True, TriState.True) & " kB von " & FormatNumber((responseLength / 1024), 0, TriState.True, TriState.True, TriState.True) & "kB (" & intProzent & "%)"
+                        frmAktLokalWebUpdate.intCopyPgbDetailFileValue = intProzent
+                        bgwAktCopyThread.ReportProgress(0)
+                        System.Windows.Forms.Application.DoEvents()
 
-                    fstrm.Write(data, 0, CInt(bytesRead))
-                Loop
+                        fstrm.Write(data, 0, CInt(bytesRead))
+                    Loop
                 Finally
                     responseStream.Close()
                     fstrm.Close()
