@@ -336,6 +336,7 @@ Partial Public Class frmDBEingabe
             frmMsg.ShowInTaskbar = False
             frmMsg.StartPosition = FormStartPosition.CenterParent
             frmMsg.ShowDialog(Me)
+            frmMsg.Dispose()
         End If
 
     End Sub
@@ -435,6 +436,7 @@ Partial Public Class frmDBEingabe
             .ControlBox = False
             .StartPosition = FormStartPosition.CenterParent
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
     Private Sub butLizenzLeeren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butLizenzLeeren.Click

@@ -282,6 +282,7 @@ Partial Public Class frmDBEingabe
         frmInfoMan.ShowInTaskbar = False
         frmInfoMan.StartPosition = FormStartPosition.CenterParent
         frmInfoMan.ShowDialog(Me)
+        frmInfoMan.Dispose()
     End Sub
 
     ''' <summary>

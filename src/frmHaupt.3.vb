@@ -267,6 +267,7 @@ Partial Public Class frmHaupt
                 frmDBEingabeNeu.ControlBox = False
                 frmDBEingabeNeu.StartPosition = FormStartPosition.CenterParent
                 frmDBEingabeNeu.ShowDialog(Me)
+                frmDBEingabeNeu.Dispose()
                 ' aktGeaendert.IDHaupt carries the dialog result. "Close" quits, any other
                 ' non-empty value is a new data path, and an empty value quits as well.
                 If aktGeaendert.IDHaupt = "Close" Then
@@ -757,6 +758,7 @@ Partial Public Class frmHaupt
             frmDBEingabeNeu.ControlBox = False
             frmDBEingabeNeu.StartPosition = FormStartPosition.CenterParent
             frmDBEingabeNeu.ShowDialog(Me)
+            frmDBEingabeNeu.Dispose()
             If aktGeaendert.IDHaupt = "" Or aktGeaendert.IDHaupt = "Close" Then
                 bolStartCloseMe = True
                 Exit Sub

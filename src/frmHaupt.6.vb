@@ -91,6 +91,7 @@ Partial Public Class frmHaupt
 		frmNeu.ControlBox = True
 		frmNeu.StartPosition = FormStartPosition.CenterParent
 		frmNeu.ShowDialog(Me)
+		frmNeu.Dispose()
 		
 	End Function
 	
@@ -682,6 +683,7 @@ ExitSub:
 		frmNeu.ControlBox = False
 		frmNeu.StartPosition = FormStartPosition.CenterParent
 		frmNeu.ShowDialog(Me) 'neu
+		frmNeu.Dispose()
 		If aktGeaendert.IDHaupt = "" Then
 			Exit Sub
 		Else
@@ -724,6 +726,7 @@ ExitSub:
 		frmNeu.ControlBox = False
 		frmNeu.StartPosition = FormStartPosition.CenterParent
 		frmNeu.ShowDialog(Me)
+		frmNeu.Dispose()
 
 	End Sub
 

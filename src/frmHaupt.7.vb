@@ -46,6 +46,7 @@ Partial Public Class frmHaupt
             frmLokalServerUpdate.StartPosition = FormStartPosition.CenterParent
 
             frmLokalServerUpdate.ShowDialog(Me)
+            frmLokalServerUpdate.Dispose()
         Else
             ' Dir returns an empty string when the file is not found, so an unreachable server
             ' path also leads to the message branch.
@@ -66,6 +67,7 @@ Partial Public Class frmHaupt
                 frmLokalServerUpdate.StartPosition = FormStartPosition.CenterParent
 
                 frmLokalServerUpdate.ShowDialog(Me)
+                frmLokalServerUpdate.Dispose()
             Else
                 MsgBox("Es konnte keine Verbindung zum Server aufgenommen werden!", MsgBoxStyle.Information, "MISALOR Reader")
             End If
@@ -90,6 +92,7 @@ Partial Public Class frmHaupt
         frmNeu.ControlBox = False
         frmNeu.StartPosition = FormStartPosition.CenterParent
         frmNeu.ShowDialog(Me)
+        frmNeu.Dispose()
 
         Select Case aktLizenzPur.Status
             Case "Erfolg"
@@ -106,6 +109,7 @@ Partial Public Class frmHaupt
                 frmDBEingabeNeu.ControlBox = False
                 frmDBEingabeNeu.StartPosition = FormStartPosition.CenterParent
                 frmDBEingabeNeu.ShowDialog(Me)
+                frmDBEingabeNeu.Dispose()
                 strPfad = aktGeaendert.IDHaupt
         End Select
         If strPfad = "" Then Exit Sub
@@ -135,6 +139,7 @@ Partial Public Class frmHaupt
         frmNeu.ControlBox = False
         frmNeu.StartPosition = FormStartPosition.CenterParent
         frmNeu.ShowDialog(Me)
+        frmNeu.Dispose()
 
         If aktLizenzPur.Status = "Deaktiviert" Then
             If MakeExitAfterLizenzDelete() = True Then
@@ -154,6 +159,7 @@ Partial Public Class frmHaupt
         frmOPTKonfiguration.StartPosition = FormStartPosition.CenterParent
 
         frmOPTKonfiguration.ShowDialog(Me)
+        frmOPTKonfiguration.Dispose()
     End Sub
 
     Private Sub openPDFOptionen()
@@ -167,6 +173,7 @@ Partial Public Class frmHaupt
         frmOPTPDFKonfiguration.StartPosition = FormStartPosition.CenterParent
 
         frmOPTPDFKonfiguration.ShowDialog(Me)
+        frmOPTPDFKonfiguration.Dispose()
     End Sub
 
     Public Sub openUpdateInfo()
@@ -182,6 +189,7 @@ Partial Public Class frmHaupt
         frmUpdateInfo.StartPosition = FormStartPosition.CenterParent
 
         frmUpdateInfo.ShowDialog(Me)
+        frmUpdateInfo.Dispose()
 
         ' Only the exact string "Ja", written by the dialog into the shared clsGeaendert, starts
         ' the data update once the dialog has closed.
@@ -200,6 +208,7 @@ Partial Public Class frmHaupt
         frmMISALORServiceTesten.StartPosition = FormStartPosition.CenterParent
 
         frmMISALORServiceTesten.ShowDialog(Me)
+        frmMISALORServiceTesten.Dispose()
     End Sub
 
     Public Sub openDBPfadBerechtigungenTesten()
@@ -212,6 +221,7 @@ Partial Public Class frmHaupt
         frmDBPfadACLTesten.StartPosition = FormStartPosition.CenterParent
 
         frmDBPfadACLTesten.ShowDialog(Me)
+        frmDBPfadACLTesten.Dispose()
     End Sub
 
     ''' <summary>

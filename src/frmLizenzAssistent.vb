@@ -79,6 +79,7 @@ Public Class frmLizenzAssistent
         frmSubKonf.ControlBox = False
         frmSubKonf.StartPosition = FormStartPosition.CenterParent
         frmSubKonf.ShowDialog(Me)
+        frmSubKonf.Dispose()
 
         ' The proxy data is read again only after the modal dialog has returned.
         GetProxydaten()

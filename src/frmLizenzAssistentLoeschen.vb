@@ -207,6 +207,7 @@ Public Class frmLizenzAssistentLoeschen
         frmLocalOPTKonfiguration.ControlBox = False
         frmLocalOPTKonfiguration.StartPosition = FormStartPosition.CenterParent
         frmLocalOPTKonfiguration.ShowDialog(Me)
+        frmLocalOPTKonfiguration.Dispose()
         ' This runs only after the modal configuration dialog has closed.
         Call GetProxydaten()
     End Sub

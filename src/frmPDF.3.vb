@@ -348,6 +348,7 @@ Partial Public Class frmPDF
                     frm.ControlBox = False
                     frm.StartPosition = FormStartPosition.CenterParent
                     frm.ShowDialog(Me)
+                    frm.Dispose()
                 End If
 
             Case "mnuAnzeigeRotateRight"

@@ -78,6 +78,7 @@ Public Class frmReaderUpdate
         aktKonfigurations.ControlBox = False
         aktKonfigurations.StartPosition = FormStartPosition.CenterParent
         aktKonfigurations.ShowDialog(Me)
+        aktKonfigurations.Dispose()
 
         GetProxydaten()
 
