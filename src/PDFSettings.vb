@@ -64,8 +64,7 @@ Public Class PDFSettingsManager
         Dim serializer As xmlserializer = New xmlserializer(GetType(PDFSettings))
         Using stream As Stream = File.Open(fileName, FileMode.Open, FileAccess.Read)
 
-            Dim pdfsettings As PDFSettings = CType(serializer.Deserialize(stream), PDFSettings)
-            Return pdfsettings
+            Return CType(serializer.Deserialize(stream), PDFSettings)
         End Using
     End Function
 

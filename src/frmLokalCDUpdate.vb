@@ -343,7 +343,7 @@ Public Class frmLokalCDUpdate
     End Function
     Private Sub butMeldungenLogfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butMeldungenLogfile.Click
         Dim dlgSpeicher As New SaveFileDialog
-        Dim ObjStreamToFile As StreamWriter = Nothing
+        Dim ObjStreamToFile As StreamWriter
         Dim strDateiname As String
 
         dlgSpeicher.Filter = "LOG Dateien (*.log)|*.log"
@@ -360,20 +360,16 @@ Public Class frmLokalCDUpdate
                     File.Delete(dlgSpeicher.FileName)
                 End If
                 ObjStreamToFile = File.CreateText(dlgSpeicher.FileName)
-
-                'Text rausschreiben
-                ObjStreamToFile.Write(txtLog.Text)
-                ObjStreamToFile.Close()
+                Try
+                    'Text rausschreiben
+                    ObjStreamToFile.Write(txtLog.Text)
+                Finally
+                    ObjStreamToFile.Close()
+                End Try
 
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
             Finally
-                If ObjStreamToFile IsNot Nothing Then
-                    Try
-                        ObjStreamToFile.Dispose()
-                    Catch
-                    End Try
-                End If
                 Me.Cursor = Cursors.Default
             End Try
         End If
