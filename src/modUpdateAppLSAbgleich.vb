@@ -214,10 +214,10 @@ Module modUpdateAppLSAbgleich
 							drClient(dcServer.ColumnName) = False
 							drClient.EndEdit()
 						End If
-						If IsDBNull(drClient(dcServer.ColumnName)) = True Then
-							drClient.BeginEdit()
-							drClient(dcServer.ColumnName) = False
-							drClient.EndEdit()
+						If IsDBNull(drServer(dcServer.ColumnName)) = True Then
+							drServer.BeginEdit()
+							drServer(dcServer.ColumnName) = False
+							drServer.EndEdit()
 						End If
 					End If
 					If dcServer.DataType.ToString = "System.String" Then
@@ -345,10 +345,10 @@ Module modUpdateAppLSAbgleich
 							drClient(dcServer.ColumnName) = False
 							drClient.EndEdit()
 						End If
-						If IsDBNull(drClient(dcServer.ColumnName)) = True Then
-							drClient.BeginEdit()
-							drClient(dcServer.ColumnName) = False
-							drClient.EndEdit()
+						If IsDBNull(drServer(dcServer.ColumnName)) = True Then
+							drServer.BeginEdit()
+							drServer(dcServer.ColumnName) = False
+							drServer.EndEdit()
 						End If
 					End If
 					If dcServer.DataType.ToString = "System.String" Then
@@ -463,10 +463,10 @@ Module modUpdateAppLSAbgleich
 							drClient(dcServer.ColumnName) = False
 							drClient.EndEdit()
 						End If
-						If IsDBNull(drClient(dcServer.ColumnName)) = True Then
-							drClient.BeginEdit()
-							drClient(dcServer.ColumnName) = False
-							drClient.EndEdit()
+						If IsDBNull(drServer(dcServer.ColumnName)) = True Then
+							drServer.BeginEdit()
+							drServer(dcServer.ColumnName) = False
+							drServer.EndEdit()
 						End If
 					End If
 					If dcServer.DataType.ToString = "System.String" Then
@@ -612,10 +612,10 @@ Module modUpdateAppLSAbgleich
 								drClient(dcServer.ColumnName) = False
 								drClient.EndEdit()
 							End If
-							If IsDBNull(drClient(dcServer.ColumnName)) = True Then
-								drClient.BeginEdit()
-								drClient(dcServer.ColumnName) = False
-								drClient.EndEdit()
+							If IsDBNull(drServer(dcServer.ColumnName)) = True Then
+								drServer.BeginEdit()
+								drServer(dcServer.ColumnName) = False
+								drServer.EndEdit()
 							End If
 						End If
 						If dcServer.DataType.ToString = "System.String" Then

@@ -119,18 +119,18 @@ Module modUpdateAppServerClientAbgleich
 
                 For Each column In dsServer.Tables("staAppLizenzenArtikel").Columns
 
-                    ' Both checks look at the client row. A null client Boolean becomes False and
-                    ' so equals a server False.
+                    ' A null Boolean becomes False on both sides, so a null on one side equals a
+                    ' False on the other.
                     If column.DataType.ToString = "System.Boolean" Then
                         If IsDBNull(row(column.ColumnName)) Then
                             row.BeginEdit()
                             row(column.ColumnName) = False
                             row.EndEdit()
                         End If
-                        If IsDBNull(row(column.ColumnName)) Then
-                            row.BeginEdit()
-                            row(column.ColumnName) = False
-                            row.EndEdit()
+                        If IsDBNull(rowServer(column.ColumnName)) Then
+                            rowServer.BeginEdit()
+                            rowServer(column.ColumnName) = False
+                            rowServer.EndEdit()
                         End If
                     End If
                     ' Null strings become "" on both sides, so a null on one side and "" on the
@@ -280,10 +280,10 @@ Module modUpdateAppServerClientAbgleich
                             row(column.ColumnName) = False
                             row.EndEdit()
                         End If
-                        If IsDBNull(row(column.ColumnName)) Then
-                            row.BeginEdit()
-                            row(column.ColumnName) = False
-                            row.EndEdit()
+                        If IsDBNull(rowServer(column.ColumnName)) Then
+                            rowServer.BeginEdit()
+                            rowServer(column.ColumnName) = False
+                            rowServer.EndEdit()
                         End If
                     End If
                     If column.DataType.ToString = "System.String" Then
@@ -414,10 +414,10 @@ Module modUpdateAppServerClientAbgleich
                             row(column.ColumnName) = False
                             row.EndEdit()
                         End If
-                        If IsDBNull(row(column.ColumnName)) Then
-                            row.BeginEdit()
-                            row(column.ColumnName) = False
-                            row.EndEdit()
+                        If IsDBNull(rowServer(column.ColumnName)) Then
+                            rowServer.BeginEdit()
+                            rowServer(column.ColumnName) = False
+                            rowServer.EndEdit()
                         End If
                     End If
                     If column.DataType.ToString = "System.String" Then
@@ -617,10 +617,10 @@ Module modUpdateAppServerClientAbgleich
                                 row(column.ColumnName) = False
                                 row.EndEdit()
                             End If
-                            If IsDBNull(row(column.ColumnName)) Then
-                                row.BeginEdit()
-                                row(column.ColumnName) = False
-                                row.EndEdit()
+                            If IsDBNull(rowServer(column.ColumnName)) Then
+                                rowServer.BeginEdit()
+                                rowServer(column.ColumnName) = False
+                                rowServer.EndEdit()
                             End If
                         End If
                         If column.DataType.ToString = "System.String" Then

@@ -1301,18 +1301,18 @@ Module modUpdateLSAbgleich
                     Else
                         'Prüfen, ob dynamische Datenfelder identisch sind
                         If drclCol.DataType.ToString = "System.Boolean" Then
-                            ' Boolean DBNull on the client becomes False, just as in the other
-                            ' tables. Server Booleans are left as they are.
+                            ' Boolean DBNull becomes False on both sides, just as in the other
+                            ' tables.
                             If IsDBNull(drNaviC(drclCol.ColumnName)) Then
                                 drNaviC.BeginEdit()
                                 drNaviC(drclCol.ColumnName) = False
                                 drNaviC.EndEdit()
                             End If
 
-                            If IsDBNull(drNaviC(drclCol.ColumnName)) Then
-                                drNaviC.BeginEdit()
-                                drNaviC(drclCol.ColumnName) = False
-                                drNaviC.EndEdit()
+                            If IsDBNull(drNaviS(drclCol.ColumnName)) Then
+                                drNaviS.BeginEdit()
+                                drNaviS(drclCol.ColumnName) = False
+                                drNaviS.EndEdit()
                             End If
                         End If
 
