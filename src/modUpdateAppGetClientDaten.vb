@@ -58,7 +58,7 @@ Module modUpdateAppGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daAppLizenzenArtikel.Dispose()
+            If daAppLizenzenArtikel IsNot Nothing Then daAppLizenzenArtikel.Dispose()
             cmdAppLizenzenArtikel.Dispose()
         End Try
     End Function
@@ -78,7 +78,7 @@ Module modUpdateAppGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daNews.Dispose()
+            If daNews IsNot Nothing Then daNews.Dispose()
             cmdNews.Dispose()
         End Try
     End Function
@@ -101,7 +101,7 @@ Module modUpdateAppGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function
@@ -132,7 +132,7 @@ Module modUpdateAppGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function

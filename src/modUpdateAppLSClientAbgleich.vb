@@ -91,7 +91,7 @@ Module modUpdateAppLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -115,7 +115,7 @@ Module modUpdateAppLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -140,7 +140,7 @@ Module modUpdateAppLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -167,7 +167,7 @@ Module modUpdateAppLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 
@@ -194,7 +194,7 @@ Module modUpdateAppLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            Ad.Dispose()
+            If Ad IsNot Nothing Then Ad.Dispose()
             Cmd.Dispose()
         End Try
 

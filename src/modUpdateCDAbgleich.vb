@@ -64,7 +64,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -87,7 +87,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -110,7 +110,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -133,7 +133,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -162,7 +162,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -176,7 +176,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -190,7 +190,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -204,7 +204,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 
@@ -218,7 +218,7 @@ Module modUpdateCDAbgleich
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            myDa.Dispose()
+            If myDa IsNot Nothing Then myDa.Dispose()
             myCmd.Dispose()
         End Try
 

@@ -80,7 +80,7 @@ Module modUpdateCDGetIndex
             structResult.strMeldung = excError.Message
             structResult.bolInOrdnung = False
         Finally
-            myDaOleDb.Dispose()
+            If myDaOleDb IsNot Nothing Then myDaOleDb.Dispose()
             myCmdOleDb.Dispose()
             dsUpdate.Dispose()
 

@@ -75,7 +75,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function
@@ -96,7 +96,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function
@@ -119,7 +119,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function
@@ -141,7 +141,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function
@@ -163,7 +163,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
 
@@ -182,7 +182,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
 
@@ -200,7 +200,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
 
@@ -217,7 +217,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
 
@@ -237,7 +237,7 @@ Module modUpdateGetClientDaten
             MsgBox(oEx.Message, MsgBoxStyle.Critical, "MISALOR Reader")
             Exit Function
         Finally
-            daDaten.Dispose()
+            If daDaten IsNot Nothing Then daDaten.Dispose()
             cmdDaten.Dispose()
         End Try
     End Function

@@ -81,7 +81,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -108,7 +108,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -133,7 +133,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -158,7 +158,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -182,7 +182,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -211,7 +211,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -227,7 +227,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -244,7 +244,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -260,7 +260,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
@@ -279,7 +279,7 @@ Module modUpdateLSClientAbgleich
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "MISALOR Reader")
         Finally
-            da.Dispose()
+            If da IsNot Nothing Then da.Dispose()
             cmdTemp.Dispose()
         End Try
 
