@@ -20,21 +20,18 @@ Module modExtractDBFile
                     Using output As MemoryStream = New MemoryStream(My.Resources.MISALOR2)
                         Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
                             output.WriteTo(fileStream)
-                            fileStream.Close()
                         End Using
                     End Using
                 Case "FGSVIG"
                     Using output As MemoryStream = New MemoryStream(My.Resources.FGSVIG)
                         Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
                             output.WriteTo(fileStream)
-                            fileStream.Close()
                         End Using
                     End Using
                 Case "FGSVIS"
                     Using output As MemoryStream = New MemoryStream(My.Resources.FGSVIS)
                         Using fileStream As FileStream = New FileStream(Path.Combine(strPath, strFilename), FileMode.Create)
                             output.WriteTo(fileStream)
-                            fileStream.Close()
                         End Using
                     End Using
                 Case Else

@@ -117,9 +117,6 @@ Module modUpdateAppLSClientSchreiben
                         End If
                         fsOutput.Write(bytes, 0, numBytesRead)
                     End While
-
-                    fsInput.Close()
-                    fsOutput.Close()
                 End Using
             End Using
             System.IO.File.SetAttributes(strAktOfflinePfad & "\" & strFilename, 0)

@@ -339,14 +339,11 @@ Module modUpdateAppServerClientSchreiben
                         Windows.Forms.Application.DoEvents()
                         writeStream.Write(readBuffer, 0, chunkLength)
                     Loop
-                Catch
+                Finally
+                    testResponse.GetResponseStream.Close()
                     writeStream.Close()
-                    testResponse.Close()
-                    Throw
                 End Try
 
-                testResponse.GetResponseStream.Close()
-                writeStream.Close()
                 Dim fileinfoFile As System.IO.FileInfo = New System.IO.FileInfo(tempFile)
 
                 'Test ob die Dateigroesse richtig ist

@@ -100,15 +100,11 @@ Module modUpdateCDClientSchreiben
             Exit Function
         Else
             Dim strTmpFilename As String = strFilename & ".tmp"
-            Dim aktStream As System.IO.Stream
-            Dim aktTmpStream As System.IO.Stream
 
-            aktStream = System.IO.File.Open(strAktCDPfad & "\" & strFilename, IO.FileMode.Open, IO.FileAccess.Read)
-            Try
+            Using aktStream As System.IO.Stream = System.IO.File.Open(strAktCDPfad & "\" & strFilename, IO.FileMode.Open, IO.FileAccess.Read)
                 ' FileMode.Create overwrites an existing local file of the same name, so the previous
                 ' document is replaced in place.
-                aktTmpStream = System.IO.File.Open(strSYSDBPfad & "\" & strFilename, IO.FileMode.Create, IO.FileAccess.Write)
-                Try
+                Using aktTmpStream As System.IO.Stream = System.IO.File.Open(strSYSDBPfad & "\" & strFilename, IO.FileMode.Create, IO.FileAccess.Write)
                     Dim Buffer(1023) As Byte
                     Dim Bytes As Integer = Buffer.Length
                     ' The copy runs in blocks of at most 1024 bytes until Read returns 0 at the end of the
@@ -118,12 +114,8 @@ Module modUpdateCDClientSchreiben
                         If Bytes = 0 Then Exit Do
                         aktTmpStream.Write(Buffer, 0, Bytes)
                     Loop
-                Finally
-                    aktTmpStream.Close()
-                End Try
-            Finally
-                aktStream.Close()
-            End Try
+                End Using
+            End Using
             ' Sets the attribute flags of the local copy to none.
             System.IO.File.SetAttributes(strSYSDBPfad & "\" & strFilename, CType(0, System.IO.FileAttributes))
 

@@ -188,8 +188,6 @@ Module modUpdateLSClientSchreiben
         Else
 
             Dim strLokalTabelle As String
-            Dim objFile As Stream
-            Dim objNewFile As Stream
             Dim mybytebuffer() As Byte
             Dim blocksread As Integer
 
@@ -199,27 +197,23 @@ Module modUpdateLSClientSchreiben
             ' The server file is opened before the local one, so a source that cannot be opened
             ' leaves the local copy untouched. FileMode.Create below then truncates any existing
             ' local copy.
-            objFile = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
-            objNewFile = Nothing
-            Try
-                objNewFile = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
+            Using objFile As Stream = File.Open(strAktServerPfad & "\" & strFilename, FileMode.Open, FileAccess.Read)
+                Using objNewFile As Stream = File.Open(strAktOfflinePfad & "\" & strFilename, FileMode.Create, FileAccess.Write)
 
-                ReDim mybytebuffer(1023)
-                ' Starting with the full buffer length makes the loop condition true on entry.
-                blocksread = mybytebuffer.Length
+                    ReDim mybytebuffer(1023)
+                    ' Starting with the full buffer length makes the loop condition true on entry.
+                    blocksread = mybytebuffer.Length
 
-                Do While blocksread > 0
-                    ' Each read asks for at most as many bytes as the previous one returned. Example:
-                    ' a 2500-byte file is read as 1024, 1024 and 452 bytes. The next request for 452
-                    ' returns 0 and ends the loop.
-                    blocksread = objFile.Read(mybytebuffer, 0, blocksread)
-                    If blocksread = 0 Then Exit Do
-                    objNewFile.Write(mybytebuffer, 0, blocksread)
-                Loop
-            Finally
-                objFile.Close()
-                If objNewFile IsNot Nothing Then objNewFile.Close()
-            End Try
+                    Do While blocksread > 0
+                        ' Each read asks for at most as many bytes as the previous one returned. Example:
+                        ' a 2500-byte file is read as 1024, 1024 and 452 bytes. The next request for 452
+                        ' returns 0 and ends the loop.
+                        blocksread = objFile.Read(mybytebuffer, 0, blocksread)
+                        If blocksread = 0 Then Exit Do
+                        objNewFile.Write(mybytebuffer, 0, blocksread)
+                    Loop
+                End Using
+            End Using
 
             ' Clears every attribute on the local copy, read-only included, so the file does not
             ' block a later overwrite with FileMode.Create.

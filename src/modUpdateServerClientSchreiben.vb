@@ -330,7 +330,6 @@ Module modUpdateServerClientSchreiben
                 Finally
                     responseStream.Close()
                     fstrm.Close()
-                    res.Close()
                 End Try
 
                 Dim fiDateiDownload As New System.IO.FileInfo(strFilenameNewTemp)

@@ -204,12 +204,9 @@ Module modWebWerbungStart
                 Dim readStream As New StreamReader(receiveStream, encode)
                 Try
                     frmAktStart.strCopyHTMLText = readStream.ReadToEnd
-                Catch
-                    readStream.Close()
-                    m_resp.Close()
-                    Throw
+                Finally
+                    m_resp.GetResponseStream.Close()
                 End Try
-                m_resp.GetResponseStream.Close()
             End If
             m_resp.Close()
             m_resp = Nothing
