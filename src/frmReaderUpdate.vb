@@ -62,6 +62,10 @@ Public Class frmReaderUpdate
 	
     Private Sub frmReaderUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If BackgroundWorker1.IsBusy Then
+            ' As with the abort button: the window closes in DownloadComplete, once the worker has
+            ' closed and deleted the partial file.
+            bolAbbruch = True
+            e.Cancel = bolUpdateInProgess
             BackgroundWorker1.CancelAsync()
         End If
     End Sub
@@ -439,15 +443,18 @@ Public Class frmReaderUpdate
             
             
         Catch ex As Exception
-            Me.lblNachrichten.Text = "Es ist ein Serverproblem aufgetreten!" & vbNewLine & vbNewLine & "Das Update kann nicht durchgeführt werden!"
+            ' The window's controls change on its own thread.
+            Me.Invoke(New MethodInvoker(Sub()
+                                            Me.lblNachrichten.Text = "Es ist ein Serverproblem aufgetreten!" & vbNewLine & vbNewLine & "Das Update kann nicht durchgeführt werden!"
 
-            bolUpdateAble = False
-            bolUpdateInProgess = False
+                                            bolUpdateAble = False
+                                            bolUpdateInProgess = False
 
-            butAbbruch.Visible = False
-            butWeiter.Visible = True
-            butProxy.Visible = False
-            pgbDetail.Visible = False
+                                            butAbbruch.Visible = False
+                                            butWeiter.Visible = True
+                                            butProxy.Visible = False
+                                            pgbDetail.Visible = False
+                                        End Sub))
             Dim aktDownloadCompleteSafe As New DownloadCompleteSafe(AddressOf DownloadComplete)
             Me.Invoke(aktDownloadCompleteSafe, True)
 
@@ -520,7 +527,8 @@ Public Class frmReaderUpdate
             Dim aktDownloadCompleteSafe As New DownloadCompleteSafe(AddressOf DownloadComplete)
             Me.Invoke(aktDownloadCompleteSafe, True)
             Me.aktLizenzPur.Status = "Close"
-            Me.Close()
+            ' DownloadComplete has closed the window on its own thread.
+            Exit Sub
         End If
 
         Dim aktDownloadCompleteSafe2 As New DownloadCompleteSafe(AddressOf DownloadComplete)

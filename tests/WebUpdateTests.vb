@@ -198,7 +198,10 @@ Public Class WebUpdateTests
         Assert.Equal("Installationsprogramm 9.9.1", File.ReadAllText(strDatei))
     End Sub
 
-    ''' <summary>An installer the server no longer has is reported as a server problem, not as done.</summary>
+    ''' <summary>
+    ''' An installer the server no longer has is reported as a server problem, not as done; the
+    ''' worker changes the window only on the window's thread.
+    ''' </summary>
     <Fact>
     Public Sub ReaderUpdateMeldetFehlgeschlagenenDownload()
         Dim strOrdner As String = Path.Combine(strServer.Value, "Reader", "9.9.2")
@@ -207,6 +210,8 @@ Public Class WebUpdateTests
         Try
             Using frm As New SeltaTia.frmReaderUpdate
                 frm.aktLizenzPur = New SeltaTia.clsLizenzPur("", "", "", "", "", "")
+                Dim bolFremd As Boolean = False
+                AddHandler frm.lblNachrichten.TextChanged, Sub() bolFremd = bolFremd Or frm.InvokeRequired
                 frm.Show()
                 Warten(Function() frm.lblNachrichten.Text.Contains("(9.9.2)"))
                 File.Delete(Path.Combine(strOrdner, "MISALORReaderSetup.exe"))
@@ -215,10 +220,40 @@ Public Class WebUpdateTests
                 Warten(Function() Not bgw.IsBusy)
                 Assert.StartsWith("Es ist ein Serverproblem aufgetreten!", frm.lblNachrichten.Text)
                 Assert.Equal("", frm.aktLizenzPur.Status)
+                Assert.False(bolFremd)
             End Using
         Finally
             Directory.Delete(strOrdner, True)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A download stopped with the abort button or by closing the window ends without an error of
+    ''' the worker, closes the window and leaves no partial installer.
+    ''' </summary>
+    <Fact>
+    Public Sub ReaderUpdateAbbrechenUndSchliessen()
+        Dim strDatei As String = Path.Combine(Path.GetTempPath(), SeltaTia.modGlobals.strSYSUpdateDatei)
+        For Each strWeg As String In {"butAbbruch_Click", "Close"}
+            Dim frm As New SeltaTia.frmReaderUpdate
+            frm.aktLizenzPur = New SeltaTia.clsLizenzPur("", "", "", "", "", "")
+            frm.Show()
+            Warten(Function() frm.lblNachrichten.Text.Contains("(9.9.1)"))
+            Dim bgw As BackgroundWorker = CType(frm.GetType().GetProperty("BackgroundWorker1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), BackgroundWorker)
+            Dim fehler As Exception = Nothing, bolFertig As Boolean = False
+            AddHandler bgw.RunWorkerCompleted, Sub(s, e)
+                                                   fehler = e.Error
+                                                   bolFertig = True
+                                               End Sub
+            Aufruf(frm, "butWeiter_Click", frm, EventArgs.Empty)
+            ' before the worker's first report reaches the window
+            If strWeg = "Close" Then frm.Close() Else Aufruf(frm, strWeg, frm, EventArgs.Empty)
+            Warten(Function() bolFertig)
+            Assert.Null(fehler)
+            Assert.True(frm.IsDisposed, strWeg)
+            Assert.Equal("Close", frm.aktLizenzPur.Status)
+            Assert.False(File.Exists(strDatei), strWeg)
+        Next
     End Sub
 
 End Class
