@@ -39,11 +39,10 @@ Module modSuchen
 
             strSearchNeu = ""
             strSearchNeu = Trim(strSearch)
+            ' The same string feeds the SQL Like parameter, both title filters, the regex in
+            ' CountSearchPhrase and the snippet search, so "*" and "%" are a wildcard in all four.
+            ' Example: "abc*" becomes "abc%".
             strSearchNeu = Replace(strSearchNeu, "*", "%")
-            ' The same escaped string feeds the SQL Like parameter, both title filters, the regex in
-            ' CountSearchPhrase and the snippet search, so changing this escaping affects all four.
-            ' Example: "abc*" becomes "abc%" and then "abc([%])".
-            strSearchNeu = Replace(strSearchNeu, "%", "([%])")
 
             Dim mySelectQuery As String
             mySelectQuery = "SELECT staArtikelInhalt.IDArtikel, staArtikelInhalt.Inhalt"
@@ -113,7 +112,8 @@ Module modSuchen
                     rowSearch("intInhaltAnzahl") = 0
                 End If
                 If bolSYSSearchSnippet = True And bolSYSSearchNurImTitel = False Then
-                    rowSearch("strSnippet") = GetSnippet(strSearchNeu, rowSearch("Inhalt"))
+                    ' The snippet is taken around the text before the first wildcard.
+                    rowSearch("strSnippet") = GetSnippet(Split(strSearchNeu.Trim("%"c), "%")(0), rowSearch("Inhalt"))
                 Else
                     rowSearch("strSnippet") = ""
                 End If
@@ -285,13 +285,12 @@ Module modSuchen
     End Function
 
     ''' <summary>
-    ''' strSearch is matched as literal text, except that the "([%])" groups from
-    ''' DoSearchIndex match a literal percent sign. Matches are counted case-insensitively and do
-    ''' not overlap.
+    ''' strSearch is matched as literal text, except that each "%" from DoSearchIndex stands for
+    ''' any text, as in the SQL Like. Matches are counted case-insensitively and do not overlap.
     ''' </summary>
     Private Function CountSearchPhrase(ByVal strSearch As String, ByVal strFind As String) As Integer
         Dim matches As MatchCollection
-        matches = Regex.Matches(strFind, Regex.Escape(strSearch).Replace(Regex.Escape("([%])"), "([%])"), RegexOptions.IgnoreCase)
+        matches = Regex.Matches(strFind, Regex.Escape(strSearch).Replace("%", ".*?"), RegexOptions.IgnoreCase)
         Return matches.Count
     End Function
 
@@ -314,8 +313,9 @@ Module modSuchen
 
 
         intPos = GetSnippet.IndexOf(strSearch, StringComparison.OrdinalIgnoreCase)
-        ' Without a hit, the whole normalised text is returned at any length.
-        If intPos < 0 Then
+        ' Without a hit or search text (e.g. "*"), the whole normalised text is returned at any
+        ' length; an empty text would be marked at every position without end.
+        If intPos < 0 Or strSearch = "" Then
             Return GetSnippet
         End If
 

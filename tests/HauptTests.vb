@@ -232,6 +232,18 @@ Public Class HauptTests
         frm.txtVolltextSuchen.Text = "Kies (Körnung"
         frm.butSuchen.PerformClick()
         Assert.Contains("Kies (Körnung 2/32)", frmSuche.webSuchergebnis.Text)
+        ' "*" is a wildcard in the content, the count, the snippet and the titles
+        frm.txtVolltextSuchen.Text = "Körn*"
+        frm.butSuchen.PerformClick()
+        Assert.Contains("Kies (Körnung 2/32)", frmSuche.webSuchergebnis.Text)
+        frm.txtVolltextSuchen.Text = "Gestein*"
+        frm.butSuchen.PerformClick()
+        Assert.Contains("Lieferbedingungen Gesteinskörnungen", frmSuche.webSuchergebnis.Text)
+        ' "*" alone leaves no search text for the snippet of a long content
+        TestData.Exec(strPfad, "FGSVIG", "UPDATE staArtikelInhalt SET Inhalt = '" & String.Join(" ", Enumerable.Repeat("Walzasphalt wird verdichtet.", 8)) & "' WHERE IDArtikel = 'A-1'")
+        frm.txtVolltextSuchen.Text = "*"
+        frm.butSuchen.PerformClick()
+        Assert.Contains("Walzasphalt wird verdichtet.", frmSuche.webSuchergebnis.Text)
     End Sub
 
     <Fact>
