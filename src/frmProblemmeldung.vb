@@ -56,14 +56,7 @@ Partial Public Class frmProblemmeldung
         drTemp = dsData.Tables("vgAppProblemart").NewRow
         dsData.Tables("vgAppProblemart").Rows.Add(drTemp)
         drTemp.BeginEdit()
-        drTemp.Item("IDAppProblemart") = 4
-        drTemp.Item("Bezeichnung") = "Dokument - Fachlicher Inhalt"
-        drTemp.EndEdit()
-
-        drTemp = dsData.Tables("vgAppProblemart").NewRow
-        dsData.Tables("vgAppProblemart").Rows.Add(drTemp)
-        drTemp.BeginEdit()
-        drTemp.Item("IDAppProblemart") = 4
+        drTemp.Item("IDAppProblemart") = 5
         drTemp.Item("Bezeichnung") = "Updatefunktion"
         drTemp.EndEdit()
 

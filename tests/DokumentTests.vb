@@ -441,11 +441,14 @@ Public Class DokumentTests
         Dim frm = Oeffnen("A1.pdf", "A-1")
         Dim strProxy = strSYSProxyServer
         strSYSProxyServer = "127.0.0.1:8097"
-        Dim bolUnvollstaendigGesperrt As Boolean, bolVollstaendigFrei As Boolean
+        Dim bolUnvollstaendigGesperrt As Boolean, bolVollstaendigFrei As Boolean, intKategorien As Integer
         Using antwort As New MsgBoxAntwort()
             Im("frmProblemmeldung", Sub(f)
                                          Dim p = CType(f, frmProblemmeldung)
-                                         p.GetType().GetProperty("cmbIDAppProblemart", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p).Value = 2L
+                                         Dim cmb As ComboBox = p.GetType().GetProperty("cmbIDAppProblemart", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(p)
+                                         ' the user picks the update category from the list, where each category stands once
+                                         intKategorien = cmb.Items.Count
+                                         cmb.SelectedIndex = cmb.FindStringExact("Updatefunktion")
                                          p.txtProblemTitel.Text = "Seite 2 fehlt"
                                          bolUnvollstaendigGesperrt = Not p.butSchreiben.Enabled
                                          p.txtProblemDetail.Text = "Die zweite Seite ist leer."
@@ -463,6 +466,8 @@ Public Class DokumentTests
         Dim inhalt = meldung.Tables(0).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Name")), Function(r) CStr(r("Inhalt")))
         Assert.Equal("A-1", inhalt("IDDokument"))
         Assert.Equal("Seite 2 fehlt", inhalt("ProblemTitel"))
+        Assert.Equal(5, intKategorien)
+        Assert.Equal("5", inhalt("IDAppProblemart"))
     End Sub
 
     ''' <summary>
