@@ -57,15 +57,21 @@ Module modOpenFile
 
         ' Wenn der Wert des Suchstrings %1 suchen:
         Pos = InStr(1, KeyValue, "%1")
-        ' A command such as "app.exe" "%1" is cut before %1 and re-quoted as "app.exe", and then
-        ' the file is appended. Without %1 the whole command is kept.
+        ' A command such as "app.exe" /n "%1" is cut before %1, and then the file is appended. A
+        ' quoted program keeps its quotes and options; an unquoted one is quoted as a whole.
+        ' Without %1 the whole command is kept.
         If Pos > 0 Then
             ' Suchstring aus dem zuvor geholten Wert entfernen
             KeyValue = KeyValue.Substring(0, Pos - 1)
-            ' Alle " aus dem restlichen Wert entfernen, um ...
-            KeyValue = Replace(KeyValue, Chr(34), "")
-            ' ... Sie anschließend an den Anfang anzufügen 
-            KeyValue = Chr(34) & Trim(KeyValue) & Chr(34) & " "
+            If KeyValue.StartsWith(Chr(34)) Then
+                ' only the quote that opens %1 goes
+                If KeyValue.EndsWith(Chr(34)) Then KeyValue = KeyValue.Substring(0, KeyValue.Length - 1)
+            Else
+                ' Alle " aus dem restlichen Wert entfernen, um ...
+                KeyValue = Replace(KeyValue, Chr(34), "")
+                ' ... Sie anschließend an den Anfang anzufügen 
+                KeyValue = Chr(34) & Trim(KeyValue) & Chr(34) & " "
+            End If
         End If
 
         ' Extrahierten Wert aus der Registry um die zu öffnende Datei ergänzen 
